@@ -666,7 +666,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' Shortest overload of the account search. It uses no transaction and the default
 	''' connection, and passes the search values through unchanged.
 	''' </summary>
-	Public Shared Function pr_x_GetAccountsBySearchUtility( _
+	Public Overloads Shared Function pr_x_GetAccountsBySearchUtility( _
 			  ByRef return_value As Nullable(Of Integer), _
 			  ByVal p_joint As String, _
 			  ByVal p_gurantor As String, _

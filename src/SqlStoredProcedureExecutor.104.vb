@@ -494,7 +494,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Get Category List 
     ''' </summary>
-    Public Shared Function pr_l_SB_getCategory(ByRef return_value As System.Nullable(Of Integer), ByVal p_categoryname As String, ByVal p_rowcount As System.Nullable(Of Integer), ByRef p_out_totalrowcount As System.Nullable(Of Integer), ByVal p_criteria As String, ByVal debug As System.Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_l_SB_getCategory(ByRef return_value As System.Nullable(Of Integer), ByVal p_categoryname As String, ByVal p_rowcount As System.Nullable(Of Integer), ByRef p_out_totalrowcount As System.Nullable(Of Integer), ByVal p_criteria As String, ByVal debug As System.Nullable(Of Boolean)) As DataSet
         ' Runs without a transaction on the default connection string. p_out_totalrowcount is
         ' passed ByRef so the eight-argument overload can update it.
         Return pr_l_SB_getCategory(Nothing, return_value, p_categoryname, p_rowcount, p_out_totalrowcount, p_criteria, debug, Nothing)
@@ -502,7 +502,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Get Category List 
     ''' </summary>
-    Public Shared Function pr_l_SB_getCategory(ByRef return_value As System.Nullable(Of Integer), ByVal p_categoryname As String, ByVal p_rowcount As System.Nullable(Of Integer), ByRef p_out_totalrowcount As System.Nullable(Of Integer), ByVal p_criteria As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_l_SB_getCategory(ByRef return_value As System.Nullable(Of Integer), ByVal p_categoryname As String, ByVal p_rowcount As System.Nullable(Of Integer), ByRef p_out_totalrowcount As System.Nullable(Of Integer), ByVal p_criteria As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
         ' Runs without a transaction; an empty or Nothing connectionStringName means the
         ' configured default.
         Return pr_l_SB_getCategory(Nothing, return_value, p_categoryname, p_rowcount, p_out_totalrowcount, p_criteria, debug, connectionStringName)
@@ -510,7 +510,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Get Category List 
     ''' </summary>
-    Public Shared Function pr_l_SB_getCategory(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of Integer), ByVal p_categoryname As String, ByVal p_rowcount As System.Nullable(Of Integer), ByRef p_out_totalrowcount As System.Nullable(Of Integer), ByVal p_criteria As String, ByVal debug As System.Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_l_SB_getCategory(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of Integer), ByVal p_categoryname As String, ByVal p_rowcount As System.Nullable(Of Integer), ByRef p_out_totalrowcount As System.Nullable(Of Integer), ByVal p_criteria As String, ByVal debug As System.Nullable(Of Boolean)) As DataSet
         ' Runs inside the caller's transaction on the default connection string. The caller keeps
         ' ownership of the transaction.
         Return pr_l_SB_getCategory(transaction, return_value, p_categoryname, p_rowcount, p_out_totalrowcount, p_criteria, debug, Nothing)

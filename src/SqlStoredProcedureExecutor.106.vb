@@ -21,7 +21,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <param name="p_criteria">Varchar input parameter.</param>
     ''' <param name="debug">Bit input parameter.</param>
     ''' <returns>System.Data.DataSet.</returns>
-    Public Shared Function pr_l_SB_getLanguage(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_languagename As String, ByVal p_rowcount As Nullable(Of Integer), ByRef p_out_totalrowcount As Nullable(Of Integer), ByVal p_criteria As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As System.Data.DataSet
+    Public Overloads Shared Function pr_l_SB_getLanguage(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_languagename As String, ByVal p_rowcount As Nullable(Of Integer), ByRef p_out_totalrowcount As Nullable(Of Integer), ByVal p_criteria As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As System.Data.DataSet
         Dim db As Database
         ' A Nothing or empty name both fall back to the configured default connection, so passing
         ' "" behaves the same as passing Nothing.

@@ -11,7 +11,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' transaction. The ByRef return_value and error arguments receive the procedure's outputs
 	''' through the full overload.
 	''' </summary>
-	Public Shared Function pr_ms_r_GetStaffPosition(ByRef return_value As Nullable(Of Integer), ByVal p_orgelementid As Nullable(Of Integer), ByVal p_date As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+	Public Overloads Shared Function pr_ms_r_GetStaffPosition(ByRef return_value As Nullable(Of Integer), ByVal p_orgelementid As Nullable(Of Integer), ByVal p_date As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
 		Return pr_ms_r_GetStaffPosition(Nothing, return_value, p_orgelementid, p_date, [error], debug, connectionStringName)
 	End Function
 
@@ -19,7 +19,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' Passing Nothing as the connection name makes the full overload use the configured default
 	''' connection.
 	''' </summary>
-	Public Shared Function pr_ms_r_GetStaffPosition(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_orgelementid As Nullable(Of Integer), ByVal p_date As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+	Public Overloads Shared Function pr_ms_r_GetStaffPosition(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_orgelementid As Nullable(Of Integer), ByVal p_date As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
 		Return pr_ms_r_GetStaffPosition(transaction, return_value, p_orgelementid, p_date, [error], debug, Nothing)
 	End Function
 
@@ -28,7 +28,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' return_value and error change only when the procedure leaves a non-NULL value, so a reused
 	''' variable can still hold the result of an earlier call.
 	''' </summary>
-	Public Shared Function pr_ms_r_GetStaffPosition(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_orgelementid As Nullable(Of Integer), ByVal p_date As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+	Public Overloads Shared Function pr_ms_r_GetStaffPosition(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_orgelementid As Nullable(Of Integer), ByVal p_date As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
 		Dim db As Database
 		' Both Nothing and an empty string fall back to the configured default connection name.
 		If (String.IsNullOrEmpty(connectionStringName)) Then

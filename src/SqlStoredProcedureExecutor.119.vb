@@ -643,7 +643,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' <summary>
 	''' This overload runs outside any transaction, on the default connection.
 	''' </summary>
-	Public Shared Function pr_ms_r_getFDCollateralAsSecurityInLoanAdvance( _
+	Public Overloads Shared Function pr_ms_r_getFDCollateralAsSecurityInLoanAdvance( _
 	ByRef return_value As Nullable(Of Integer) _
 	,ByVal p_orgelementid As Nullable(Of Integer) _
 	,ByVal p_date As Nullable(Of Date) _
@@ -664,7 +664,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' <summary>
 	''' This overload runs outside any transaction, on the named connection.
 	''' </summary>
-	Public Shared Function pr_ms_r_getFDCollateralAsSecurityInLoanAdvance( _
+	Public Overloads Shared Function pr_ms_r_getFDCollateralAsSecurityInLoanAdvance( _
 	ByRef return_value As Nullable(Of Integer) _
 	,ByVal p_orgelementid As Nullable(Of Integer) _
 	,ByVal p_date As Nullable(Of Date) _
@@ -687,7 +687,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' This overload runs on the default connection name, inside the caller's transaction when one
 	''' is given.
 	''' </summary>
-	Public Shared Function pr_ms_r_getFDCollateralAsSecurityInLoanAdvance( _
+	Public Overloads Shared Function pr_ms_r_getFDCollateralAsSecurityInLoanAdvance( _
 	ByVal transaction As DbTransaction _
 	,ByRef return_value As Nullable(Of Integer) _
 	,ByVal p_orgelementid As Nullable(Of Integer) _

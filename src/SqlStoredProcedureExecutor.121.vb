@@ -417,11 +417,11 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' This procedure is keyed by subgroupitemid rather than a sub-group id, and it returns no
     ''' query text. These overloads forward with no transaction.
     ''' </summary>
-    Public Shared Function pr_oss_alm_GetSubGroupItemAccountHead(ByRef return_value As Nullable(Of Integer), ByVal subgroupitemid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_oss_alm_GetSubGroupItemAccountHead(ByRef return_value As Nullable(Of Integer), ByVal subgroupitemid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
         Return SqlStoredProcedureExecutor.pr_oss_alm_GetSubGroupItemAccountHead(Nothing, return_value, subgroupitemid, [error], debug, Nothing)
     End Function
 
-    Public Shared Function pr_oss_alm_GetSubGroupItemAccountHead(ByRef return_value As Nullable(Of Integer), ByVal subgroupitemid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_oss_alm_GetSubGroupItemAccountHead(ByRef return_value As Nullable(Of Integer), ByVal subgroupitemid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
         Return SqlStoredProcedureExecutor.pr_oss_alm_GetSubGroupItemAccountHead(Nothing, return_value, subgroupitemid, [error], debug, connectionStringName)
     End Function
 
@@ -430,7 +430,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' This overload forwards with the given transaction and a Nothing connection name, so the
     ''' configured default name is used.
     ''' </summary>
-    Public Shared Function pr_oss_alm_GetSubGroupItemAccountHead(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal subgroupitemid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_oss_alm_GetSubGroupItemAccountHead(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal subgroupitemid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
         Return SqlStoredProcedureExecutor.pr_oss_alm_GetSubGroupItemAccountHead(transaction, return_value, subgroupitemid, [error], debug, Nothing)
     End Function
 

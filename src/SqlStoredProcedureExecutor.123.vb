@@ -11,14 +11,14 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Overload for a call inside the caller's transaction, which may be Nothing, on the default
     ''' connection.
     ''' </summary>
-    Public Shared Function pr_p_AnnexColFormula(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32)) As DataSet
+    Public Overloads Shared Function pr_p_AnnexColFormula(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32)) As DataSet
         Return SqlStoredProcedureExecutor.pr_p_AnnexColFormula(transaction, return_value, annexid, schemecontributorid, colheadingid, Nothing)
     End Function
 
     ''' <summary>
     ''' Executes Stored Procedure pr_p_AnnexColFormula 
     ''' </summary>
-    Public Shared Function pr_p_AnnexColFormula(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_p_AnnexColFormula(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32), ByVal connectionStringName As String) As DataSet
 
         ' Create the database object 
         Dim currentDatabase As Microsoft.Practices.EnterpriseLibrary.Data.Database = Nothing
@@ -469,14 +469,14 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Runs outside any transaction on the default connection. [error] is passed in and may come
     ''' back holding the procedure's error text.
     ''' </summary>
-    Public Shared Function pr_p_AnnexItemFormula(ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal coefficientitemid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32), ByRef [error] As System.String, ByVal debug As Nullable(Of System.Boolean)) As DataSet
+    Public Overloads Shared Function pr_p_AnnexItemFormula(ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal coefficientitemid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32), ByRef [error] As System.String, ByVal debug As Nullable(Of System.Boolean)) As DataSet
         Return SqlStoredProcedureExecutor.pr_p_AnnexItemFormula(Nothing, return_value, annexid, coefficientitemid, schemecontributorid, colheadingid, [error], debug, Nothing)
     End Function
 
     ''' <summary>
     ''' Executes Stored Procedure pr_p_AnnexItemFormula 
     ''' </summary>
-    Public Shared Function pr_p_AnnexItemFormula(ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal coefficientitemid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32), ByRef [error] As System.String, ByVal debug As Nullable(Of System.Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_p_AnnexItemFormula(ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal coefficientitemid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32), ByRef [error] As System.String, ByVal debug As Nullable(Of System.Boolean), ByVal connectionStringName As String) As DataSet
         ' Runs outside any transaction on the named connection.
         Return SqlStoredProcedureExecutor.pr_p_AnnexItemFormula(Nothing, return_value, annexid, coefficientitemid, schemecontributorid, colheadingid, [error], debug, connectionStringName)
     End Function
@@ -484,7 +484,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Runs inside the caller's transaction, which may be Nothing, on the default connection.
     ''' </summary>
-    Public Shared Function pr_p_AnnexItemFormula(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal coefficientitemid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32), ByRef [error] As System.String, ByVal debug As Nullable(Of System.Boolean)) As DataSet
+    Public Overloads Shared Function pr_p_AnnexItemFormula(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of System.Int32), ByVal annexid As Nullable(Of System.Int32), ByVal coefficientitemid As Nullable(Of System.Int32), ByVal schemecontributorid As Nullable(Of System.Int32), ByVal colheadingid As Nullable(Of System.Int32), ByRef [error] As System.String, ByVal debug As Nullable(Of System.Boolean)) As DataSet
         Return SqlStoredProcedureExecutor.pr_p_AnnexItemFormula(transaction, return_value, annexid, coefficientitemid, schemecontributorid, colheadingid, [error], debug, Nothing)
     End Function
 

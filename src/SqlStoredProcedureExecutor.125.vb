@@ -13,7 +13,7 @@ Partial Public Class SqlStoredProcedureExecutor
     '''<param name="return_value">May be an integer value like 0 for successful exit from stored proc, or nonzero for failure.</param>
     '''<param name="error">returns error description when stored proc has error.</param>
     '''<param name="debug">while 1 then debug on</param>
-    Public Shared Function pr_p_CheckSanctionedLC( _
+    Public Overloads Shared Function pr_p_CheckSanctionedLC( _
      ByVal transaction As DbTransaction _
      , ByRef return_value As System.Nullable(Of Integer) _
      , ByVal p_orgelementid As System.Nullable(Of Integer) _

@@ -484,7 +484,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Runs pr_re_GetOLedger for an account and transaction date without a caller transaction,
     ''' on the named or default connection string.
     ''' </summary>
-    Public Shared Function pr_re_GetOLedger(ByRef return_value As Nullable(Of Integer), accountid As Nullable(Of Integer), transactiondate As Nullable(Of datetime), ByRef [error] As String, debug As Nullable(Of Boolean), connectionStringName As String) As DataSet 
+    Public Overloads Shared Function pr_re_GetOLedger(ByRef return_value As Nullable(Of Integer), accountid As Nullable(Of Integer), transactiondate As Nullable(Of datetime), ByRef [error] As String, debug As Nullable(Of Boolean), connectionStringName As String) As DataSet 
         Dim returnDataSet As DataSet = pr_re_GetOLedger(nothing, return_value, accountid, transactiondate, [error], debug, connectionStringName)
         Return returnDataSet
     End Function
@@ -493,7 +493,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Runs inside the caller's transaction, on that transaction's connection, which stays open
     ''' afterwards.
     ''' </summary>
-    Public Shared Function pr_re_GetOLedger(transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), accountid As Nullable(Of Integer), transactiondate As Nullable(Of datetime), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet 
+    Public Overloads Shared Function pr_re_GetOLedger(transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), accountid As Nullable(Of Integer), transactiondate As Nullable(Of datetime), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet 
         Dim returnDataSet As DataSet = pr_re_GetOLedger(transaction, return_value, accountid, transactiondate, [error], debug, Nothing)
         Return returnDataSet
     End Function
@@ -501,7 +501,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Runs without a caller transaction, on the default connection string.
     ''' </summary>
-    Public Shared Function pr_re_GetOLedger(ByRef return_value As Nullable(Of Integer), accountid As Nullable(Of Integer), transactiondate As Nullable(Of datetime), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet 
+    Public Overloads Shared Function pr_re_GetOLedger(ByRef return_value As Nullable(Of Integer), accountid As Nullable(Of Integer), transactiondate As Nullable(Of datetime), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet 
         Dim returnDataSet As DataSet = pr_re_GetOLedger(nothing, return_value, accountid, transactiondate, [error], debug, Nothing)
         Return returnDataSet
     End Function

@@ -9,7 +9,7 @@ Imports Pelravia.Practices.EnterpriseLibrary.Data
 
 Partial Public Class SqlStoredProcedureExecutor
 
-	Public Shared Function pr_re_GetOutputTypeData(transaction As DbTransaction, ByRef return_value As Integer?, accountid As Integer?, fromdate As DateTime?, todate As DateTime?, optypeid As Integer?, ByRef [error] As String, debug As Boolean?, connectionStringName As String) As DataSet
+	Public Overloads Shared Function pr_re_GetOutputTypeData(transaction As DbTransaction, ByRef return_value As Integer?, accountid As Integer?, fromdate As DateTime?, todate As DateTime?, optypeid As Integer?, ByRef [error] As String, debug As Boolean?, connectionStringName As String) As DataSet
 
 		Dim db As Database
 		' Nothing and an empty string both fall back to the configured default connection name.

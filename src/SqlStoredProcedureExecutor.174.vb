@@ -11,7 +11,7 @@ Partial Public Class SqlStoredProcedureExecutor
 		''' <summary>
       ''' Executes the 'pr_re_GetUnReconciledData' stored procedure and returns it as a DataSet.
       ''' </summary>
-		Public Shared Function pr_re_GetUnReconciledData(ByVal transaction As DbTransaction, _
+		Public Overloads Shared Function pr_re_GetUnReconciledData(ByVal transaction As DbTransaction, _
          ByRef return_value As Nullable(Of Integer), ByVal accountid As Nullable(Of Integer), _
          ByVal processtypeid As Nullable(Of Integer), ByVal transactiondate As Nullable(Of DateTime), _
          ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet

@@ -512,7 +512,7 @@ Partial Public Class SqlStoredProcedureExecutor
     '''<summary>
     '''pr_s_getLoan Method 
     '''</summary>
-    Public Shared Function pr_s_getLoan(ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_s_getLoan(ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
         ' Runs outside any transaction on the configured default connection.
         Return pr_s_getLoan(Nothing, return_value, [error], debug, Nothing)
     End Function
@@ -520,7 +520,7 @@ Partial Public Class SqlStoredProcedureExecutor
     '''<summary>
     '''pr_s_getLoan Method 
     '''</summary>
-    Public Shared Function pr_s_getLoan(ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_s_getLoan(ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
         ' Runs on the named connection, outside any transaction.
         Return pr_s_getLoan(Nothing, return_value, [error], debug, connectionStringName)
     End Function
@@ -528,7 +528,7 @@ Partial Public Class SqlStoredProcedureExecutor
     '''<summary>
     '''pr_s_getLoan Method 
     '''</summary>
-    Public Shared Function pr_s_getLoan(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_s_getLoan(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
         ' Joins the caller's transaction, using the configured default name for the database
         ' object.
         Return pr_s_getLoan(transaction, return_value, [error], debug, Nothing)

@@ -11,7 +11,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' this full overload exists, so callers pass Nothing for the transaction and the connection
     ''' name to get the defaults.
     ''' </summary>
-    Public Shared Function pr_s_getNHFSummary(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal p_salarydate As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_s_getNHFSummary(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal p_salarydate As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
         Dim db As Database
         ' A Nothing or empty name falls back to the connection string named by ConfigManager. Any
         ' other name must exist in configuration, or CreateDatabase throws before a command is

@@ -550,7 +550,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	
 	''' <summary>Execute stored procedure pr_sms_GetChequeStatus 
 	''' </summary>
-    Public Shared Function pr_sms_GetChequeStatus(ByRef return_value As System.Nullable(Of  System.Int32), p_mobilenumber As System.String, p_chequenumber As System.Nullable(Of  System.Int32), debug As System.Nullable(Of  System.Boolean)) As System.Data.DataSet
+    Public Overloads Shared Function pr_sms_GetChequeStatus(ByRef return_value As System.Nullable(Of  System.Int32), p_mobilenumber As System.String, p_chequenumber As System.Nullable(Of  System.Int32), debug As System.Nullable(Of  System.Boolean)) As System.Data.DataSet
         
 		' This delegates with no transaction and the default connection name.
 		return pr_sms_GetChequeStatus(Nothing, return_value, p_mobilenumber, p_chequenumber, debug, Nothing)
@@ -558,7 +558,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	
 	''' <summary>Execute stored procedure pr_sms_GetChequeStatus 
 	''' </summary>
-    Public Shared Function pr_sms_GetChequeStatus(ByRef return_value As System.Nullable(Of  System.Int32), p_mobilenumber As System.String, p_chequenumber As System.Nullable(Of  System.Int32), debug As System.Nullable(Of  System.Boolean), connectionStringName As String) As System.Data.DataSet
+    Public Overloads Shared Function pr_sms_GetChequeStatus(ByRef return_value As System.Nullable(Of  System.Int32), p_mobilenumber As System.String, p_chequenumber As System.Nullable(Of  System.Int32), debug As System.Nullable(Of  System.Boolean), connectionStringName As String) As System.Data.DataSet
         
 		' This delegates with no transaction; connectionStringName chooses the database, and
 		' Nothing or empty means the default.
@@ -567,7 +567,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	
 	''' <summary>Execute stored procedure pr_sms_GetChequeStatus 
 	''' </summary>
-    Public Shared Function pr_sms_GetChequeStatus(transaction As DbTransaction, ByRef return_value As System.Nullable(Of  System.Int32), p_mobilenumber As System.String, p_chequenumber As System.Nullable(Of  System.Int32), debug As System.Nullable(Of  System.Boolean)) As System.Data.DataSet
+    Public Overloads Shared Function pr_sms_GetChequeStatus(transaction As DbTransaction, ByRef return_value As System.Nullable(Of  System.Int32), p_mobilenumber As System.String, p_chequenumber As System.Nullable(Of  System.Int32), debug As System.Nullable(Of  System.Boolean)) As System.Data.DataSet
         
 		' This delegates inside the caller's transaction, using the default connection name.
 		return pr_sms_GetChequeStatus(transaction, return_value, p_mobilenumber, p_chequenumber, debug, Nothing)

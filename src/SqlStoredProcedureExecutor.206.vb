@@ -15,7 +15,7 @@ Partial Public Class SqlStoredProcedureExecutor
 ''' <param name="p_npadefaultdate">db type: datetime, default value: Null, nullable: True, direction: Input</param>
 ''' <param name="groupid">db type: int, default value: Null, nullable: True, direction: Input</param>
 ''' <param name="reportid">db type: int, default value: Null, nullable: True, direction: Input</param>
-Public Shared Function pr_st_GetAnnexIIAccounts _
+Public Overloads Shared Function pr_st_GetAnnexIIAccounts _
 ( _
 transaction as DbTransaction, _ 
 ByRef return_value as Nullable(Of Integer)  , _ 

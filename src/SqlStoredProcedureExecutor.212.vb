@@ -310,7 +310,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Records an electronic clearing mandate. p_out_newtransactionno receives the number the
     ''' procedure assigns.
     ''' </summary>
-    Public Shared Function pr_x_EcsMandate(ByRef return_value As System.Nullable(Of Int32), ByVal p_transactiontype As System.Nullable(Of Int32), ByVal p_accountid As System.Nullable(Of Int32), _
+    Public Overloads Shared Function pr_x_EcsMandate(ByRef return_value As System.Nullable(Of Int32), ByVal p_transactiontype As System.Nullable(Of Int32), ByVal p_accountid As System.Nullable(Of Int32), _
     ByVal p_orgelementid As System.Nullable(Of Int32), ByVal p_ecstypeid As System.Nullable(Of Int32), _
     ByVal p_ecscompanyid As System.Nullable(Of Int32), ByVal p_fromdate As System.Nullable(Of DateTime), ByVal p_todate As System.Nullable(Of DateTime), ByVal p_executionday As System.Nullable(Of Int32), _
     ByVal p_frequency As System.Nullable(Of Int32), ByVal p_ecsamount As System.Nullable(Of Decimal), ByVal p_remarks As String, ByVal p_banklistid As System.Nullable(Of Int32), _
@@ -323,7 +323,7 @@ Partial Public Class SqlStoredProcedureExecutor
         , p_remarks, p_banklistid, p_branchlistid, p_accountuserno, p_sequenceno, p_userid, p_out_newtransactionno, [error], debug, Nothing)
     End Function
 
-    Public Shared Function pr_x_EcsMandate(ByRef return_value As System.Nullable(Of Int32), ByVal p_transactiontype As System.Nullable(Of Int32), ByVal p_accountid As System.Nullable(Of Int32), _
+    Public Overloads Shared Function pr_x_EcsMandate(ByRef return_value As System.Nullable(Of Int32), ByVal p_transactiontype As System.Nullable(Of Int32), ByVal p_accountid As System.Nullable(Of Int32), _
     ByVal p_orgelementid As System.Nullable(Of Int32), ByVal p_ecstypeid As System.Nullable(Of Int32), _
     ByVal p_ecscompanyid As System.Nullable(Of Int32), ByVal p_fromdate As System.Nullable(Of DateTime), ByVal p_todate As System.Nullable(Of DateTime), ByVal p_executionday As System.Nullable(Of Int32), _
     ByVal p_frequency As System.Nullable(Of Int32), ByVal p_ecsamount As System.Nullable(Of Decimal), ByVal p_remarks As String, ByVal p_banklistid As System.Nullable(Of Int32), _
@@ -335,7 +335,7 @@ Partial Public Class SqlStoredProcedureExecutor
         , p_remarks, p_banklistid, p_branchlistid, p_accountuserno, p_sequenceno, p_userid, p_out_newtransactionno, [error], debug, connectionStringName)
     End Function
 
-    Public Shared Function pr_x_EcsMandate(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As System.Nullable(Of Int32), ByVal p_transactiontype As System.Nullable(Of Int32), _
+    Public Overloads Shared Function pr_x_EcsMandate(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As System.Nullable(Of Int32), ByVal p_transactiontype As System.Nullable(Of Int32), _
     ByVal p_accountid As System.Nullable(Of Int32), ByVal p_orgelementid As System.Nullable(Of Int32), ByVal p_ecstypeid As System.Nullable(Of Int32), _
     ByVal p_ecscompanyid As System.Nullable(Of Int32), ByVal p_fromdate As System.Nullable(Of DateTime), ByVal p_todate As System.Nullable(Of DateTime), ByVal p_executionday As System.Nullable(Of Int32), _
     ByVal p_frequency As System.Nullable(Of Int32), ByVal p_ecsamount As System.Nullable(Of Decimal), ByVal p_remarks As String, ByVal p_banklistid As System.Nullable(Of Int32), _

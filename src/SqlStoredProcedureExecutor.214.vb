@@ -31,7 +31,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	' </param>
 	' <param name="connectionStringName">
 	' </param>
-	Public Shared Function pr_x_EcsTransactionExecuation(transaction As DbTransaction, _
+	Public Overloads Shared Function pr_x_EcsTransactionExecuation(transaction As DbTransaction, _
 	  ByRef return_value As System.Nullable(Of Integer), _
 	  p_lotnumber As System.Nullable(Of Integer), _
 	  p_orgelementid As System.Nullable(Of Integer), _

@@ -17,7 +17,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' return_value and error are ByRef and are overwritten only when the procedure hands back a
     ''' non-null value.
     ''' </summary>
-    Public Shared Function pr_x_GetAgentDepositTranFromLedgerByDate(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of System.Int32), ByVal accountid As System.Nullable(Of System.Int32),
+    Public Overloads Shared Function pr_x_GetAgentDepositTranFromLedgerByDate(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of System.Int32), ByVal accountid As System.Nullable(Of System.Int32),
               ByVal transactiontype As System.Nullable(Of System.Int32), ByVal transactiondate As System.Nullable(Of System.DateTime), ByRef [error] As System.String,
               ByVal debug As System.Nullable(Of System.Boolean), connectionStringName As String) As DataSet
         Dim db As Database
@@ -481,7 +481,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' This overload for pr_x_GetBatchTransactionTemplateDetails uses no transaction and passes
     ''' Nothing as the connection string name.
     ''' </summary>
-    Public Shared Function pr_x_GetBatchTransactionTemplateDetails(ByRef return_value As System.Nullable(Of System.Int32), ByVal batchtemplateid As System.Nullable(Of System.Int32), ByVal transactiontype As System.Nullable(Of System.Int32),
+    Public Overloads Shared Function pr_x_GetBatchTransactionTemplateDetails(ByRef return_value As System.Nullable(Of System.Int32), ByVal batchtemplateid As System.Nullable(Of System.Int32), ByVal transactiontype As System.Nullable(Of System.Int32),
               ByRef [error] As System.String, ByVal debug As System.Nullable(Of System.Boolean)) As DataSet
         Return pr_x_GetBatchTransactionTemplateDetails(Nothing, return_value, batchtemplateid, transactiontype, [error], debug, Nothing)
     End Function
@@ -490,7 +490,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' This overload uses no transaction and forwards the given connection string name.
     ''' </summary>
-    Public Shared Function pr_x_GetBatchTransactionTemplateDetails(ByRef return_value As System.Nullable(Of System.Int32), ByVal batchtemplateid As System.Nullable(Of System.Int32), ByVal transactiontype As System.Nullable(Of System.Int32),
+    Public Overloads Shared Function pr_x_GetBatchTransactionTemplateDetails(ByRef return_value As System.Nullable(Of System.Int32), ByVal batchtemplateid As System.Nullable(Of System.Int32), ByVal transactiontype As System.Nullable(Of System.Int32),
               ByRef [error] As System.String, ByVal debug As System.Nullable(Of System.Boolean), connectionStringName As String) As DataSet
         Return pr_x_GetBatchTransactionTemplateDetails(Nothing, return_value, batchtemplateid, transactiontype, [error], debug, connectionStringName)
     End Function
@@ -499,7 +499,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' This overload joins the given transaction and leaves the connection string name as Nothing.
     ''' </summary>
-    Public Shared Function pr_x_GetBatchTransactionTemplateDetails(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of System.Int32), ByVal batchtemplateid As System.Nullable(Of System.Int32), ByVal transactiontype As System.Nullable(Of System.Int32),
+    Public Overloads Shared Function pr_x_GetBatchTransactionTemplateDetails(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of System.Int32), ByVal batchtemplateid As System.Nullable(Of System.Int32), ByVal transactiontype As System.Nullable(Of System.Int32),
               ByRef [error] As System.String, ByVal debug As System.Nullable(Of System.Boolean)) As DataSet
         Return pr_x_GetBatchTransactionTemplateDetails(transaction, return_value, batchtemplateid, transactiontype, [error], debug, Nothing)
     End Function

@@ -802,7 +802,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Runs pr_x_GetCalculatedFDInterest with optional account, date range, scheme and posted
     ''' filters, on the default connection with no transaction.
     ''' </summary>
-    Public Shared Function pr_x_GetCalculatedFDInterest( _
+    Public Overloads Shared Function pr_x_GetCalculatedFDInterest( _
                              ByRef return_value As Int32?, _
              ByVal p_accountheadid As Int32?, _
              ByVal p_accountid As Int32?, _
@@ -820,7 +820,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Same as the overload above, but the caller names the connection string. A name that is
     ''' Nothing or empty still falls back to the configured default.
     ''' </summary>
-    Public Shared Function pr_x_GetCalculatedFDInterest( _
+    Public Overloads Shared Function pr_x_GetCalculatedFDInterest( _
                              ByRef return_value As Int32?, _
              ByVal p_accountheadid As Int32?, _
              ByVal p_accountid As Int32?, _

@@ -13,7 +13,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <param name="return_query"></param>
     ''' <param name="error">This parameter is of type string and direction 'InputOutput'</param>
     ''' <param name="debug"></param>
-    Public Shared Function pr_x_GetChargeForAverageMinimumBalanceHistory(ByRef return_value As Int32?, ByRef return_query As String, ByRef [error] As String, ByVal debug As Boolean?, ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_GetChargeForAverageMinimumBalanceHistory(ByRef return_value As Int32?, ByRef return_query As String, ByRef [error] As String, ByVal debug As Boolean?, ByVal connectionStringName As String) As DataSet
         ' Runs outside any transaction against the named connection, or the default one when the
         ' name is empty.
         Return SqlStoredProcedureExecutor.pr_x_GetChargeForAverageMinimumBalanceHistory(Nothing, _
@@ -27,14 +27,14 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' No connection name is passed, so the default configured database builds the command, while
     ''' the SQL runs on the transaction's connection.
     ''' </summary>
-    Public Shared Function pr_x_GetChargeForAverageMinimumBalanceHistory(ByVal transaction As DbTransaction, ByRef return_value As Int32?, ByRef return_query As String, ByRef [error] As String, ByVal debug As Boolean?) As DataSet
+    Public Overloads Shared Function pr_x_GetChargeForAverageMinimumBalanceHistory(ByVal transaction As DbTransaction, ByRef return_value As Int32?, ByRef return_query As String, ByRef [error] As String, ByVal debug As Boolean?) As DataSet
         Return SqlStoredProcedureExecutor.pr_x_GetChargeForAverageMinimumBalanceHistory(transaction, return_value, _
          return_query, [error], _
          debug, _
          Nothing)
     End Function
 
-    Public Shared Function pr_x_GetChargeForAverageMinimumBalanceHistory(ByVal transaction As DbTransaction, ByRef return_value As Int32?, ByRef return_query As String, ByRef [error] As String, ByVal debug As Boolean?, ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_GetChargeForAverageMinimumBalanceHistory(ByVal transaction As DbTransaction, ByRef return_value As Int32?, ByRef return_query As String, ByRef [error] As String, ByVal debug As Boolean?, ByVal connectionStringName As String) As DataSet
 
         Dim db As Database
         ' Both Nothing and an empty name fall back to the configured default, so an empty string

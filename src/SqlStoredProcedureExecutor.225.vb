@@ -766,7 +766,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <returns>System.Data.DataSet</returns>
     ''' -----------------------------------------------------------------------------
     '''
-    Public Shared Function pr_x_GetDormantTransferDetails(ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_x_GetDormantTransferDetails(ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
 
         ' No transaction and the default connection string.
         Return pr_x_GetDormantTransferDetails(Nothing, return_value, [error], debug, Nothing)
@@ -787,7 +787,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <param name="connectionStringName">If empty/null, will take the default connection string name provided in ConnectionStrings(Constants).config/param>
     ''' <returns>System.Data.DataSet</returns>
     ''' -----------------------------------------------------------------------------
-    Public Shared Function pr_x_GetDormantTransferDetails(ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_GetDormantTransferDetails(ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
 
         ' No transaction; a Nothing or empty name falls back to the default connection string.
         Return pr_x_GetDormantTransferDetails(Nothing, return_value, [error], debug, connectionStringName)
@@ -809,7 +809,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <returns>System.Data.DataSet</returns>
     ''' -----------------------------------------------------------------------------
     '''
-    Public Shared Function pr_x_GetDormantTransferDetails(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_x_GetDormantTransferDetails(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
 
         ' Passes Nothing for the name, so the default Database object is used together with
         ' the caller's transaction.

@@ -12,7 +12,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' configured default connection. The procedure's status comes back through return_value and
     ''' [error].
     ''' </summary>
-    Shared Function pr_x_GetEcsTransactionDetails _
+    Overloads Shared Function pr_x_GetEcsTransactionDetails _
       (transaction As System.Data.Common.DbTransaction, ByRef return_value As System.Nullable(Of Int32), _
 		   p_isdebitcredit As System.Nullable(Of Int32), _
 		   p_date As System.Nullable(Of Date), _

@@ -584,7 +584,7 @@ Partial Public Class SqlStoredProcedureExecutor
     '''    returns a dataset
     '''</summary>
 
-    Public Shared Function pr_x_GetManytoManyTransactionDetails(ByRef return_value As Nullable(Of Integer), batchid As Nullable(Of Integer), ismanytomany As Nullable(Of Integer), transactiontype As Nullable(Of Integer), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_x_GetManytoManyTransactionDetails(ByRef return_value As Nullable(Of Integer), batchid As Nullable(Of Integer), ismanytomany As Nullable(Of Integer), transactiontype As Nullable(Of Integer), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
 
         ' Passes Nothing for both the transaction and the connection string name.
         Dim dataSetValue As DataSet = pr_x_GetManytoManyTransactionDetails(Nothing, return_value, batchid, ismanytomany, transactiontype, [error], debug, Nothing)
@@ -596,7 +596,7 @@ Partial Public Class SqlStoredProcedureExecutor
     '''    returns a dataset
     '''</summary>
 
-    Public Shared Function pr_x_GetManytoManyTransactionDetails(ByRef return_value As Nullable(Of Integer), batchid As Nullable(Of Integer), ismanytomany As Nullable(Of Integer), transactiontype As Nullable(Of Integer), ByRef [error] As String, debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_GetManytoManyTransactionDetails(ByRef return_value As Nullable(Of Integer), batchid As Nullable(Of Integer), ismanytomany As Nullable(Of Integer), transactiontype As Nullable(Of Integer), ByRef [error] As String, debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
 
         ' Passes Nothing for the transaction and forwards the connection string name unchanged.
         Dim dataSetValue As DataSet = pr_x_GetManytoManyTransactionDetails(Nothing, return_value, batchid, ismanytomany, transactiontype, [error], debug, connectionStringName)
@@ -608,7 +608,7 @@ Partial Public Class SqlStoredProcedureExecutor
     '''    returns a dataset
     '''</summary>
 
-    Public Shared Function pr_x_GetManytoManyTransactionDetails(transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), batchid As Nullable(Of Integer), ismanytomany As Nullable(Of Integer), transactiontype As Nullable(Of Integer), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_x_GetManytoManyTransactionDetails(transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), batchid As Nullable(Of Integer), ismanytomany As Nullable(Of Integer), transactiontype As Nullable(Of Integer), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
 
         ' Forwards the caller's transaction and passes Nothing for the connection string name.
         Dim dataSetValue As DataSet = pr_x_GetManytoManyTransactionDetails(transaction, return_value, batchid, ismanytomany, transactiontype, [error], debug, Nothing)

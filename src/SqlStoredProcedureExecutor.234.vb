@@ -13,7 +13,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' in as inputs. Pass a transaction to run inside the caller's unit of work, or Nothing to
     ''' run on a connection of its own.
     ''' </summary>
-    Public Shared Function pr_x_GetPLR(ByVal transaction As DbTransaction, ByRef [return_value] As Integer?, ByRef [return_query] As String, ByRef [error] As String, ByVal [debug] As Boolean?, ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_GetPLR(ByVal transaction As DbTransaction, ByRef [return_value] As Integer?, ByRef [return_query] As String, ByRef [error] As String, ByVal [debug] As Boolean?, ByVal connectionStringName As String) As DataSet
 
         Dim db As Database
         ' Nothing or an empty string selects the default connection name from ConfigManager.
@@ -492,21 +492,21 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' A Nothing account head id is passed on for the procedure to receive as no value. No
     ''' transaction is used, and the default connection name applies.
     ''' </summary>
-    Public Shared Function pr_x_GetRSQDailyDepositAgentNumber(ByRef [return_value] As Integer?, ByVal [p_accountheadid] As Integer?, ByRef [error] As String, ByVal [debug] As Boolean?) As DataSet
+    Public Overloads Shared Function pr_x_GetRSQDailyDepositAgentNumber(ByRef [return_value] As Integer?, ByVal [p_accountheadid] As Integer?, ByRef [error] As String, ByVal [debug] As Boolean?) As DataSet
         Return pr_x_GetRSQDailyDepositAgentNumber(Nothing, [return_value], [p_accountheadid], [error], [debug], Nothing)
     End Function
 
     ''' <summary>
     ''' The connection name is passed through, and the call runs outside any transaction.
     ''' </summary>
-    Public Shared Function pr_x_GetRSQDailyDepositAgentNumber(ByRef [return_value] As Integer?, ByVal [p_accountheadid] As Integer?, ByRef [error] As String, ByVal [debug] As Boolean?, ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_GetRSQDailyDepositAgentNumber(ByRef [return_value] As Integer?, ByVal [p_accountheadid] As Integer?, ByRef [error] As String, ByVal [debug] As Boolean?, ByVal connectionStringName As String) As DataSet
         Return pr_x_GetRSQDailyDepositAgentNumber(Nothing, [return_value], [p_accountheadid], [error], [debug], connectionStringName)
     End Function
 
     ''' <summary>
     ''' Joins the caller's transaction, so its connection stays open after the call.
     ''' </summary>
-    Public Shared Function pr_x_GetRSQDailyDepositAgentNumber(ByVal transaction As DbTransaction, ByRef [return_value] As Integer?, ByVal [p_accountheadid] As Integer?, ByRef [error] As String, ByVal [debug] As Boolean?) As DataSet
+    Public Overloads Shared Function pr_x_GetRSQDailyDepositAgentNumber(ByVal transaction As DbTransaction, ByRef [return_value] As Integer?, ByVal [p_accountheadid] As Integer?, ByRef [error] As String, ByVal [debug] As Boolean?) As DataSet
         Return pr_x_GetRSQDailyDepositAgentNumber(transaction, [return_value], [p_accountheadid], [error], [debug], Nothing)
     End Function
 

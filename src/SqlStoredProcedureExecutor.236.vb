@@ -12,7 +12,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' </summary>
 	''' <returns>The DataSet returned by the SP.</returns>
 	''' <seealso cref="pr_x_GetRealisedBillTransactionDetails"/>
-	Public Shared Function pr_x_GetRealisedBillTransactionDetails(
+	Public Overloads Shared Function pr_x_GetRealisedBillTransactionDetails(
 		ByVal transaction As DbTransaction, _
 		ByRef return_value As Nullable(Of Int32), _
 		ByVal p_billcollectionid As Nullable(Of Int32), _
@@ -30,7 +30,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' <param name="connectionStringName">Database connectionstring name. This name should match with the connectionstring name in the application configuration file.</param>
 	''' <returns>The DataSet returned by the SP.</returns>
 	''' <seealso cref="pr_x_GetRealisedBillTransactionDetails"/>
-	Public Shared Function pr_x_GetRealisedBillTransactionDetails(
+	Public Overloads Shared Function pr_x_GetRealisedBillTransactionDetails(
 		ByVal transaction As DbTransaction, _
 		ByRef return_value As Nullable(Of Int32), _
 		ByVal p_billcollectionid As Nullable(Of Int32), _

@@ -544,12 +544,12 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Standalone call on the default connection. Nothing for either id sends NULL to the
     ''' procedure.
     ''' </summary>
-    Public Shared Function pr_x_GetUnpassChequeNumbers(ByRef return_value As Nullable(Of Int32), p_accountid As Nullable(Of Int32), p_accountheadid As Nullable(Of Int32), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_x_GetUnpassChequeNumbers(ByRef return_value As Nullable(Of Int32), p_accountid As Nullable(Of Int32), p_accountheadid As Nullable(Of Int32), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
         Return pr_x_GetUnpassChequeNumbers(Nothing, return_value, p_accountid, p_accountheadid, [error], debug, Nothing)
     End Function
 
 
-    Public Shared Function pr_x_GetUnpassChequeNumbers(ByRef return_value As Nullable(Of Int32), p_accountid As Nullable(Of Int32), p_accountheadid As Nullable(Of Int32), ByRef [error] As String, debug As Nullable(Of Boolean), connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_GetUnpassChequeNumbers(ByRef return_value As Nullable(Of Int32), p_accountid As Nullable(Of Int32), p_accountheadid As Nullable(Of Int32), ByRef [error] As String, debug As Nullable(Of Boolean), connectionStringName As String) As DataSet
         Return pr_x_GetUnpassChequeNumbers(Nothing, return_value, p_accountid, p_accountheadid, [error], debug, connectionStringName)
     End Function
 
@@ -558,7 +558,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Joins the caller's transaction. The caller keeps ownership of the connection and must
     ''' commit or roll back.
     ''' </summary>
-    Public Shared Function pr_x_GetUnpassChequeNumbers(transaction As System.Data.Common.DbTransaction, ByRef return_value As Nullable(Of Int32), p_accountid As Nullable(Of Int32), p_accountheadid As Nullable(Of Int32), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_x_GetUnpassChequeNumbers(transaction As System.Data.Common.DbTransaction, ByRef return_value As Nullable(Of Int32), p_accountid As Nullable(Of Int32), p_accountheadid As Nullable(Of Int32), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
         Return pr_x_GetUnpassChequeNumbers(transaction, return_value, p_accountid, p_accountheadid, [error], debug, Nothing)
     End Function
 

@@ -652,7 +652,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' and a null value reaches the procedure as SQL NULL only if the called overload maps it that
     ''' way.
     ''' </summary>
-    Public Shared Function Pr_x_r_GetLockerDaybook( _
+    Public Overloads Shared Function Pr_x_r_GetLockerDaybook( _
         ByRef return_value As System.Nullable( Of Integer) _
         , p_trmode As System.Nullable( Of Integer) _
         , ByRef [error] As String _
@@ -668,7 +668,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Uses no transaction and a named connection string.
     ''' </summary>
-    Public Shared Function Pr_x_r_GetLockerDaybook( _
+    Public Overloads Shared Function Pr_x_r_GetLockerDaybook( _
         ByRef return_value As System.Nullable( Of Integer) _
         , p_trmode As System.Nullable( Of Integer) _
         , ByRef [error] As String _
@@ -686,7 +686,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Runs inside the caller's transaction with the default connection string name.
     ''' </summary>
-    Public Shared Function Pr_x_r_GetLockerDaybook( _
+    Public Overloads Shared Function Pr_x_r_GetLockerDaybook( _
         transaction As System.Data.Common.DbTransaction, _
         ByRef return_value As System.Nullable( Of Integer) _
         , p_trmode As System.Nullable( Of Integer) _

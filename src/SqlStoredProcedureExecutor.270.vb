@@ -451,21 +451,21 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Passes Nothing for both the transaction and the connection string name to the five-argument
     ''' form.
     ''' </summary>
-    Public Shared Function pr_x_getAccountsByNameOrAccountNumber(ByRef return_value As Global.System.Nullable(Of Integer), p_name As String, p_accountnumber As String) As System.Data.DataSet
+    Public Overloads Shared Function pr_x_getAccountsByNameOrAccountNumber(ByRef return_value As Global.System.Nullable(Of Integer), p_name As String, p_accountnumber As String) As System.Data.DataSet
         Return pr_x_getAccountsByNameOrAccountNumber(Nothing, return_value, p_name, p_accountnumber, Nothing)
     End Function
 
     ''' <summary>
     ''' Uses the given connection string name and no transaction.
     ''' </summary>
-    Public Shared Function pr_x_getAccountsByNameOrAccountNumber(ByRef return_value As Global.System.Nullable(Of Integer), p_name As String, p_accountnumber As String, connectionStringName As String) As System.Data.DataSet
+    Public Overloads Shared Function pr_x_getAccountsByNameOrAccountNumber(ByRef return_value As Global.System.Nullable(Of Integer), p_name As String, p_accountnumber As String, connectionStringName As String) As System.Data.DataSet
         Return pr_x_getAccountsByNameOrAccountNumber(Nothing, return_value, p_name, p_accountnumber, connectionStringName)
     End Function
 
     ''' <summary>
     ''' Joins the caller's transaction and uses the configured default connection string name.
     ''' </summary>
-    Public Shared Function pr_x_getAccountsByNameOrAccountNumber(transaction As System.Data.Common.DbTransaction, ByRef return_value As Global.System.Nullable(Of Integer), p_name As String, p_accountnumber As String) As System.Data.DataSet
+    Public Overloads Shared Function pr_x_getAccountsByNameOrAccountNumber(transaction As System.Data.Common.DbTransaction, ByRef return_value As Global.System.Nullable(Of Integer), p_name As String, p_accountnumber As String) As System.Data.DataSet
         Return pr_x_getAccountsByNameOrAccountNumber(transaction, return_value, p_name, p_accountnumber, Nothing)
     End Function
 

@@ -10,7 +10,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' configured default. If execution throws, return_value and error are left as the caller
     ''' passed them.
     ''' </summary>
-    Public Shared Function pr_x_getClientAccountBalancing(ByVal transaction As DbTransaction, ByRef [return_value] As Int32?, ByVal p_asondate As DateTime? , ByVal p_agentid As Int32? , ByVal p_agentclientid As Int32? , ByVal p_method As Decimal? , ByVal isnestedcalling As Boolean? , ByRef [error] As String,  ByVal debug As Boolean? , ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_getClientAccountBalancing(ByVal transaction As DbTransaction, ByRef [return_value] As Int32?, ByVal p_asondate As DateTime? , ByVal p_agentid As Int32? , ByVal p_agentclientid As Int32? , ByVal p_method As Decimal? , ByVal isnestedcalling As Boolean? , ByRef [error] As String,  ByVal debug As Boolean? , ByVal connectionStringName As String) As DataSet
         Dim db As Database
 
         ' Nothing and an empty name both fall back to the connection string named in shared

@@ -685,7 +685,7 @@ End Function
     '''ds = pr_x_r_GetChequeBookRegister(return_value, p_accountid, p_fromdate, p_todate, p_fromchequeno, p_tochequeno, error, debug)
     '''</code></remarks>
     ''' <returns>DataSet</returns>
-Public Shared Function pr_x_r_GetChequeBookRegister(ByRef return_value As Nullable(Of Integer), ByVal p_accountid As Nullable(Of Integer), ByVal p_fromdate As Nullable(Of DateTime), ByVal p_todate As Nullable(Of DateTime), ByVal p_fromchequeno As Nullable(Of Integer), ByVal p_tochequeno As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+Public Overloads Shared Function pr_x_r_GetChequeBookRegister(ByRef return_value As Nullable(Of Integer), ByVal p_accountid As Nullable(Of Integer), ByVal p_fromdate As Nullable(Of DateTime), ByVal p_todate As Nullable(Of DateTime), ByVal p_fromchequeno As Nullable(Of Integer), ByVal p_tochequeno As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
 ' Forwards with no transaction and no connection string name.
 Return pr_x_r_GetChequeBookRegister(DirectCast(Nothing, DbTransaction), return_value, p_accountid, p_fromdate, p_todate, p_fromchequeno, p_tochequeno, [error], debug, DirectCast(Nothing, String))
 End Function
@@ -709,7 +709,7 @@ End Function
     '''</code></remarks>
 ''' <param name="connectionStringName">Connection string to connect</param>
     ''' <returns>DataSet</returns>
-Public Shared Function pr_x_r_GetChequeBookRegister(ByRef return_value As Nullable(Of Integer), ByVal p_accountid As Nullable(Of Integer), ByVal p_fromdate As Nullable(Of DateTime), ByVal p_todate As Nullable(Of DateTime), ByVal p_fromchequeno As Nullable(Of Integer), ByVal p_tochequeno As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), connectionStringName As String) As DataSet
+Public Overloads Shared Function pr_x_r_GetChequeBookRegister(ByRef return_value As Nullable(Of Integer), ByVal p_accountid As Nullable(Of Integer), ByVal p_fromdate As Nullable(Of DateTime), ByVal p_todate As Nullable(Of DateTime), ByVal p_fromchequeno As Nullable(Of Integer), ByVal p_tochequeno As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), connectionStringName As String) As DataSet
 ' Forwards with no transaction and the given connection string name.
 Return pr_x_r_GetChequeBookRegister(DirectCast(Nothing, DbTransaction), return_value, p_accountid, p_fromdate, p_todate, p_fromchequeno, p_tochequeno, [error], debug, connectionStringName)
 End Function
@@ -733,7 +733,7 @@ End Function
     '''</code></remarks>
 ''' <param name="transaction">Database transaction to execute</param>
     ''' <returns>DataSet</returns>
-Public Shared Function pr_x_r_GetChequeBookRegister(transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_accountid As Nullable(Of Integer), ByVal p_fromdate As Nullable(Of DateTime), ByVal p_todate As Nullable(Of DateTime), ByVal p_fromchequeno As Nullable(Of Integer), ByVal p_tochequeno As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
+Public Overloads Shared Function pr_x_r_GetChequeBookRegister(transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_accountid As Nullable(Of Integer), ByVal p_fromdate As Nullable(Of DateTime), ByVal p_todate As Nullable(Of DateTime), ByVal p_fromchequeno As Nullable(Of Integer), ByVal p_tochequeno As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
 ' Forwards with the given transaction and no connection string name.
 Return pr_x_r_GetChequeBookRegister(transaction, return_value, p_accountid, p_fromdate, p_todate, p_fromchequeno, p_tochequeno, [error], debug, DirectCast(Nothing, String))
 End Function

@@ -9,7 +9,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Runs Pr_x_r_GetNomineeDetails on the default connection string, optionally inside the
     ''' caller's transaction. return_value and [error] are updated from the procedure's outputs.
     ''' </summary>
-    Public Shared Function Pr_x_r_GetNomineeDetails( _
+    Public Overloads Shared Function Pr_x_r_GetNomineeDetails( _
         ByVal transaction As DbTransaction, _
         ByRef return_value As Nullable(Of Integer), _
         ByVal p_accountheadid As Nullable(Of Integer), _
@@ -28,7 +28,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' come back as tables of the DataSet, and a connection this method opened is always closed
     ''' before it returns.
     ''' </summary>
-    Public Shared Function Pr_x_r_GetNomineeDetails( _
+    Public Overloads Shared Function Pr_x_r_GetNomineeDetails( _
         ByVal transaction As DbTransaction, _
         ByRef return_value As Nullable(Of Integer), _
         ByVal p_accountheadid As Nullable(Of Integer), _

@@ -11,7 +11,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' error text come back through return_value and error. Every Nothing argument is sent as SQL
     ''' NULL.
     ''' </summary>
-    Public Shared Function pr_x_r_GetDemandDraftScheduleSummary(ByVal transaction As DbTransaction , ByRef return_value as Nullable(Of Integer), ByVal p_fromdate as Nullable(Of DateTime), ByVal p_todate as Nullable(Of DateTime), ByVal p_banklistid as Nullable(Of Integer), ByVal p_ispayorder as Nullable(Of Boolean), ByRef [error] as String, ByVal debug as Nullable(Of Boolean),byVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_r_GetDemandDraftScheduleSummary(ByVal transaction As DbTransaction , ByRef return_value as Nullable(Of Integer), ByVal p_fromdate as Nullable(Of DateTime), ByVal p_todate as Nullable(Of DateTime), ByVal p_banklistid as Nullable(Of Integer), ByVal p_ispayorder as Nullable(Of Boolean), ByRef [error] as String, ByVal debug as Nullable(Of Boolean),byVal connectionStringName As String) As DataSet
       Dim db As Database = Nothing
       ' A Nothing or empty name falls back to the configured default, so "" and Nothing behave the
       ' same.
@@ -430,19 +430,19 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' No transaction, and the default connection string name. The parameter order is the same as
     ''' for pr_x_r_GetDepositMaturityPattern, account type code first.
     ''' </summary>
-    Public Shared Function pr_x_r_GetDepositMaturityPatternDetails(ByRef return_value as Nullable(Of Integer), ByVal p_accounttypecode as Nullable(Of Integer), ByVal p_date as Nullable(Of DateTime), ByVal p_orgelementid as Nullable(Of Integer), ByRef [error] as String, ByVal debug as Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_x_r_GetDepositMaturityPatternDetails(ByRef return_value as Nullable(Of Integer), ByVal p_accounttypecode as Nullable(Of Integer), ByVal p_date as Nullable(Of DateTime), ByVal p_orgelementid as Nullable(Of Integer), ByRef [error] as String, ByVal debug as Nullable(Of Boolean)) As DataSet
         Return pr_x_r_GetDepositMaturityPatternDetails(Nothing,  return_value, p_accounttypecode, p_date, p_orgelementid, [error], debug, Nothing)
   End Function
     ''' <summary>
     ''' No transaction, so the command runs on a connection of its own.
     ''' </summary>
-    Public Shared Function pr_x_r_GetDepositMaturityPatternDetails(ByRef return_value as Nullable(Of Integer), ByVal p_accounttypecode as Nullable(Of Integer), ByVal p_date as Nullable(Of DateTime), ByVal p_orgelementid as Nullable(Of Integer), ByRef [error] as String, ByVal debug as Nullable(Of Boolean),byVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_r_GetDepositMaturityPatternDetails(ByRef return_value as Nullable(Of Integer), ByVal p_accounttypecode as Nullable(Of Integer), ByVal p_date as Nullable(Of DateTime), ByVal p_orgelementid as Nullable(Of Integer), ByRef [error] as String, ByVal debug as Nullable(Of Boolean),byVal connectionStringName As String) As DataSet
         Return pr_x_r_GetDepositMaturityPatternDetails(Nothing,  return_value, p_accounttypecode, p_date, p_orgelementid, [error], debug, connectionStringName)
   End Function
     ''' <summary>
     ''' Runs inside the caller's transaction with the default connection string name.
     ''' </summary>
-    Public Shared Function pr_x_r_GetDepositMaturityPatternDetails(ByVal transaction As DbTransaction , ByRef return_value as Nullable(Of Integer), ByVal p_accounttypecode as Nullable(Of Integer), ByVal p_date as Nullable(Of DateTime), ByVal p_orgelementid as Nullable(Of Integer), ByRef [error] as String, ByVal debug as Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_x_r_GetDepositMaturityPatternDetails(ByVal transaction As DbTransaction , ByRef return_value as Nullable(Of Integer), ByVal p_accounttypecode as Nullable(Of Integer), ByVal p_date as Nullable(Of DateTime), ByVal p_orgelementid as Nullable(Of Integer), ByRef [error] as String, ByVal debug as Nullable(Of Boolean)) As DataSet
         Return pr_x_r_GetDepositMaturityPatternDetails(transaction,  return_value, p_accounttypecode, p_date, p_orgelementid, [error], debug, Nothing)
   End Function
   

@@ -14,7 +14,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' every result set it produces. return_value and error carry back the procedure's return
     ''' code and message; both are left unchanged when the procedure returns NULL for them.
     ''' </summary>
-    Public Shared Function pr_x_r_GetForm26Q(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal p_fromdate As Nullable(Of Date), ByVal p_todate As Nullable(Of Date), ByVal p_maxtdsamount As Nullable(Of Decimal), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_r_GetForm26Q(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal p_fromdate As Nullable(Of Date), ByVal p_todate As Nullable(Of Date), ByVal p_maxtdsamount As Nullable(Of Decimal), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
         Dim db As Database
         ' A null name and an empty name both fall back to the configured default connection
         ' string.

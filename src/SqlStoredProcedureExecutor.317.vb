@@ -460,21 +460,21 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' <summary> 
 	'''<para>Executes [pr_x_r_getInwardRetrunTransaction]</para> 
 	''' </summary> 
-	Public Shared Function pr_x_r_getInwardRetrunTransaction(ByRef return_value As Nullable(Of Int32), ByVal p_date As Nullable(Of DateTime), ByVal p_branch As Nullable(Of Int32), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet 
+	Public Overloads Shared Function pr_x_r_getInwardRetrunTransaction(ByRef return_value As Nullable(Of Int32), ByVal p_date As Nullable(Of DateTime), ByVal p_branch As Nullable(Of Int32), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet 
 		' No transaction, default connection string name.
 		Return SqlStoredProcedureExecutor.pr_x_r_getInwardRetrunTransaction(Nothing, return_value, p_date, p_branch, [error], debug, Nothing)
 	End Function 
 	''' <summary> 
 	'''<para>Executes [pr_x_r_getInwardRetrunTransaction]</para> 
 	''' </summary> 
-	Public Shared Function pr_x_r_getInwardRetrunTransaction(ByRef return_value As Nullable(Of Int32), ByVal p_date As Nullable(Of DateTime), ByVal p_branch As Nullable(Of Int32), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet 
+	Public Overloads Shared Function pr_x_r_getInwardRetrunTransaction(ByRef return_value As Nullable(Of Int32), ByVal p_date As Nullable(Of DateTime), ByVal p_branch As Nullable(Of Int32), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet 
 		' No transaction; an empty name falls back to the default connection.
 		Return SqlStoredProcedureExecutor.pr_x_r_getInwardRetrunTransaction(Nothing, return_value, p_date, p_branch, [error], debug, connectionStringName)
 	End Function 
 	''' <summary> 
 	'''<para>Executes [pr_x_r_getInwardRetrunTransaction]</para> 
 	''' </summary> 
-	Public Shared Function pr_x_r_getInwardRetrunTransaction(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal p_date As Nullable(Of DateTime), ByVal p_branch As Nullable(Of Int32), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet 
+	Public Overloads Shared Function pr_x_r_getInwardRetrunTransaction(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal p_date As Nullable(Of DateTime), ByVal p_branch As Nullable(Of Int32), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet 
 		' Inside the caller's transaction, default connection string name.
 		Return SqlStoredProcedureExecutor.pr_x_r_getInwardRetrunTransaction(transaction, return_value, p_date, p_branch, [error], debug, Nothing)
 	End Function 

@@ -9,7 +9,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' text come back through the ByRef return_value and [error]. A transaction of Nothing runs the
     ''' call on its own, and an empty connectionStringName uses the default connection.
     ''' </summary>
-    Public Shared Function pr_x_r_getLoanToAccountNumber(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of Integer), ByVal p_fromaccountid As System.Nullable(Of Integer), ByVal p_accountheadid As System.Nullable(Of Integer), ByVal p_transactiondate As System.Nullable(Of Date), ByRef [error] As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_x_r_getLoanToAccountNumber(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of Integer), ByVal p_fromaccountid As System.Nullable(Of Integer), ByVal p_accountheadid As System.Nullable(Of Integer), ByVal p_transactiondate As System.Nullable(Of Date), ByRef [error] As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
 
         Dim db As Database
         ' A null or empty name falls back to the configured default. Any other name must exist in

@@ -569,7 +569,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Takes no filters. It forwards with no transaction and the default connection string.
     ''' </summary>
-    Public Shared Function pr_x_r_getTransactionSourceList(ByRef return_value As Nullable(Of Int32), _
+    Public Overloads Shared Function pr_x_r_getTransactionSourceList(ByRef return_value As Nullable(Of Int32), _
         ByRef [error] As System.String, _
         ByVal debug As Nullable(Of Boolean)) As DataSet
         Dim returnData As DataSet = Nothing
@@ -581,7 +581,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Forwards with no transaction and the named connection string. A null or empty name falls
     ''' back to the default.
     ''' </summary>
-    Public Shared Function pr_x_r_getTransactionSourceList(ByRef return_value As Nullable(Of Int32), _
+    Public Overloads Shared Function pr_x_r_getTransactionSourceList(ByRef return_value As Nullable(Of Int32), _
         ByRef [error] As System.String, _
         ByVal debug As Nullable(Of Boolean), _
 	ByVal connectionStringName As String) As DataSet
@@ -594,7 +594,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Joins the caller's transaction on the default connection. The connection must remain open
     ''' until the caller commits or rolls back.
     ''' </summary>
-    Public Shared Function pr_x_r_getTransactionSourceList(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), _
+    Public Overloads Shared Function pr_x_r_getTransactionSourceList(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), _
         ByRef [error] As System.String, _
         ByVal debug As Nullable(Of Boolean)) As DataSet
         Dim returnData As DataSet = Nothing

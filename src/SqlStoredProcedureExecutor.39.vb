@@ -548,7 +548,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Runs without a transaction on the default connection.
     ''' </summary>
-    Public Shared Function pr_a_getEmployeeByOrgElement(ByRef return_value As System.Nullable(Of Integer), p_orgelementid As System.Nullable(Of Integer), ByRef [error] As String, debug As System.Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_a_getEmployeeByOrgElement(ByRef return_value As System.Nullable(Of Integer), p_orgelementid As System.Nullable(Of Integer), ByRef [error] As String, debug As System.Nullable(Of Boolean)) As DataSet
         Return pr_a_getEmployeeByOrgElement(Nothing, return_value, p_orgelementid, [error], debug, Nothing)
     End Function
 
@@ -557,7 +557,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Runs without a transaction on the named connection, or on the default one when the name is
     ''' empty.
     ''' </summary>
-    Public Shared Function pr_a_getEmployeeByOrgElement(ByRef return_value As System.Nullable(Of Integer), p_orgelementid As System.Nullable(Of Integer), ByRef [error] As String, debug As System.Nullable(Of Boolean), connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_a_getEmployeeByOrgElement(ByRef return_value As System.Nullable(Of Integer), p_orgelementid As System.Nullable(Of Integer), ByRef [error] As String, debug As System.Nullable(Of Boolean), connectionStringName As String) As DataSet
         Return pr_a_getEmployeeByOrgElement(Nothing, return_value, p_orgelementid, [error], debug, connectionStringName)
     End Function
 
@@ -565,7 +565,7 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' <summary>
     ''' Runs inside the caller's transaction on the default connection.
     ''' </summary>
-    Public Shared Function pr_a_getEmployeeByOrgElement(transaction As DbTransaction, ByRef return_value As System.Nullable(Of Integer), p_orgelementid As System.Nullable(Of Integer), ByRef [error] As String, debug As System.Nullable(Of Boolean)) As DataSet
+    Public Overloads Shared Function pr_a_getEmployeeByOrgElement(transaction As DbTransaction, ByRef return_value As System.Nullable(Of Integer), p_orgelementid As System.Nullable(Of Integer), ByRef [error] As String, debug As System.Nullable(Of Boolean)) As DataSet
         Return pr_a_getEmployeeByOrgElement(transaction, return_value, p_orgelementid, [error], debug, Nothing)
     End Function
 

@@ -9,7 +9,7 @@ Partial Public Class SqlStoredProcedureExecutor
     '''<summary>
     '''pr_a_getMenus
     '''</summary>
-    Public Shared Function pr_a_getMenus(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_moduleid As Nullable(Of Integer), ByVal p_roleid As Nullable(Of Integer), ByVal p_userid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_a_getMenus(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_moduleid As Nullable(Of Integer), ByVal p_roleid As Nullable(Of Integer), ByVal p_userid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
 
         ' Runs pr_a_getMenus for a module, role and user and returns every result set it
         ' produces as one DataSet. The procedure's return code and its @error text come back

@@ -454,13 +454,13 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' Convenience overloads for the authorisation period of one society. societyid may be Nothing
     ''' and is passed on to the seven-argument overload unchanged.
     ''' </summary>
-    Public Shared Function pr_b_GetPeriodofAuthorisation(ByRef return_value As Int32?, ByVal societyid As Int32?, ByRef [error] As String, ByVal debug As Boolean?) As DataSet
+    Public Overloads Shared Function pr_b_GetPeriodofAuthorisation(ByRef return_value As Int32?, ByVal societyid As Int32?, ByRef [error] As String, ByVal debug As Boolean?) As DataSet
         Return pr_b_GetPeriodofAuthorisation(Nothing, return_value, societyid, [error], debug, Nothing)
     End Function
-    Public Shared Function pr_b_GetPeriodofAuthorisation(ByRef return_value As Int32?, ByVal societyid As Int32?, ByRef [error] As String, ByVal debug As Boolean?, ByVal connectionStringName As String) As DataSet
+    Public Overloads Shared Function pr_b_GetPeriodofAuthorisation(ByRef return_value As Int32?, ByVal societyid As Int32?, ByRef [error] As String, ByVal debug As Boolean?, ByVal connectionStringName As String) As DataSet
         Return pr_b_GetPeriodofAuthorisation(Nothing, return_value, societyid, [error], debug, connectionStringName)
     End Function
-    Public Shared Function pr_b_GetPeriodofAuthorisation(ByVal transaction As DbTransaction, ByRef return_value As Int32?, ByVal societyid As Int32?, ByRef [error] As String, ByVal debug As Boolean?) As DataSet
+    Public Overloads Shared Function pr_b_GetPeriodofAuthorisation(ByVal transaction As DbTransaction, ByRef return_value As Int32?, ByVal societyid As Int32?, ByRef [error] As String, ByVal debug As Boolean?) As DataSet
         Return pr_b_GetPeriodofAuthorisation(transaction, return_value, societyid, [error], debug, Nothing)
     End Function
 

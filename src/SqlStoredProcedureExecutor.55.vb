@@ -14,7 +14,7 @@ Partial Public Class SqlStoredProcedureExecutor
   ''' set. It passes back the status code through return_value and the message through [error].
   ''' Without a transaction, each call opens and closes its own connection.
   ''' </summary>
-  Public Shared Function pr_b_GetSavingInterestChartDetailRecord(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_savinginterestchartid As Nullable(Of Integer)  , ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As System.Data.DataSet
+  Public Overloads Shared Function pr_b_GetSavingInterestChartDetailRecord(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_savinginterestchartid As Nullable(Of Integer)  , ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As System.Data.DataSet
         Dim database As Database
         ' Create the Database object, using the default database service. The
         ' default database service is determined through configuration.

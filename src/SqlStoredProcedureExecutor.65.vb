@@ -9,7 +9,7 @@ Partial Public Class SqlStoredProcedureExecutor
    ''' without a value go as NULL. return_value and error are overwritten only when the procedure
    ''' hands back non-NULL values.
    ''' </summary>
-   Public Shared Function pr_c_DailyReverseBalancesCalWithLimit(ByVal transaction As DbTransaction, ByRef  return_value As System.Nullable(Of Integer), ByVal p_sdate As System.Nullable(Of DateTime), ByVal p_edate As System.Nullable(Of DateTime), ByVal p_accountheadid As System.Nullable(Of Integer), ByVal p_accountid As System.Nullable(Of Integer), ByVal p_calculateunpostedinterest As System.Nullable(Of Boolean), ByVal isnestedcalling As System.Nullable(Of Boolean), ByRef  [error] As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+   Public Overloads Shared Function pr_c_DailyReverseBalancesCalWithLimit(ByVal transaction As DbTransaction, ByRef  return_value As System.Nullable(Of Integer), ByVal p_sdate As System.Nullable(Of DateTime), ByVal p_edate As System.Nullable(Of DateTime), ByVal p_accountheadid As System.Nullable(Of Integer), ByVal p_accountid As System.Nullable(Of Integer), ByVal p_calculateunpostedinterest As System.Nullable(Of Boolean), ByVal isnestedcalling As System.Nullable(Of Boolean), ByRef  [error] As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
      Dim returnSet As DataSet
      Dim db As Database
      ' A Nothing or empty name falls back to the configured default connection string, and the

@@ -14,7 +14,7 @@ Partial Public Class SqlStoredProcedureExecutor
 	''' pr_d_getDepositSchemeByAccountHeadId
 	''' </summary>
 	
-	Public Shared Function pr_d_getDepositSchemeByAccountHeadId(transaction As DbTransaction                                                   , ByRef return_value As Nullable(Of Int32)                                                     , 
+	Public Overloads Shared Function pr_d_getDepositSchemeByAccountHeadId(transaction As DbTransaction                                                   , ByRef return_value As Nullable(Of Int32)                                                     , 
             p_accountheadid As Nullable(Of Int32)                                                     , ByRef  [error] As String                                                     , 
             debug As Nullable(Of Boolean)                                                    , ByVal connectionStringName As String) As DataSet
         

@@ -12,7 +12,7 @@ Partial Public Class SqlStoredProcedureExecutor
   ''' <summary>
   ''' Function pr_de_GetSecurityDeposit.
   ''' </summary>
-  Public Shared Function pr_de_GetSecurityDeposit(transaction As DbTransaction, ByRef [return_value] As Int32?, accountheadid As Int32?, accountstatuscode As String, ByRef [error] As String, debug As Boolean?, ByVal connectionStringName As String) As DataSet
+  Public Overloads Shared Function pr_de_GetSecurityDeposit(transaction As DbTransaction, ByRef [return_value] As Int32?, accountheadid As Int32?, accountstatuscode As String, ByRef [error] As String, debug As Boolean?, ByVal connectionStringName As String) As DataSet
     ' Runs pr_de_GetSecurityDeposit and returns every result set it selects. return_value and
     ' error are written back only when the procedure leaves them non-NULL. Any exception from
     ' the call is passed on to the caller.

@@ -3,6 +3,7 @@ Imports System.Text
 Imports Pelravia.Practices.EnterpriseLibrary.Data
 Imports AdDataAccessComponent
 Imports System.Data.Common
+Imports Microsoft.Practices.EnterpriseLibrary.Data
 Namespace DataAccessLayer
 Public Class g_EthinicGroupDalc
 

@@ -714,7 +714,7 @@ Namespace DataAccessLayer
         ''' Retrieves rows from the table that match the criteria
         ''' </Summary>
         ''' <remarks></remarks>
-        Public Shared Function Retrieve(ByVal criteria As String, ByVal connectionStringName As String) As List(Of x_DemandDraftPayOrderInstrument)
+        Public Overloads Shared Function Retrieve(ByVal criteria As String, ByVal connectionStringName As String) As List(Of x_DemandDraftPayOrderInstrument)
 
             ' build the select sql string
             Dim sqlCommand As String = "select * from x_DemandDraftPayOrderInstrument"

@@ -1,4 +1,4 @@
-Imports BaseObject = AdDataAccessComponent.AdEntity
+Imports BaseObject = Pelravia.Bank.Model.AdEntity
 
 #Region "B_CustomizedReportSortFields Class "
 Namespace Model

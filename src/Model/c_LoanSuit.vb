@@ -44,7 +44,7 @@ Public Class c_LoanSuit
     ''' The attribute marks this column as identity, auto-increment and read-only, so the database
     ''' assigns the key. Before a row is inserted, the property can stay Nothing.
     ''' </summary>
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Int32,ColumnDescription:="",ColumnName:="LoanSuitId",ColumnOrdinal:=0,ColumnSize:=4,IsUnique:=false,IsKey:=false,AllowDbNull:=false,IsIdentity:=true,IsAutoIncrement:=true,DataTypeName:=Nothing,DataType:=GetType(Integer),IsPrimaryKey:=true,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=true,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=10,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32),CoreDbType:="int")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Int32,ColumnDescription:="",ColumnName:="LoanSuitId",ColumnOrdinal:=0,ColumnSize:=4,IsUnique:=false,IsKey:=false,AllowDbNull:=false,IsIdentity:=true,IsAutoIncrement:=true,DataTypeName:=Nothing,DataType:=GetType(Integer),IsPrimaryKey:=true,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=true,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=10,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32),CoreDbType:="int")>  _
     Public Overridable Property LoanSuitId() As System.Nullable(Of Integer)
         Get
             Return Me._LoanSuitId
@@ -58,7 +58,7 @@ Public Class c_LoanSuit
     ''' Foreign key to c_Loan.LoanId with nulls disallowed. A stored suit therefore names a loan,
     ''' even though the property itself can hold Nothing.
     ''' </summary>
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Int32,ColumnDescription:="",ColumnName:="LoanId",ColumnOrdinal:=0,ColumnSize:=4,IsUnique:=false,IsKey:=false,AllowDbNull:=false,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Integer),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=true,FkColumnName:="LoanId",FkTableName:="c_Loan",NumericPrecision:=10,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32),CoreDbType:="int")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Int32,ColumnDescription:="",ColumnName:="LoanId",ColumnOrdinal:=0,ColumnSize:=4,IsUnique:=false,IsKey:=false,AllowDbNull:=false,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Integer),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=true,FkColumnName:="LoanId",FkTableName:="c_Loan",NumericPrecision:=10,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32),CoreDbType:="int")>  _
     Public Overridable Property LoanId() As System.Nullable(Of Integer)
         Get
             Return Me._LoanId
@@ -72,7 +72,7 @@ Public Class c_LoanSuit
     ''' Maps to a bit column that allows null, so there are three states: True, False, and Nothing
     ''' for a null column.
     ''' </summary>
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Boolean,ColumnDescription:="",ColumnName:="StopInterest",ColumnOrdinal:=0,ColumnSize:=1,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Boolean),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=255,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlBoolean),CoreDbType:="bit")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Boolean,ColumnDescription:="",ColumnName:="StopInterest",ColumnOrdinal:=0,ColumnSize:=1,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Boolean),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=255,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlBoolean),CoreDbType:="bit")>  _
     Public Overridable Property StopInterest() As System.Nullable(Of Boolean)
         Get
             Return Me._StopInterest
@@ -86,7 +86,7 @@ Public Class c_LoanSuit
     ''' SQL Server datetime starts at year 1753 and keeps time in steps of about 1/300 second. For
     ''' example, 10:00:00.001 is stored as 10:00:00.000. Date.MinValue falls outside that range.
     ''' </summary>
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.DateTime,ColumnDescription:="",ColumnName:="ArbitrationSuitDate",ColumnOrdinal:=0,ColumnSize:=8,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Date),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=23,NumericScale:=3,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime),CoreDbType:="datetime")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.DateTime,ColumnDescription:="",ColumnName:="ArbitrationSuitDate",ColumnOrdinal:=0,ColumnSize:=8,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Date),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=23,NumericScale:=3,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime),CoreDbType:="datetime")>  _
     Public Overridable Property ArbitrationSuitDate() As System.Nullable(Of Date)
         Get
             Return Me._ArbitrationSuitDate
@@ -100,7 +100,7 @@ Public Class c_LoanSuit
     ''' The same datetime range and rounding apply here. Nothing in this class ties this date to
     ''' StopInterest or orders it against ArbitrationSuitDate.
     ''' </summary>
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.DateTime,ColumnDescription:="",ColumnName:="InterestStopDate",ColumnOrdinal:=0,ColumnSize:=8,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Date),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=23,NumericScale:=3,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime),CoreDbType:="datetime")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.DateTime,ColumnDescription:="",ColumnName:="InterestStopDate",ColumnOrdinal:=0,ColumnSize:=8,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Date),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=23,NumericScale:=3,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime),CoreDbType:="datetime")>  _
     Public Overridable Property InterestStopDate() As System.Nullable(Of Date)
         Get
             Return Me._InterestStopDate
@@ -113,7 +113,7 @@ Public Class c_LoanSuit
     ''' <summary>
     ''' The audit columns allow null, and nothing in this class fills them.
     ''' </summary>
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Int32,ColumnDescription:="",ColumnName:="CreatedBy",ColumnOrdinal:=0,ColumnSize:=4,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Integer),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=10,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32),CoreDbType:="int")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Int32,ColumnDescription:="",ColumnName:="CreatedBy",ColumnOrdinal:=0,ColumnSize:=4,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Integer),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=10,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32),CoreDbType:="int")>  _
     Public Overridable Property CreatedBy() As System.Nullable(Of Integer)
         Get
             Return Me._CreatedBy
@@ -126,7 +126,7 @@ Public Class c_LoanSuit
     ''' <summary>
     ''' The year 1753 floor and 1/300 second rounding also apply to both audit timestamps.
     ''' </summary>
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.DateTime,ColumnDescription:="",ColumnName:="CreatedOn",ColumnOrdinal:=0,ColumnSize:=8,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Date),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=23,NumericScale:=3,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime),CoreDbType:="datetime")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.DateTime,ColumnDescription:="",ColumnName:="CreatedOn",ColumnOrdinal:=0,ColumnSize:=8,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Date),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=23,NumericScale:=3,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime),CoreDbType:="datetime")>  _
     Public Overridable Property CreatedOn() As System.Nullable(Of Date)
         Get
             Return Me._CreatedOn
@@ -136,7 +136,7 @@ Public Class c_LoanSuit
         End Set
     End Property
     
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Int32,ColumnDescription:="",ColumnName:="LastModifiedBy",ColumnOrdinal:=0,ColumnSize:=4,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Integer),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=10,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32),CoreDbType:="int")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.Int32,ColumnDescription:="",ColumnName:="LastModifiedBy",ColumnOrdinal:=0,ColumnSize:=4,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Integer),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=10,NumericScale:=255,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32),CoreDbType:="int")>  _
     Public Overridable Property LastModifiedBy() As System.Nullable(Of Integer)
         Get
             Return Me._LastModifiedBy
@@ -146,7 +146,7 @@ Public Class c_LoanSuit
         End Set
     End Property
     
-    <Global.AdDataAccessComponent.AdDbColumnInfoAttribute(DbType:=System.Data.DbType.DateTime,ColumnDescription:="",ColumnName:="LastModifiedOn",ColumnOrdinal:=0,ColumnSize:=8,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Date),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=23,NumericScale:=3,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime),CoreDbType:="datetime")>  _
+    <AdDbColumnInfoAttribute(DbType:=System.Data.DbType.DateTime,ColumnDescription:="",ColumnName:="LastModifiedOn",ColumnOrdinal:=0,ColumnSize:=8,IsUnique:=false,IsKey:=false,AllowDbNull:=true,IsIdentity:=false,IsAutoIncrement:=false,DataTypeName:=Nothing,DataType:=GetType(Date),IsPrimaryKey:=false,HasDefaultValue:=false,DefaultValue:=Nothing,IsReadOnly:=false,IsForeignKey:=false,FkColumnName:=Nothing,FkTableName:=Nothing,NumericPrecision:=23,NumericScale:=3,ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime),CoreDbType:="datetime")>  _
     Public Overridable Property LastModifiedOn() As System.Nullable(Of Date)
         Get
             Return Me._LastModifiedOn

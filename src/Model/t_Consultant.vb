@@ -18,7 +18,7 @@ Namespace Model
         ''' Marked identity, auto-increment and read-only, so the database assigns this key. It is
         ''' Nullable so an unsaved record can hold Nothing until that happens.
         ''' </summary>
-        <AdDbColumnInfo(DbType:=DbType.Int32, ColumnName:="ConsultantId", IsIdentity:=True, IsAutoIncrement:=True, IsPrimaryKey:=True, IsReadOnly:=True, CoreDbType:="int", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), ColumnSize:=4, DataType:=GetType([Integer]))> _
+        <AdDbColumnInfo(DbType:=DbType.Int32, ColumnName:="ConsultantId", IsIdentity:=True, IsAutoIncrement:=True, IsPrimaryKey:=True, IsReadOnly:=True, CoreDbType:="int", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), ColumnSize:=4, DataType:=GetType(Integer))> _
         Public Overridable Property ConsultantId() As Nullable(Of Integer)
             Get
                 Return _ConsultantId
@@ -87,7 +87,7 @@ Namespace Model
         ''' The column has a default of 0 but this property does not apply it, so an unset Status
         ''' stays Nothing on the object.
         ''' </summary>
-        <AdDbColumnInfo(DbType:=DbType.Int32, ColumnName:="Status", CoreDbType:="int", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), HasDefaultValue:=True, DefaultValue:=0, ColumnSize:=4, DataType:=GetType([Integer]))> _
+        <AdDbColumnInfo(DbType:=DbType.Int32, ColumnName:="Status", CoreDbType:="int", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), HasDefaultValue:=True, DefaultValue:=0, ColumnSize:=4, DataType:=GetType(Integer))> _
         Public Overridable Property Status() As Nullable(Of Integer)
             Get
                 Return _Status
@@ -98,7 +98,7 @@ Namespace Model
         End Property
         Private _CreatedBy As Nullable(Of Integer)
 
-        <AdDbColumnInfo(DbType:=DbType.Int32, ColumnName:="CreatedBy", AllowDbNull:=True, CoreDbType:="int", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), ColumnSize:=4, DataType:=GetType([Integer]))> _
+        <AdDbColumnInfo(DbType:=DbType.Int32, ColumnName:="CreatedBy", AllowDbNull:=True, CoreDbType:="int", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), ColumnSize:=4, DataType:=GetType(Integer))> _
         Public Overridable Property CreatedBy() As Nullable(Of Integer)
             Get
                 Return _CreatedBy
@@ -120,7 +120,7 @@ Namespace Model
         End Property
         Private _LastModifiedBy As Nullable(Of Integer)
 
-        <AdDbColumnInfo(DbType:=DbType.Int32, ColumnName:="LastModifiedBy", AllowDbNull:=True, CoreDbType:="int", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), ColumnSize:=4, DataType:=GetType([Integer]))> _
+        <AdDbColumnInfo(DbType:=DbType.Int32, ColumnName:="LastModifiedBy", AllowDbNull:=True, CoreDbType:="int", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), ColumnSize:=4, DataType:=GetType(Integer))> _
         Public Overridable Property LastModifiedBy() As Nullable(Of Integer)
             Get
                 Return _LastModifiedBy

@@ -39,7 +39,7 @@ Public Class x_ClearingLot
     ''' The metadata marks this column as the identity primary key, auto-increment and read-only.
     ''' Nothing here means the lot has no id yet.
     ''' </summary>
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="ClearingLotId", ColumnOrdinal:=0, ColumnSize:=4, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="ClearingLotId", ColumnOrdinal:=0, ColumnSize:=4, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=False, IsIdentity:=True, IsAutoIncrement:=True, _
     IsPrimaryKey:=True, IsReadOnly:=True, IsForeignKey:=False, NumericPrecision:=10, NumericScale:=255, _
     DbType:=DbType.Int32, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), DataType:=GetType(Integer), CoreDbType:="int")> _
@@ -57,7 +57,7 @@ Public Class x_ClearingLot
     ''' 3.33 ms. Date.MinValue cannot be stored, and a time read back may differ slightly from the
     ''' one set. The table requires a value.
     ''' </summary>
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="LotCreationdate", ColumnOrdinal:=0, ColumnSize:=8, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="LotCreationdate", ColumnOrdinal:=0, ColumnSize:=8, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=False, IsIdentity:=False, IsAutoIncrement:=False, _
     IsPrimaryKey:=False, IsReadOnly:=False, IsForeignKey:=False, NumericPrecision:=23, NumericScale:=3, _
     DbType:=DbType.DateTime, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime), DataType:=GetType(Date), CoreDbType:="datetime")> _
@@ -73,7 +73,7 @@ Public Class x_ClearingLot
     ''' <summary>
     ''' Same datetime range and rounding as LotCreationdate. The table requires a value.
     ''' </summary>
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="LotCreditDate", ColumnOrdinal:=0, ColumnSize:=8, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="LotCreditDate", ColumnOrdinal:=0, ColumnSize:=8, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=False, IsIdentity:=False, IsAutoIncrement:=False, _
     IsPrimaryKey:=False, IsReadOnly:=False, IsForeignKey:=False, NumericPrecision:=23, NumericScale:=3, _
     DbType:=DbType.DateTime, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime), DataType:=GetType(Date), CoreDbType:="datetime")> _
@@ -90,7 +90,7 @@ Public Class x_ClearingLot
     ''' Foreign key to b_Code.CodeId, so any value set must be an existing CodeId. The table
     ''' requires a value.
     ''' </summary>
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="ClearingType", ColumnOrdinal:=0, ColumnSize:=4, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="ClearingType", ColumnOrdinal:=0, ColumnSize:=4, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=False, IsIdentity:=False, IsAutoIncrement:=False, _
     IsPrimaryKey:=False, IsReadOnly:=False, IsForeignKey:=True, FkTableName:="b_Code", FkColumnName:="CodeId", NumericPrecision:=10, NumericScale:=255, _
     DbType:=DbType.Int32, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), DataType:=GetType(Integer), CoreDbType:="int")> _
@@ -107,7 +107,7 @@ Public Class x_ClearingLot
     ''' The table requires a value here, unlike the audit fields below. Unlike ClearingType, the
     ''' metadata records no foreign key for this column.
     ''' </summary>
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="EnteredBy", ColumnOrdinal:=0, ColumnSize:=4, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="EnteredBy", ColumnOrdinal:=0, ColumnSize:=4, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=False, IsIdentity:=False, IsAutoIncrement:=False, _
     IsPrimaryKey:=False, IsReadOnly:=False, IsForeignKey:=False, NumericPrecision:=10, NumericScale:=255, _
     DbType:=DbType.Int32, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), DataType:=GetType(Integer), CoreDbType:="int")> _
@@ -123,7 +123,7 @@ Public Class x_ClearingLot
     ''' <summary>
     ''' From here on the audit columns allow null, so a lot can be stored without them.
     ''' </summary>
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="CreatedBy", ColumnOrdinal:=0, ColumnSize:=4, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="CreatedBy", ColumnOrdinal:=0, ColumnSize:=4, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=True, IsIdentity:=False, IsAutoIncrement:=False, _
     IsPrimaryKey:=False, IsReadOnly:=False, IsForeignKey:=False, NumericPrecision:=10, NumericScale:=255, _
     DbType:=DbType.Int32, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), DataType:=GetType(Integer), CoreDbType:="int")> _
@@ -139,7 +139,7 @@ Public Class x_ClearingLot
     ''' <summary>
     ''' Same datetime range and rounding as the lot dates above.
     ''' </summary>
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="CreatedOn", ColumnOrdinal:=0, ColumnSize:=8, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="CreatedOn", ColumnOrdinal:=0, ColumnSize:=8, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=True, IsIdentity:=False, IsAutoIncrement:=False, _
     IsPrimaryKey:=False, IsReadOnly:=False, IsForeignKey:=False, NumericPrecision:=23, NumericScale:=3, _
     DbType:=DbType.DateTime, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime), DataType:=GetType(Date), CoreDbType:="datetime")> _
@@ -152,7 +152,7 @@ Public Class x_ClearingLot
         End Set
     End Property
 
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="LastModifiedBy", ColumnOrdinal:=0, ColumnSize:=4, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="LastModifiedBy", ColumnOrdinal:=0, ColumnSize:=4, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=True, IsIdentity:=False, IsAutoIncrement:=False, _
     IsPrimaryKey:=False, IsReadOnly:=False, IsForeignKey:=False, NumericPrecision:=10, NumericScale:=255, _
     DbType:=DbType.Int32, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlInt32), DataType:=GetType(Integer), CoreDbType:="int")> _
@@ -165,7 +165,7 @@ Public Class x_ClearingLot
         End Set
     End Property
 
-    <AdDataAccessComponent.AdDbColumnInfo(ColumnDescription:="", ColumnName:="LastModifiedOn", ColumnOrdinal:=0, ColumnSize:=8, _
+    <AdDbColumnInfo(ColumnDescription:="", ColumnName:="LastModifiedOn", ColumnOrdinal:=0, ColumnSize:=8, _
     IsUnique:=False, IsKey:=False, AllowDbNull:=True, IsIdentity:=False, IsAutoIncrement:=False, _
     IsPrimaryKey:=False, IsReadOnly:=False, IsForeignKey:=False, NumericPrecision:=23, NumericScale:=3, _
     DbType:=DbType.DateTime, ProviderSpecificDataType:=GetType(System.Data.SqlTypes.SqlDateTime), DataType:=GetType(Date), CoreDbType:="datetime")> _

@@ -1,0 +1,1 @@
+-- The stand-in database's tables (see SqlServer.vb): one per Model class that a Dalc reads or writes.

@@ -1,4 +1,3 @@
-#If DotNet3 Then
 
 Imports System
 Imports System.Data
@@ -458,4 +457,3 @@ Partial Public Class SqlStoredProcedureExecutor
 
 
 End Class
-#End If

@@ -1,0 +1,158 @@
+Imports System.Reflection
+
+''' <summary>Goes through every Dalc of the library, found by reflection, against the stand-in database.</summary>
+<Collection("Database")>
+Public Class EveryDalcTests
+
+    <Fact>
+    Public Sub EveryDalcWritesReadsConvertsAndDeletesItsRows()
+        Dim failures As New List(Of String)
+        For Each dalc As Type In Dalcs()
+            Try
+                Exercise(dalc)
+            Catch ex As Exception
+                failures.Add(dalc.Name & ": " & If(ex.InnerException, ex).Message)
+            End Try
+        Next
+        Assert.True(failures.Count = 0, failures.Count & " Dalcs failed:" & vbLf & String.Join(vbLf, failures))
+    End Sub
+
+    Friend Shared Function Dalcs() As IEnumerable(Of Type)
+        Return GetType(a_CashierLimitDalc).Assembly.GetTypes().Where(Function(t) t.Namespace = GetType(a_CashierLimitDalc).Namespace AndAlso t.GetMethod("ToListOfObjects") IsNot Nothing).OrderBy(Function(t) t.Name)
+    End Function
+
+    Friend Shared Sub Exercise(dalc As Type)
+        Dim model As Type = dalc.GetMethod("ToListOfObjects").ReturnType.GetGenericArguments()(0)
+        Dim retrieveByKey As MethodInfo = Method(dalc, "RetrieveByKey", Function(p) p.All(Function(x) x.Name <> "connectionStringName"))
+        Dim keys As PropertyInfo() = If(retrieveByKey Is Nothing, {Columns(model).First(Function(p) Not p.PropertyType.Equals(GetType(String)))},
+            retrieveByKey.GetParameters().Select(Function(p) model.GetProperty(p.Name, BindingFlags.IgnoreCase Or BindingFlags.Public Or BindingFlags.Instance)).ToArray())
+        Dim insert As MethodInfo = dalc.GetMethods().Where(Function(m) m.Name = "Insert").OrderByDescending(Function(m) m.GetParameters().Length).First()
+        Dim identity As Boolean = insert.GetParameters().Last().ParameterType.IsByRef
+
+        ' Insert: the new identity comes back; RetrieveByKey and Retrieve by criteria give back every value.
+        Dim first As Object = Filled(model, 1, If(identity, keys(0), Nothing))
+        InsertRow(dalc, insert, identity, first, keys(0))
+        Check("RetrieveByKey after Insert", first, ByKey(dalc, retrieveByKey, keys, first))
+        Check("Retrieve by criteria", first, Assert.Single(Retrieve(dalc, Criteria(keys, first))))
+
+        ' ToDataTable and ToListOfObjects carry the same values.
+        Dim list As IList = DirectCast(Activator.CreateInstance(GetType(List(Of )).MakeGenericType(model)), IList)
+        list.Add(first)
+        Dim table As DataTable = DirectCast(Invoke(dalc, "ToDataTable", list), DataTable)
+        Check("ToListOfObjects(ToDataTable)", first, DirectCast(Invoke(dalc, "ToListOfObjects", table), IList)(0))
+
+        If dalc.GetMethod("Delete", {GetType(String)}) Is Nothing Then
+            Return
+        End If
+        ' Update by key changes a value.
+        Dim changed As Integer = Columns(model).FindIndex(Function(p) Not keys.Contains(p))
+        Columns(model)(changed).SetValue(first, Value(Columns(model)(changed).PropertyType, 3002 + changed))
+        Assert.Equal(1, CInt(Invoke(dalc, "Update", first)))
+        Check("RetrieveByKey after Update", first, ByKey(dalc, retrieveByKey, keys, first))
+
+        ' Update and Delete by criteria reach only the rows they name.
+        Dim second As Object = Filled(model, 2, If(identity, keys(0), Nothing))
+        InsertRow(dalc, insert, identity, second, keys(0))
+        Dim secondChanged As Object = Filled(model, 4, keys(0))
+        Assert.Equal(1, CInt(dalc.GetMethod("Update", {model, GetType(String)}).Invoke(Nothing, {secondChanged, Criteria(keys, second)})))
+        For Each key As PropertyInfo In keys
+            key.SetValue(secondChanged, key.GetValue(second))
+        Next
+        Check("Retrieve after Update by criteria", secondChanged, Assert.Single(Retrieve(dalc, Criteria(keys, second))))
+        Check("the row Update by criteria did not name", first, Assert.Single(Retrieve(dalc, Criteria(keys, first))))
+        Assert.Equal(1, CInt(dalc.GetMethod("Delete", {GetType(String)}).Invoke(Nothing, {Criteria(keys, second)})))
+        Assert.Empty(Retrieve(dalc, Criteria(keys, second)))
+        Check("the row Delete by criteria did not name", first, Assert.Single(Retrieve(dalc, Criteria(keys, first))))
+
+        ' Delete by key removes the row.
+        Assert.Equal(1, CInt(Invoke(dalc, "Delete", first)))
+        Assert.Null(ByKey(dalc, retrieveByKey, keys, first))
+    End Sub
+
+    Private Shared Function Method(dalc As Type, name As String, fits As Func(Of ParameterInfo(), Boolean)) As MethodInfo
+        Return dalc.GetMethods(BindingFlags.Public Or BindingFlags.Static).FirstOrDefault(Function(m) m.Name = name AndAlso fits(m.GetParameters()))
+    End Function
+
+    Private Shared Function Invoke(dalc As Type, name As String, argument As Object) As Object
+        Return Method(dalc, name, Function(p) p.Length = 1 AndAlso p(0).ParameterType.IsInstanceOfType(argument)).Invoke(Nothing, {argument})
+    End Function
+
+    Private Shared Sub InsertRow(dalc As Type, insert As MethodInfo, identity As Boolean, row As Object, key As PropertyInfo)
+        Dim arguments As Object() = {row, Nothing, String.Empty, Nothing}.Take(insert.GetParameters().Length).ToArray()
+        If identity Then
+            arguments(3) = Activator.CreateInstance(insert.GetParameters()(3).ParameterType.GetElementType())
+        End If
+        insert.Invoke(Nothing, arguments)
+        If identity Then
+            Assert.NotEqual(0D, Convert.ToDecimal(arguments(3)))
+            key.SetValue(row, Convert.ChangeType(arguments(3), If(Nullable.GetUnderlyingType(key.PropertyType), key.PropertyType)))
+        End If
+    End Sub
+
+    Private Shared Function ByKey(dalc As Type, retrieveByKey As MethodInfo, keys As PropertyInfo(), row As Object) As Object
+        If retrieveByKey Is Nothing Then
+            Dim found As IList = Retrieve(dalc, Criteria(keys, row))
+            Return If(found.Count = 0, Nothing, found(0))
+        End If
+        Return retrieveByKey.Invoke(Nothing, keys.Select(Function(k) k.GetValue(row)).ToArray())
+    End Function
+
+    Private Shared Function Retrieve(dalc As Type, criteria As String) As IList
+        Return DirectCast(dalc.GetMethod("Retrieve", {GetType(String)}).Invoke(Nothing, {criteria}), IList)
+    End Function
+
+    Private Shared Function Criteria(keys As PropertyInfo(), row As Object) As String
+        Return String.Join(" and ", keys.Select(Function(k) String.Format(Globalization.CultureInfo.InvariantCulture, "[{0}] = '{1}'", k.Name, Literal(k.GetValue(row)))))
+    End Function
+
+    Private Shared Function Literal(value As Object) As String
+        If TypeOf value Is DateTime Then Return CDate(value).ToString("yyyy-MM-dd HH:mm:ss")
+        Return Convert.ToString(value, Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    Friend Shared Function Columns(model As Type) As List(Of PropertyInfo)
+        Return model.GetProperties(BindingFlags.Public Or BindingFlags.Instance).Where(Function(p) p.CanWrite AndAlso p.GetIndexParameters().Length = 0).OrderBy(Function(p) p.MetadataToken).ToList()
+    End Function
+
+    ''' <summary>A row whose every column holds a value of its own, unlike its other columns and other seeds' rows.</summary>
+    Friend Shared Function Filled(model As Type, seed As Integer, leaveOut As PropertyInfo) As Object
+        Dim row As Object = Activator.CreateInstance(model)
+        Dim i As Integer = 0
+        For Each p As PropertyInfo In Columns(model)
+            i += 1
+            If p.Name <> If(leaveOut?.Name, "") Then p.SetValue(row, Value(p.PropertyType, seed * 1000 + i))
+        Next
+        Return row
+    End Function
+
+    Friend Shared Function Value(type As Type, n As Integer) As Object
+        Select Case If(Nullable.GetUnderlyingType(type), type)
+            Case GetType(Integer) : Return n
+            Case GetType(Long) : Return CLng(n) * 3
+            Case GetType(Short) : Return CShort(n Mod 30000)
+            Case GetType(Byte) : Return CByte(n Mod 250)
+            Case GetType(Decimal) : Return n + 0.25D
+            Case GetType(Double) : Return n + 0.5
+            Case GetType(DateTime) : Return New DateTime(2000, 1, 1).AddHours(n)
+            Case GetType(Boolean) : Return n Mod 2 = 0
+            Case GetType(Guid) : Return New Guid(n, 0, 0, New Byte(7) {})
+            Case GetType(Byte()) : Return New Byte() {CByte(n Mod 256), 1, 2}
+            Case Else : Return "s" & n
+        End Select
+    End Function
+
+    Private Shared Sub Check(stage As String, expected As Object, actual As Object)
+        Assert.True(actual IsNot Nothing, stage & ": no row")
+        Dim differ As New List(Of String)
+        For Each p As PropertyInfo In Columns(expected.GetType())
+            Dim e As Object = p.GetValue(expected), a As Object = p.GetValue(actual)
+            If TypeOf e Is Byte() AndAlso TypeOf a Is Byte() Then
+                If Not DirectCast(e, Byte()).SequenceEqual(DirectCast(a, Byte())) Then differ.Add(p.Name)
+            ElseIf Not Equals(e, a) Then
+                differ.Add(String.Format("{0} ({1} <> {2})", p.Name, e, a))
+            End If
+        Next
+        Assert.True(differ.Count = 0, stage & ": " & String.Join(", ", differ))
+    End Sub
+
+End Class

@@ -129,7 +129,7 @@ Namespace Model
             End Set
         End Property
 
-        Public Overridable Property TrustBankReportNo() As System.String
+        Public Overridable Property MelleLioReportNo() As System.String
             Get
                 Return _TrustBankReportNo
             End Get

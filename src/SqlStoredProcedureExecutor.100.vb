@@ -781,6 +781,110 @@ Partial Public Class SqlStoredProcedureExecutor
 
 
 	''' <summary>
+	''' Posts the locker charges for one locker issue. Both scroll numbers and [error] are
+	''' InputOutput and are written back only when the procedure returns them non-NULL.
+	''' </summary>
+	Public Shared Function pr_k_LockerChargesPosting( _
+			ByVal transaction As DbTransaction, _
+			ByRef return_value As Nullable(Of Integer), _
+			ByVal accountid As Nullable(Of Integer), _
+			ByVal orgelementid As Nullable(Of Integer), _
+			ByVal userid As Nullable(Of Integer), _
+			ByVal lockerissueid As Nullable(Of Integer), _
+			ByRef p_out_debitscrollnumber As Nullable(Of Integer), _
+			ByRef p_out_creditscrollnumber As Nullable(Of Integer), _
+			ByRef [error] As String, _
+			ByVal debug As Nullable(Of Boolean), _
+			ByVal connectionStringName As String _
+		) As System.Data.DataSet
+
+		Dim db As Database
+		If String.IsNullOrEmpty(connectionStringName) Then
+			db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+		Else
+			db = DatabaseFactory.CreateDatabase(connectionStringName)
+		End If
+
+		Dim command As DbCommand = db.GetStoredProcCommand("pr_k_LockerChargesPosting")
+
+		db.AddParameter(command, "@RETURN_VALUE", DbType.Int32,ParameterDirection.ReturnValue , "", DataRowVersion.Current, return_value)
+
+		If Not accountid Is Nothing Then
+			db.AddParameter(command, "@AccountId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, accountid)
+		Else
+			db.AddParameter(command, "@AccountId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		If Not orgelementid Is Nothing Then
+			db.AddParameter(command, "@OrgElementId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, orgelementid)
+		Else
+			db.AddParameter(command, "@OrgElementId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		If Not userid Is Nothing Then
+			db.AddParameter(command, "@UserId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, userid)
+		Else
+			db.AddParameter(command, "@UserId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		If Not lockerissueid Is Nothing Then
+			db.AddParameter(command, "@LockerIssueId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, lockerissueid)
+		Else
+			db.AddParameter(command, "@LockerIssueId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		db.AddParameter(command, "@p_out_debitscrollnumber", DbType.Int32, ParameterDirection.InputOutput, "", DataRowVersion.Current, p_out_debitscrollnumber)
+
+		db.AddParameter(command, "@p_out_creditscrollnumber", DbType.Int32, ParameterDirection.InputOutput, "", DataRowVersion.Current, p_out_creditscrollnumber)
+
+		db.AddParameter(command, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+		command.Parameters("@error").Size = 4000
+
+		If Not debug Is Nothing Then
+			db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+		Else
+			db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+
+		Try
+			command.CommandTimeout = ConfigManager.CommandTimeOut
+			Dim result As DataSet
+
+			If transaction Is Nothing Then
+				result = db.ExecuteDataSet(command)
+			Else
+				result = db.ExecuteDataSet(command, transaction)
+			End If
+
+			If Not IsDBNull(db.GetParameterValue(command, "@RETURN_VALUE")) Then
+				return_value = CType(db.GetParameterValue(command, "@RETURN_VALUE"), Nullable(Of Integer))
+			End If
+
+			If Not IsDBNull(db.GetParameterValue(command, "@p_out_debitscrollnumber")) Then
+				p_out_debitscrollnumber = CType(db.GetParameterValue(command, "@p_out_debitscrollnumber"), Nullable(Of Integer))
+			End If
+
+			If Not IsDBNull(db.GetParameterValue(command, "@p_out_creditscrollnumber")) Then
+				p_out_creditscrollnumber = CType(db.GetParameterValue(command, "@p_out_creditscrollnumber"), Nullable(Of Integer))
+			End If
+
+			If Not IsDBNull(db.GetParameterValue(command, "@error")) Then
+				[error] = CType(db.GetParameterValue(command, "@error"), String)
+			End If
+
+			Return result
+		Catch ex As Exception
+			Throw ex
+		Finally
+			If transaction Is Nothing AndAlso command.Connection IsNot Nothing AndAlso command.Connection.State = ConnectionState.Open Then
+				command.Connection.Close()
+			End If
+		End Try
+
+	End Function
+
+	''' <summary>
 	''' Neither of these overloads takes a transaction. Both scroll numbers and [error] are ByRef
 	''' and are handed straight to the overload called below.
 	''' </summary>

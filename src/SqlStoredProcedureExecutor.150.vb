@@ -477,6 +477,87 @@ Partial Public Class SqlStoredProcedureExecutor
 
 
     ''' <summary>
+    ''' Runs pr_p_GetSQCoefficientItem. Each Nullable input becomes SQL NULL when it has no value, and a
+    ''' Nothing mode is sent as NULL.
+    ''' </summary>
+    Public Shared Function pr_p_GetSQCoefficientItem(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal annexid As Nullable(Of Integer), ByVal coefficientheadid As Nullable(Of Integer), ByVal mode As String, ByVal notinid As Nullable(Of Integer), ByRef return_query As String, ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+
+        Dim _db As Microsoft.Practices.EnterpriseLibrary.Data.Database
+
+        If String.IsNullOrEmpty(connectionStringName) Then
+            _db = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            _db = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+
+        Dim _dbcmd As System.Data.Common.DbCommand = _db.GetStoredProcCommand("pr_p_GetSQCoefficientItem")
+
+        _db.AddParameter(_dbcmd, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If annexid.HasValue Then
+            _db.AddParameter(_dbcmd, "@annexId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, annexid)
+        Else
+            _db.AddParameter(_dbcmd, "@annexId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If coefficientheadid.HasValue Then
+            _db.AddParameter(_dbcmd, "@CoefficientHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, coefficientheadid)
+        Else
+            _db.AddParameter(_dbcmd, "@CoefficientHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If mode IsNot Nothing Then
+            _db.AddParameter(_dbcmd, "@mode", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, mode)
+        Else
+            _db.AddParameter(_dbcmd, "@mode", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If notinid.HasValue Then
+            _db.AddParameter(_dbcmd, "@notinid", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, notinid)
+        Else
+            _db.AddParameter(_dbcmd, "@notinid", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        _db.AddParameter(_dbcmd, "@Return_Query", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, return_query)
+        _dbcmd.Parameters("@Return_Query").Size = 4000
+        _db.AddParameter(_dbcmd, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        _dbcmd.Parameters("@error").Size = 4000
+        If debug.HasValue Then
+            _db.AddParameter(_dbcmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            _db.AddParameter(_dbcmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        Try
+            _dbcmd.CommandTimeout = ConfigManager.CommandTimeOut
+
+            Dim _dataSet As DataSet
+            If transaction Is Nothing Then
+                _dataSet = _db.ExecuteDataSet(_dbcmd)
+            Else
+                _dataSet = _db.ExecuteDataSet(_dbcmd, transaction)
+            End If
+
+            If Not IsDBNull(_db.GetParameterValue(_dbcmd, "@RETURN_VALUE")) Then
+                return_value = _db.GetParameterValue(_dbcmd, "@RETURN_VALUE")
+            End If
+            If Not IsDBNull(_db.GetParameterValue(_dbcmd, "@Return_Query")) Then
+                return_query = CType(_db.GetParameterValue(_dbcmd, "@Return_Query"), [String])
+            End If
+            If Not IsDBNull(_db.GetParameterValue(_dbcmd, "@error")) Then
+                [error] = CType(_db.GetParameterValue(_dbcmd, "@error"), [String])
+            End If
+
+            Return _dataSet
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing Then
+                If _dbcmd.Connection IsNot Nothing Then
+                    If _dbcmd.Connection.State = ConnectionState.Open Then
+                        _dbcmd.Connection.Close()
+                    End If
+                End If
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Overloads for pr_p_GetSQCoefficientItem keep the argument order of the full signature. mode
     ''' and notinid are passed through unchanged.
     ''' </summary>

@@ -491,6 +491,66 @@ Partial Public Class SqlStoredProcedureExecutor
         #Region "pr_p_LoanAnnexColFormula"
         
         ''' <summary>
+        ''' Runs the pr_p_LoanAnnexColFormula procedure and returns the data set it yields. Nothing in
+        ''' a Nullable argument is sent as SQL NULL. return_value is written back only when the
+        ''' procedure leaves it non-NULL.
+        ''' </summary>
+        Public Shared Function pr_p_LoanAnnexColFormula(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of Integer), ByVal loanannexid As System.Nullable(Of Integer), ByVal schemecontributorid As System.Nullable(Of Integer), ByVal loanannexcolheadingid As System.Nullable(Of Integer), ByVal loanannexperiodiccolid As System.Nullable(Of Integer), ByVal connectionStringName As String) As DataSet
+            Dim db as Database
+            If String.IsNullOrEmpty(connectionStringName)
+                db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+            Else
+                db = DatabaseFactory.CreateDatabase(connectionStringName)
+            End If
+            Dim cmd As DbCommand = db.GetStoredProcCommand("pr_p_LoanAnnexColFormula")
+            db.AddParameter(cmd,"@RETURN_VALUE", DbType.Int32,  ParameterDirection.ReturnValue,  "",  DataRowVersion.Current,  return_value)
+            If Not (loanannexid Is Nothing) Then
+                    db.AddParameter(cmd,"@LoanAnnexId", DbType.Int32,  ParameterDirection.Input, "",DataRowVersion.Current,  loanannexid)
+            Else
+                    db.AddParameter(cmd,"@LoanAnnexId", DbType.Int32,  ParameterDirection.Input, "", DataRowVersion.Current,  DBNull.Value)
+            End If
+            If Not (schemecontributorid Is Nothing) Then
+                    db.AddParameter(cmd,"@SchemeContributorId", DbType.Int32,  ParameterDirection.Input, "",DataRowVersion.Current,  schemecontributorid)
+            Else
+                    db.AddParameter(cmd,"@SchemeContributorId", DbType.Int32,  ParameterDirection.Input, "", DataRowVersion.Current,  DBNull.Value)
+            End If
+            If Not (loanannexcolheadingid Is Nothing) Then
+                    db.AddParameter(cmd,"@LoanAnnexColHeadingId", DbType.Int32,  ParameterDirection.Input, "",DataRowVersion.Current,  loanannexcolheadingid)
+            Else
+                    db.AddParameter(cmd,"@LoanAnnexColHeadingId", DbType.Int32,  ParameterDirection.Input, "", DataRowVersion.Current,  DBNull.Value)
+            End If
+            If Not (loanannexperiodiccolid Is Nothing) Then
+                    db.AddParameter(cmd,"@LoanAnnexPeriodicColId", DbType.Int32,  ParameterDirection.Input, "",DataRowVersion.Current,  loanannexperiodiccolid)
+            Else
+                    db.AddParameter(cmd,"@LoanAnnexPeriodicColId", DbType.Int32,  ParameterDirection.Input, "", DataRowVersion.Current,  DBNull.Value)
+            End If
+            Try
+                cmd.CommandTimeout = ConfigManager.CommandTimeOut
+                Dim ds As DataSet
+                If transaction Is Nothing
+                    ds = db.ExecuteDataSet(cmd)
+                Else
+                    ds = db.ExecuteDataSet(cmd,transaction)
+                End If
+                If Not (IsDBNull(db.GetParameterValue(cmd,"@RETURN_VALUE"))) Then
+                    return_value = db.GetParameterValue(cmd,"@RETURN_VALUE")
+                End If
+                Return ds
+            Catch ex As Exception
+                Throw ex
+            Finally
+                If transaction Is Nothing
+                    If Not (cmd.Connection Is Nothing) Then
+                        If cmd.Connection.State = ConnectionState.Open Then
+                            cmd.Connection.Close()
+                        End If
+                    End If
+                End If
+            End Try
+
+        End Function
+
+        ''' <summary>
         ''' Passes Nothing in the leading and trailing positions, the same places where the other
         ''' short overloads pass no transaction and no connection string name.
         ''' </summary>

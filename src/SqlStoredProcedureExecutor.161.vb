@@ -482,6 +482,63 @@ Partial Public Class SqlStoredProcedureExecutor
 #End Region
 #Region "pr_psd_getSSAnalysisData"
 	''' <summary>
+	''' Returns the analysis data of one bank for an analysis date. The outcome comes back
+	''' through return_value and error.
+	''' </summary>
+	Public Shared Function pr_psd_getSSAnalysisData(ByVal transaction As DbTransaction, ByRef return_value As System.Nullable(Of System.Int32), ByVal p_bankid As System.Nullable(Of System.Int32), ByVal p_analysisdate As System.Nullable(Of System.DateTime), ByRef [error] As String, ByVal debug As System.Nullable(Of System.Boolean), ByVal connectionStringName As String) As DataSet
+		Dim db As Database
+		If String.IsNullOrEmpty(connectionStringName) Then
+			db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+		Else
+			db = DatabaseFactory.CreateDatabase(connectionStringName)
+		End If
+		Dim command As DbCommand = db.GetStoredProcCommand("pr_psd_getSSAnalysisData")
+		db.AddParameter(command, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+		If p_bankid IsNot Nothing Then
+			db.AddParameter(command, "@p_bankId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_bankid)
+		Else
+			db.AddParameter(command, "@p_bankId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		If p_analysisdate IsNot Nothing Then
+			db.AddParameter(command, "@p_analysisdate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_analysisdate)
+		Else
+			db.AddParameter(command, "@p_analysisdate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		db.AddParameter(command, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+		command.Parameters("@error").Size = 4000
+		If debug IsNot Nothing Then
+			db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+		Else
+			db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		Try
+			command.CommandTimeout = ConfigManager.CommandTimeOut
+			Dim dataSetValue As DataSet
+			If transaction Is Nothing Then
+				dataSetValue = db.ExecuteDataSet(command)
+			Else
+				dataSetValue = db.ExecuteDataSet(command, transaction)
+			End If
+			If Not IsDBNull(db.GetParameterValue(command, "@RETURN_VALUE")) Then
+				return_value = CType(db.GetParameterValue(command, "@RETURN_VALUE"), System.Nullable(Of System.Int32))
+			End If
+			If Not IsDBNull(db.GetParameterValue(command, "@error")) Then
+				[error] = CType(db.GetParameterValue(command, "@error"), String)
+			End If
+			Return dataSetValue
+
+		Catch ex As Exception
+			Throw ex
+		Finally
+			If transaction Is Nothing AndAlso command.Connection IsNot Nothing Then
+				If command.Connection.State = ConnectionState.Open Then
+					command.Connection.Close()
+				End If
+			End If
+		End Try
+	End Function
+
+	''' <summary>
 	''' Runs with no transaction and the default connection. Pass a null or empty connection name
 	''' when forwarding so the configured default is used.
 	''' </summary>

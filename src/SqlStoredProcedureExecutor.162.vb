@@ -428,6 +428,82 @@ Partial Public Class SqlStoredProcedureExecutor
     End Function
 
     ''' <summary>
+    ''' Runs pr_r_GetFinancialYear. financialyearid and orgelementid without a value become SQL
+    ''' NULL, and return_query and [error] come back when not NULL.
+    ''' </summary>
+    Public Shared Function pr_r_GetFinancialYear(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As System.Nullable(Of Integer), ByVal financialyearid As System.Nullable(Of Integer), ByVal orgelementid As System.Nullable(Of Integer), ByRef return_query As String, ByRef [error] As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As System.Data.DataSet
+        Dim _db As Microsoft.Practices.EnterpriseLibrary.Data.Database
+        If String.IsNullOrEmpty(connectionStringName) Then
+            _db = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(Pelravia.Practices.EnterpriseLibrary.Data.ConfigManager.ConnectionStringName)
+        Else
+            _db = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim _cmd As System.Data.Common.DbCommand = _db.GetStoredProcCommand("pr_r_GetFinancialYear")
+
+        _db.AddParameter(_cmd, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+
+        If financialyearid.HasValue = True Then
+            _db.AddParameter(_cmd, "@FinancialYearId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, financialyearid)
+        Else
+            _db.AddParameter(_cmd, "@FinancialYearId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+
+        If orgelementid.HasValue = True Then
+            _db.AddParameter(_cmd, "@OrgElementId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, orgelementid)
+        Else
+            _db.AddParameter(_cmd, "@OrgElementId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+
+        _db.AddParameter(_cmd, "@Return_Query", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, return_query)
+        _cmd.Parameters("@Return_Query").Size = 4000
+
+        _db.AddParameter(_cmd, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        _cmd.Parameters("@error").Size = 4000
+
+        If debug.HasValue = True Then
+            _db.AddParameter(_cmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            _db.AddParameter(_cmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+
+        Try
+            _cmd.CommandTimeout = Pelravia.Practices.EnterpriseLibrary.Data.ConfigManager.CommandTimeOut
+
+            Dim _dataSet As System.Data.DataSet
+            If transaction Is Nothing Then
+                _dataSet = _db.ExecuteDataSet(_cmd)
+            Else
+                _dataSet = _db.ExecuteDataSet(_cmd, transaction)
+            End If
+
+            If Not IsDBNull(_db.GetParameterValue(_cmd, "@RETURN_VALUE")) Then
+                return_value = _db.GetParameterValue(_cmd, "@RETURN_VALUE")
+            End If
+            If Not IsDBNull(_db.GetParameterValue(_cmd, "@Return_Query")) Then
+                return_query = _db.GetParameterValue(_cmd, "@Return_Query")
+            End If
+            If Not IsDBNull(_db.GetParameterValue(_cmd, "@error")) Then
+                [error] = _db.GetParameterValue(_cmd, "@error")
+            End If
+
+            Return _dataSet
+
+        Catch ex As Exception
+            Throw ex
+
+        Finally
+            If transaction Is Nothing Then
+                If Not _cmd.Connection Is Nothing Then
+                    If _cmd.Connection.State = System.Data.ConnectionState.Open Then
+                        _cmd.Connection.Close()
+                    End If
+                End If
+            End If
+        End Try
+
+    End Function
+
+    ''' <summary>
     ''' Forwards with no transaction and the default connection string. financialyearid and
     ''' orgelementid without a value become SQL NULL.
     ''' </summary>

@@ -535,6 +535,70 @@ Partial Public Class SqlStoredProcedureExecutor
 #Region " pr_s_getVarianceDetails "
 
     ''' <summary>
+    ''' Runs pr_s_getVarianceDetails for one org element between two pay dates, the current
+    ''' salary date before the previous one.
+    ''' </summary>
+    Public Shared Function pr_s_getVarianceDetails(ByVal transaction As Common.DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal p_orgelementid As Nullable(Of Int32), ByVal p_currentsalarydate As Nullable(Of DateTime), ByVal p_previoussalarydate As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+
+        Dim func As String = "pr_s_getVarianceDetails"
+        Dim db As Database
+        If (String.IsNullOrEmpty(connectionStringName)) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim cmd As Common.DbCommand = db.GetStoredProcCommand(func)
+        db.AddParameter(cmd, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If (p_orgelementid.HasValue) Then
+            db.AddParameter(cmd, "@p_orgElementId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_orgelementid)
+        Else
+            db.AddParameter(cmd, "@p_orgElementId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (p_currentsalarydate.HasValue) Then
+            db.AddParameter(cmd, "@p_currentSalaryDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_currentsalarydate)
+        Else
+            db.AddParameter(cmd, "@p_currentSalaryDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (p_previoussalarydate.HasValue) Then
+            db.AddParameter(cmd, "@p_previousSalaryDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_previoussalarydate)
+        Else
+            db.AddParameter(cmd, "@p_previousSalaryDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        db.AddParameter(cmd, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        cmd.Parameters("@error").Size = 4000
+        If (debug.HasValue) Then
+            db.AddParameter(cmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(cmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        Try
+            cmd.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim dsRet As DataSet
+            If (transaction Is Nothing) Then
+                dsRet = db.ExecuteDataSet(cmd)
+            Else
+                dsRet = db.ExecuteDataSet(cmd, transaction)
+            End If
+            If (Not IsDBNull(db.GetParameterValue(cmd, "@RETURN_VALUE"))) Then
+                return_value = CType(db.GetParameterValue(cmd, "@RETURN_VALUE"), Nullable(Of Int32))
+            End If
+            If (Not IsDBNull(db.GetParameterValue(cmd, "@error"))) Then
+                [error] = CType(db.GetParameterValue(cmd, "@error"), String)
+            End If
+            Return dsRet
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If (transaction Is Nothing) Then
+                If Not cmd.Connection Is Nothing AndAlso cmd.Connection.State = ConnectionState.Open Then
+                    cmd.Connection.Close()
+                End If
+            End If
+        End Try
+
+    End Function
+
+    ''' <summary>
     ''' Runs pr_s_getVarianceDetails outside any transaction, on the default connection string. It
     ''' takes the same argument order as pr_s_getVariance: current salary date before previous
     ''' salary date.

@@ -626,6 +626,57 @@ Partial Public Class SqlStoredProcedureExecutor
 	#Region "pr_sys_scripts_log Method "
 
 	''' <summary>
+	''' Runs pr_sys_scripts_log for a script file name and its re-execute flag. Only the return
+	''' code and the result sets come back, with no error text.
+	''' </summary>
+	Public Shared Function pr_sys_scripts_log(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal scriptfilename As String, ByVal isreexecute As Nullable(Of Boolean), connectionStringName As String) As DataSet
+
+		Dim db As Database
+		If String.IsNullOrEmpty(connectionStringName) Then
+			db = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+		Else
+			db = DatabaseFactory.CreateDatabase(connectionStringName)
+		End If
+		Dim cmd As DbCommand = db.GetStoredProcCommand("pr_sys_scripts_log")
+
+		db.AddParameter(cmd, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+
+		If scriptfilename IsNot Nothing Then
+			db.AddParameter(cmd, "@scriptfilename", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, scriptfilename)
+		Else
+			db.AddParameter(cmd, "@scriptfilename", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		If isreexecute.HasValue Then
+			db.AddParameter(cmd, "@isreexecute", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, isreexecute)
+		Else
+			db.AddParameter(cmd, "@isreexecute", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		Try
+			cmd.CommandTimeout = ConfigManager.CommandTimeOut
+
+			Dim result As DataSet
+			If transaction Is Nothing Then
+				result = db.ExecuteDataSet(cmd)
+			Else
+				result = db.ExecuteDataSet(cmd, transaction)
+			End If
+
+			If ((((db.GetParameterValue(cmd, "@RETURN_VALUE")))) IsNot System.DBNull.Value) Then
+				return_value = db.GetParameterValue(cmd, "@RETURN_VALUE")
+			End If
+
+			Return result
+		Catch ex As Exception
+			Throw ex
+		Finally
+			If transaction Is Nothing AndAlso cmd.Connection IsNot Nothing AndAlso cmd.Connection.State = ConnectionState.Open Then
+				cmd.Connection.Close()
+			End If
+		End Try
+	End Function
+
+	''' <summary>
 	''' Runs without a transaction, on the default connection.
 	''' </summary>
 	Public Shared Function pr_sys_scripts_log(ByRef return_value As Nullable(Of Int32), ByVal scriptfilename As String, ByVal isreexecute As Nullable(Of Boolean)) As DataSet

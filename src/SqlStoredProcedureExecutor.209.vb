@@ -376,6 +376,81 @@ Partial Public Class SqlStoredProcedureExecutor
     End Function
 
     ''' <summary>
+    ''' This overload does the work for pr_x_CashExchangeTransaction. The denominations travel
+    ''' as an XML string alongside the amount and date.
+    ''' </summary>
+    Public Shared Function pr_x_CashExchangeTransaction(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_exchangeamount As Nullable(Of Decimal), ByVal p_exchangedate As Nullable(Of Date), ByVal p_denominationxml As String, ByVal p_orgelementid As Nullable(Of Integer), ByVal p_enteredby As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+        Dim db As Database
+        If String.IsNullOrEmpty(connectionStringName) = True Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim dbCommand As DbCommand = db.GetStoredProcCommand("pr_x_CashExchangeTransaction")
+
+        db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If p_exchangeamount.HasValue = True Then
+            db.AddParameter(dbCommand, "@p_exchangeamount", DbType.Decimal, ParameterDirection.Input, "", DataRowVersion.Current, p_exchangeamount)
+        Else
+            db.AddParameter(dbCommand, "@p_exchangeamount", DbType.Decimal, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+        If p_exchangedate.HasValue = True Then
+            db.AddParameter(dbCommand, "@p_exchangedate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_exchangedate)
+        Else
+            db.AddParameter(dbCommand, "@p_exchangedate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+        If p_denominationxml IsNot Nothing Then
+            db.AddParameter(dbCommand, "@p_denominationXml", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, p_denominationxml)
+        Else
+            db.AddParameter(dbCommand, "@p_denominationXml", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+        If p_orgelementid.HasValue = True Then
+            db.AddParameter(dbCommand, "@p_orgElementId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_orgelementid)
+        Else
+            db.AddParameter(dbCommand, "@p_orgElementId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+        If p_enteredby.HasValue = True Then
+            db.AddParameter(dbCommand, "@p_enteredBy", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_enteredby)
+        Else
+            db.AddParameter(dbCommand, "@p_enteredBy", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+        db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        dbCommand.Parameters("@error").Size = 4000
+        If debug.HasValue = True Then
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+
+        Try
+            dbCommand.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim savecode As DataSet
+            If transaction Is Nothing Then
+                savecode = db.ExecuteDataSet(dbCommand)
+            Else
+                savecode = db.ExecuteDataSet(dbCommand, transaction)
+            End If
+
+            If Not (IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE"))) Then
+                return_value = db.GetParameterValue(dbCommand, "@RETURN_VALUE")
+            End If
+
+            If Not (IsDBNull(db.GetParameterValue(dbCommand, "@error"))) Then
+                [error] = db.GetParameterValue(dbCommand, "@error")
+            End If
+
+            Return savecode
+
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing AndAlso dbCommand.Connection IsNot Nothing AndAlso dbCommand.Connection.State = ConnectionState.Open Then
+                dbCommand.Connection.Close()
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' [pr_x_CashExchangeTransaction] Procedure Description
     ''' </summary>
     ''' <returns>DataSet</returns>

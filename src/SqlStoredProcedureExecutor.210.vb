@@ -514,6 +514,73 @@ Partial Public Class SqlStoredProcedureExecutor
         End Try
     End Function
     ''' <summary>
+    ''' Runs pr_x_CheckDateRangeForAverageMinimumBalance for an account head and a date range.
+    ''' Inputs without a value go as SQL NULL, and return_value and [error] are updated in place
+    ''' after the call.
+    ''' </summary>
+    Public Shared Function pr_x_CheckDateRangeForAverageMinimumBalance(ByVal transaction As System.Data.Common.DbTransaction,
+                                                                       ByRef return_value As System.Nullable(Of Int32),
+                                                                       ByVal accountheadid As System.Nullable(Of Int32),
+                                                                       ByVal fromdate As System.Nullable(Of DateTime),
+                                                                       ByVal todate As System.Nullable(Of DateTime),
+                                                                       ByRef [error] As String,
+                                                                       ByVal debug As System.Nullable(Of Boolean),
+                                                                       ByVal connectionStringName As String) As System.Data.DataSet
+        Dim db As Microsoft.Practices.EnterpriseLibrary.Data.Database
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim dbCommand As System.Data.Common.DbCommand = db.GetStoredProcCommand("pr_x_CheckDateRangeForAverageMinimumBalance")
+        db.AddParameter(dbCommand, "@RETURN_VALUE", System.Data.DbType.Int32, System.Data.ParameterDirection.ReturnValue, "", System.Data.DataRowVersion.Current, return_value)
+        If accountheadid.HasValue = True Then
+            db.AddParameter(dbCommand, "@AccountHeadId", System.Data.DbType.Int32, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, accountheadid)
+        Else
+            db.AddParameter(dbCommand, "@AccountHeadId", System.Data.DbType.Int32, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, System.DBNull.Value)
+        End If
+        If fromdate.HasValue = True Then
+            db.AddParameter(dbCommand, "@FromDate", System.Data.DbType.DateTime, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, fromdate)
+        Else
+            db.AddParameter(dbCommand, "@FromDate", System.Data.DbType.DateTime, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, System.DBNull.Value)
+        End If
+        If todate.HasValue = True Then
+            db.AddParameter(dbCommand, "@ToDate", System.Data.DbType.DateTime, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, todate)
+        Else
+            db.AddParameter(dbCommand, "@ToDate", System.Data.DbType.DateTime, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, System.DBNull.Value)
+        End If
+        db.AddParameter(dbCommand, "@error", System.Data.DbType.AnsiString, System.Data.ParameterDirection.InputOutput, "", System.Data.DataRowVersion.Current, [error])
+        dbCommand.Parameters("@error").Size = 4000
+        If debug.HasValue = True Then
+            db.AddParameter(dbCommand, "@debug", System.Data.DbType.Boolean, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(dbCommand, "@debug", System.Data.DbType.Boolean, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, System.DBNull.Value)
+        End If
+        Try
+            dbCommand.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim dataSetValue As System.Data.DataSet
+            If transaction Is Nothing Then
+                dataSetValue = db.ExecuteDataSet(dbCommand)
+            Else
+                dataSetValue = db.ExecuteDataSet(dbCommand, transaction)
+            End If
+            If Not (IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE"))) Then
+                return_value = CType(db.GetParameterValue(dbCommand, "@RETURN_VALUE"), Global.System.Nullable(Of Global.System.Int32))
+            End If
+            If Not (IsDBNull(db.GetParameterValue(dbCommand, "@error"))) Then
+                [error] = CType(db.GetParameterValue(dbCommand, "@error"), String)
+            End If
+            Return dataSetValue
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing AndAlso Not dbCommand.Connection Is Nothing AndAlso dbCommand.Connection.State = ConnectionState.Open Then
+                dbCommand.Connection.Close()
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Checks a date range for average minimum balance. Outside any transaction, it uses the
     ''' default connection string.
     ''' </summary>

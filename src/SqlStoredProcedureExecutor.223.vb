@@ -584,6 +584,86 @@ Partial Public Class SqlStoredProcedureExecutor
 
     End Function
 
+     ''' <summary>
+     ''' This is the full form every pr_x_GetChequeUsed overload forwards to. Any of the cheque
+     ''' number, account head, account and transaction may be left empty to send NULL.
+     ''' </summary>
+     Public Shared Function pr_x_GetChequeUsed(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal chequenumber As Nullable(Of Integer), ByVal accountheadid As Nullable(Of Integer), ByVal accountid As Nullable(Of Integer), ByVal transactionid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+
+        Dim db As Database
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+
+        Dim command As DbCommand = db.GetStoredProcCommand("pr_x_GetChequeUsed")
+
+        db.AddParameter(command, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If chequenumber.HasValue Then
+            db.AddParameter(command, "@chequeNumber", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, chequenumber)
+        Else
+            db.AddParameter(command, "@chequeNumber", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        If accountheadid.HasValue Then
+            db.AddParameter(command, "@AccountHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, accountheadid)
+        Else
+            db.AddParameter(command, "@AccountHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        If accountid.HasValue Then
+            db.AddParameter(command, "@AccountId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, accountid)
+        Else
+            db.AddParameter(command, "@AccountId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        If transactionid.HasValue Then
+            db.AddParameter(command, "@transactionId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, transactionid)
+        Else
+            db.AddParameter(command, "@transactionId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        db.AddParameter(command, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        command.Parameters("@error").Size = 4000
+
+        If debug.HasValue Then
+            db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+
+        Dim dataSet As DataSet
+        Try
+            command.CommandTimeout = ConfigManager.CommandTimeOut
+            If transaction Is Nothing Then
+                dataSet = db.ExecuteDataSet(command)
+            Else
+                dataSet = db.ExecuteDataSet(command, transaction)
+            End If
+
+            If Not (IsDBNull(db.GetParameterValue(command, "@RETURN_VALUE"))) Then
+                return_value = CType(db.GetParameterValue(command, "@RETURN_VALUE"), Global.System.Nullable(Of Integer))
+            End If
+
+            If Not (IsDBNull(db.GetParameterValue(command, "@error"))) Then
+                [error] = CType(db.GetParameterValue(command, "@error"), String)
+            End If
+
+            Return dataSet
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing Then
+                If Not command.Connection Is Nothing AndAlso command.Connection.State = ConnectionState.Open Then
+                    command.Connection.Close()
+                End If
+            End If
+        End Try
+
+    End Function
+
     ''' <summary>
     '''  pr_x_GetChequeUsed
     ''' </summary>

@@ -458,6 +458,142 @@ ByRef [error] As String, _
     End Function
 
     ''' <summary>
+    ''' Runs pr_x_SB_getTransfer. Unlike the transaction lookups, it takes no token, account or
+    ''' chart-of-account filter. The total row count and [error] come back when not NULL.
+    ''' </summary>
+    Public Shared Function pr_x_SB_getTransfer( _
+    ByVal transaction As DbTransaction, _
+ByRef return_value As System.Nullable(Of Int32), _
+    ByVal p_userselfauth As System.Nullable(Of Boolean), _
+    ByVal p_passcheck As System.Nullable(Of Boolean), _
+    ByVal p_userid As System.Nullable(Of Int32), _
+    ByVal p_transactiondesc As String, _
+    ByVal p_transactionsourceid As String, _
+    ByVal p_source As String, _
+    ByVal p_transactionno As System.Nullable(Of Int32), _
+    ByVal p_rowcount As System.Nullable(Of Int32), _
+ByRef p_out_totalrowcount As System.Nullable(Of Int32), _
+            ByVal p_criteria As String, _
+ByRef [error] As String, _
+            ByVal debug As System.Nullable(Of Boolean), _
+           ByVal connectionStringName As String) As DataSet
+
+        Dim db As Database
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim dbCommand As System.Data.Common.DbCommand = db.GetStoredProcCommand("pr_x_SB_getTransfer")
+
+        db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+
+        If p_userselfauth.HasValue Then
+            db.AddParameter(dbCommand, "@p_userSelfAuth", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, p_userselfauth)
+        Else
+            db.AddParameter(dbCommand, "@p_userSelfAuth", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        If p_passcheck.HasValue Then
+            db.AddParameter(dbCommand, "@p_passCheck", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, p_passcheck)
+        Else
+            db.AddParameter(dbCommand, "@p_passCheck", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        If p_userid.HasValue Then
+            db.AddParameter(dbCommand, "@p_userId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_userid)
+        Else
+            db.AddParameter(dbCommand, "@p_userId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        If (Not p_transactiondesc Is Nothing) Then
+            db.AddParameter(dbCommand, "@p_TransactionDesc", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, p_transactiondesc)
+        Else
+            db.AddParameter(dbCommand, "@p_TransactionDesc", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        dbCommand.Parameters("@p_TransactionDesc").Size = 200
+
+        If (Not p_transactionsourceid Is Nothing) Then
+            db.AddParameter(dbCommand, "@p_TransactionSourceId", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, p_transactionsourceid)
+        Else
+            db.AddParameter(dbCommand, "@p_TransactionSourceId", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        dbCommand.Parameters("@p_TransactionSourceId").Size = 500
+
+        If (Not p_source Is Nothing) Then
+            db.AddParameter(dbCommand, "@p_Source", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, p_source)
+        Else
+            db.AddParameter(dbCommand, "@p_Source", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        dbCommand.Parameters("@p_Source").Size = 100
+
+        If p_transactionno.HasValue Then
+            db.AddParameter(dbCommand, "@p_transactionNo", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_transactionno)
+        Else
+            db.AddParameter(dbCommand, "@p_transactionNo", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        If p_rowcount.HasValue Then
+            db.AddParameter(dbCommand, "@p_rowCount", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_rowcount)
+        Else
+            db.AddParameter(dbCommand, "@p_rowCount", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        db.AddParameter(dbCommand, "@p_out_totalRowCount", DbType.Int32, ParameterDirection.InputOutput, "", DataRowVersion.Current, p_out_totalrowcount)
+
+        If (Not p_criteria Is Nothing) Then
+            db.AddParameter(dbCommand, "@p_criteria", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, p_criteria)
+        Else
+            db.AddParameter(dbCommand, "@p_criteria", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        dbCommand.Parameters("@p_criteria").Size = 1000
+
+        db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        dbCommand.Parameters("@error").Size = 4000
+
+        If debug.HasValue Then
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+
+        Try
+            dbCommand.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim dataSet As DataSet
+            If (transaction Is Nothing) Then
+                dataSet = db.ExecuteDataSet(dbCommand)
+            Else
+                dataSet = db.ExecuteDataSet(dbCommand, transaction)
+            End If
+
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE")) Then
+                return_value = db.GetParameterValue(dbCommand, "@RETURN_VALUE")
+            End If
+
+
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@p_out_totalRowCount")) Then
+                p_out_totalrowcount = db.GetParameterValue(dbCommand, "@p_out_totalRowCount")
+            End If
+
+
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@error")) Then
+                [error] = db.GetParameterValue(dbCommand, "@error")
+            End If
+
+
+            Return dataSet
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing AndAlso Not dbCommand.Connection Is Nothing AndAlso dbCommand.Connection.State = ConnectionState.Open Then
+                dbCommand.Connection.Close()
+            End If
+        End Try
+
+    End Function
+
+    ''' <summary>
     ''' Runs pr_x_SB_getTransfer with no transaction, on the default connection string. Unlike
     ''' the transaction lookups, it takes no token, account or chart-of-account filter.
     ''' </summary>

@@ -532,6 +532,64 @@ Partial Public Class SqlStoredProcedureExecutor
 #Region "Pr_x_r_GetInterestReceivableStatement"
 
     ''' <summary>
+    ''' Runs the interest receivable statement procedure for a from/to range. Any of these may
+    ''' be Nothing and is then sent as SQL NULL.
+    ''' </summary>
+    Public Shared Function Pr_x_r_GetInterestReceivableStatement(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_fromdate As Nullable(Of DateTime), ByVal p_todate As Nullable(Of DateTime), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+        Dim db As Database
+        If [String].IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim sqlCommand As DbCommand = db.GetStoredProcCommand("Pr_x_r_GetInterestReceivableStatement")
+        db.AddParameter(sqlCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If p_fromdate IsNot Nothing Then
+            db.AddParameter(sqlCommand, "@p_fromDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_fromdate)
+        Else
+            db.AddParameter(sqlCommand, "@p_fromDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If p_todate IsNot Nothing Then
+            db.AddParameter(sqlCommand, "@p_toDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_todate)
+        Else
+            db.AddParameter(sqlCommand, "@p_toDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        db.AddParameter(sqlCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        sqlCommand.Parameters("@error").Size = 4000
+        If debug IsNot Nothing Then
+            db.AddParameter(sqlCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(sqlCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        Try
+            sqlCommand.CommandTimeout = ConfigManager.CommandTimeOut
+
+            Dim returnDataSet As DataSet
+            If transaction Is Nothing Then
+                returnDataSet = db.ExecuteDataSet(sqlCommand)
+            Else
+                returnDataSet = db.ExecuteDataSet(sqlCommand, transaction)
+            End If
+
+            If Not IsDBNull(db.GetParameterValue(sqlCommand, "@RETURN_VALUE")) Then
+                return_value = db.GetParameterValue(sqlCommand, "@RETURN_VALUE")
+            End If
+            If Not IsDBNull(db.GetParameterValue(sqlCommand, "@error")) Then
+                [error] = db.GetParameterValue(sqlCommand, "@error")
+            End If
+
+            Return returnDataSet
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If (transaction Is Nothing AndAlso sqlCommand.Connection IsNot Nothing AndAlso sqlCommand.Connection.State = ConnectionState.Open) Then
+                sqlCommand.Connection.Close()
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Runs the interest receivable statement procedure for a from/to range, outside any
     ''' transaction, on the default connection.
     ''' </summary>

@@ -516,6 +516,76 @@ Partial Public Class SqlStoredProcedureExecutor
     End Function
 
     ''' <summary>
+    ''' Full form of pr_x_getCurrentSessionNo. The session number, working date id, working
+    ''' date and error text are InputOutput and come back when the procedure sets them.
+    ''' </summary>
+    Public Shared Function pr_x_getCurrentSessionNo(ByVal transaction As DbTransaction, ByRef [return_value] As Int32?, ByRef p_out_currentsessionno As Int32? , ByRef p_out_workingdateid As Int32? , ByRef p_out_workingdate As DateTime? , ByRef [error] As String,  ByVal debug As Boolean? , ByVal connectionStringName As String) As DataSet
+        Dim db As Database
+
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(Pelravia.Practices.EnterpriseLibrary.Data.ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+
+        Dim dbCommand As DbCommand = db.GetStoredProcCommand("pr_x_getCurrentSessionNo")
+
+        db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, [return_value])
+
+        db.AddParameter(dbCommand, "@p_out_currentSessionNo", DbType.Int32, ParameterDirection.InputOutput, "", DataRowVersion.Current, p_out_currentsessionno)
+
+        db.AddParameter(dbCommand, "@p_out_workingDateId", DbType.Int32, ParameterDirection.InputOutput, "", DataRowVersion.Current, p_out_workingdateid)
+
+        db.AddParameter(dbCommand, "@p_out_workingDate", DbType.DateTime, ParameterDirection.InputOutput, "", DataRowVersion.Current, p_out_workingdate)
+
+        db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        dbCommand.Parameters("@error").Size = 4000
+
+        If debug IsNot Nothing Then
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        Try
+            dbCommand.CommandTimeout = Pelravia.Practices.EnterpriseLibrary.Data.ConfigManager.CommandTimeOut
+
+            Dim retVal As DataSet
+
+            If transaction Is Nothing Then
+                retVal = db.ExecuteDataSet(dbCommand)
+            Else
+                retVal = db.ExecuteDataSet(dbCommand, transaction)
+            End If
+
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE")) Then
+                [return_value] = CType(db.GetParameterValue(dbCommand, "@RETURN_VALUE"), System.Nullable(Of Int32))
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@p_out_currentSessionNo")) Then
+                p_out_currentsessionno = CType(db.GetParameterValue(dbCommand, "@p_out_currentSessionNo"), System.Nullable(Of Int32))
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@p_out_workingDateId")) Then
+                p_out_workingdateid = CType(db.GetParameterValue(dbCommand, "@p_out_workingDateId"), System.Nullable(Of Int32))
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@p_out_workingDate")) Then
+                p_out_workingdate = CType(db.GetParameterValue(dbCommand, "@p_out_workingDate"), System.Nullable(Of DateTime))
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@error")) Then
+                [error] = CStr(db.GetParameterValue(dbCommand, "@error"))
+            End If
+
+
+            Return retVal
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing AndAlso dbCommand.Connection IsNot Nothing AndAlso dbCommand.Connection.State = ConnectionState.Open Then
+                dbCommand.Connection.Close()
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Runs standalone on the default connection string. Apart from debug, every argument is
     ''' ByRef and is there to carry results back.
     ''' </summary>

@@ -473,6 +473,60 @@ Partial Public Class SqlStoredProcedureExecutor
 
 
     ''' <summary>
+    ''' Runs pr_x_r_GetInterestAdjustmentDayBook for an optional date and account head. An
+    ''' empty value goes as NULL, and the procedure decides what that selects.
+    ''' </summary>
+    Public Shared Function pr_x_r_GetInterestAdjustmentDayBook(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Int32), ByVal p_date As Nullable(Of Date), ByVal p_accountheadid As Nullable(Of Int32), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+        Dim db As Database
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim dbCommand As DbCommand = db.GetStoredProcCommand("pr_x_r_GetInterestAdjustmentDayBook")
+        db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If (p_date.HasValue = True) Then
+            db.AddParameter(dbCommand, "@p_Date", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_date)
+        Else
+            db.AddParameter(dbCommand, "@p_Date", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (p_accountheadid.HasValue = True) Then
+            db.AddParameter(dbCommand, "@p_accountHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_accountheadid)
+        Else
+            db.AddParameter(dbCommand, "@p_accountHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        dbCommand.Parameters("@error").Size = 4000
+        If (debug.HasValue = True) Then
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        Try
+            dbCommand.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim returnValue As DataSet
+            If (transaction Is Nothing) Then
+                returnValue = db.ExecuteDataSet(dbCommand)
+            Else
+                returnValue = db.ExecuteDataSet(dbCommand, transaction)
+            End If
+            If (Not IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE"))) Then
+                return_value = db.GetParameterValue(dbCommand, "@RETURN_VALUE")
+            End If
+            If (Not IsDBNull(db.GetParameterValue(dbCommand, "@error"))) Then
+                [error] = CType(db.GetParameterValue(dbCommand, "@error"), String)
+            End If
+            Return returnValue
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If (transaction Is Nothing AndAlso dbCommand.Connection IsNot Nothing AndAlso dbCommand.Connection.State = ConnectionState.Open) Then
+                dbCommand.Connection.Close()
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Forwards with no transaction and no connection name, so the configured default
     ''' connection is used.
     ''' </summary>

@@ -478,6 +478,66 @@ Partial Public Class SqlStoredProcedureExecutor
 
 
     ''' <summary>
+    ''' Runs pr_x_r_GetUnAppliedInterestSummaryDayBook for a list of account heads and a date.
+    ''' p_accountheadids is passed on as it is, and a Nothing value is sent as NULL.
+    ''' </summary>
+    Public Shared Function pr_x_r_GetUnAppliedInterestSummaryDayBook(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As System.Nullable(Of Integer), ByVal p_accountheadids As String, ByVal p_fordate As System.Nullable(Of DateTime), ByRef [error] As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As System.Data.DataSet
+
+        Dim db As Microsoft.Practices.EnterpriseLibrary.Data.Database
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(Pelravia.Practices.EnterpriseLibrary.Data.ConfigManager.ConnectionStringName)
+        Else
+            db = Microsoft.Practices.EnterpriseLibrary.Data.DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim cmd As System.Data.Common.DbCommand = db.GetStoredProcCommand("pr_x_r_GetUnAppliedInterestSummaryDayBook")
+        db.AddParameter(cmd, "@RETURN_VALUE", System.Data.DbType.Int32, System.Data.ParameterDirection.ReturnValue, "", System.Data.DataRowVersion.Current, return_value)
+        If (p_accountheadids IsNot Nothing) Then
+            db.AddParameter(cmd, "@p_accountHeadIds", System.Data.DbType.AnsiString, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, p_accountheadids)
+        Else
+            db.AddParameter(cmd, "@p_accountHeadIds", System.Data.DbType.AnsiString, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, System.DBNull.Value)
+        End If
+        If (p_fordate.HasValue) Then
+            db.AddParameter(cmd, "@p_forDate", System.Data.DbType.DateTime, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, p_fordate)
+        Else
+            db.AddParameter(cmd, "@p_forDate", System.Data.DbType.DateTime, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, System.DBNull.Value)
+        End If
+        db.AddParameter(cmd, "@error", System.Data.DbType.AnsiString, System.Data.ParameterDirection.InputOutput, "", System.Data.DataRowVersion.Current, [error])
+        cmd.Parameters("@error").Size = 4000
+        If (debug.HasValue) Then
+            db.AddParameter(cmd, "@debug", System.Data.DbType.Boolean, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(cmd, "@debug", System.Data.DbType.Boolean, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, System.DBNull.Value)
+        End If
+        Try
+            cmd.CommandTimeout = Pelravia.Practices.EnterpriseLibrary.Data.ConfigManager.CommandTimeOut
+            Dim result As System.Data.DataSet
+            If (transaction Is Nothing) Then
+                result = db.ExecuteDataSet(cmd)
+            Else
+                result = db.ExecuteDataSet(cmd, transaction)
+            End If
+            If (Not (Information.IsDBNull(db.GetParameterValue(cmd, "@RETURN_VALUE")))) Then
+                return_value = CType(db.GetParameterValue(cmd, "@RETURN_VALUE"), System.Nullable(Of Integer))
+            End If
+            If (Not (Information.IsDBNull(db.GetParameterValue(cmd, "@error")))) Then
+                [error] = CType(db.GetParameterValue(cmd, "@error"), String)
+            End If
+            Return result
+        Catch e As Exception
+            Throw e
+        Finally
+            If transaction Is Nothing Then
+                If Not cmd.Connection Is Nothing Then
+                    If cmd.Connection.State = ConnectionState.Open Then
+                        cmd.Connection.Close()
+                    End If
+                End If
+            End If
+        End Try
+
+    End Function
+
+    ''' <summary>
     ''' Runs without a transaction against the default configured database. p_accountheadids is a
     ''' plain string and is passed on without any parsing or checking.
     ''' </summary>

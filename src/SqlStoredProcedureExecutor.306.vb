@@ -540,6 +540,56 @@ Partial Public Class SqlStoredProcedureExecutor
 #Region "pr_x_r_callDepositAccounts"
 
     '  Call Deposit Ladger
+    Public Shared Function pr_x_r_callDepositAccounts(transaction As System.Data.Common.DbTransaction,
+    ByRef return_value As System.Nullable(Of Int32), p_trdate As System.Nullable(Of DateTime),
+    ByRef [error] As String, debug As System.Nullable(Of Boolean),
+    ByVal ConnectionStringName As String) As System.Data.DataSet
+        Dim db As Database = Nothing
+        If String.IsNullOrEmpty(ConnectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(ConnectionStringName)
+        End If
+        Dim oCmd As System.Data.Common.DbCommand = db.GetStoredProcCommand("pr_x_r_callDepositAccounts")
+        db.AddParameter(oCmd, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If p_trdate.HasValue = True Then
+            db.AddParameter(oCmd, "@p_trDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_trdate)
+        Else
+            db.AddParameter(oCmd, "@p_trDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+        db.AddParameter(oCmd, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        oCmd.Parameters("@error").Size = 4000
+        If debug.HasValue = True Then
+            db.AddParameter(oCmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(oCmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, System.DBNull.Value)
+        End If
+        Try
+            oCmd.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim ds As DataSet
+            If transaction Is Nothing Then
+                ds = db.ExecuteDataSet(oCmd)
+            Else
+                ds = db.ExecuteDataSet(oCmd, transaction)
+            End If
+            If Not IsDBNull(db.GetParameterValue(oCmd, "@RETURN_VALUE")) Then
+                return_value = DirectCast(db.GetParameterValue(oCmd, "@RETURN_VALUE"), System.Nullable(Of Int32))
+            End If
+            If Not IsDBNull(db.GetParameterValue(oCmd, "@error")) Then
+                [error] = CStr(db.GetParameterValue(oCmd, "@error"))
+            End If
+            Return ds
+        Catch generatedExceptionName As Exception
+            Dim ex As Exception = generatedExceptionName
+            Throw ex
+        Finally
+            If transaction Is Nothing AndAlso oCmd.Connection IsNot Nothing AndAlso oCmd.Connection.State = ConnectionState.Open Then
+                oCmd.Connection.Close()
+            End If
+        End Try
+    End Function
+
+    '  Call Deposit Ladger
     Public Shared Function pr_x_r_callDepositAccounts(ByRef return_value As System.Nullable(Of Int32),
     p_trdate As System.Nullable(Of DateTime), ByRef [error] As String, debug As System.Nullable(Of Boolean)) As System.Data.DataSet
         ' No transaction and the default connection string.

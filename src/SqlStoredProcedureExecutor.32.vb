@@ -472,6 +472,69 @@ Partial Public Class SqlStoredProcedureExecutor
 #Region " Pr_x_r_GetTermDepositRegister "
 
 	''' <summary>Executes Pr_x_r_GetTermDepositRegister </summary>
+	Public Shared Function Pr_x_r_GetTermDepositRegister(transaction As System.Data.Common.DbTransaction, ByRef return_value As Nullable(Of Integer), p_accountheadid As Nullable(Of Integer), p_fromdate As Nullable(Of DateTime), p_todate As Nullable(Of DateTime), ByRef [error] As String, debug As Nullable(Of Boolean), connectionStringName As String) As DataSet
+		Dim db As Database
+
+		If (String.IsNullOrEmpty(connectionStringName)) Then
+			db = DatabaseFactory.CreateDatabase(Pelravia.Practices.EnterpriseLibrary.Data.ConfigManager.ConnectionStringName)
+		Else
+			db = DatabaseFactory.CreateDatabase(connectionStringName)
+		End If
+
+		Dim dbCommand As System.Data.Common.DbCommand = db.GetStoredProcCommand("Pr_x_r_GetTermDepositRegister")
+
+		db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+		If p_accountheadid.HasValue Then
+			db.AddParameter(dbCommand, "@p_accountHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_accountheadid)
+		Else
+			db.AddParameter(dbCommand, "@p_accountHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		If p_fromdate.HasValue Then
+			db.AddParameter(dbCommand, "@p_fromDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_fromdate)
+		Else
+			db.AddParameter(dbCommand, "@p_fromDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		If p_todate.HasValue Then
+			db.AddParameter(dbCommand, "@p_toDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_todate)
+		Else
+			db.AddParameter(dbCommand, "@p_toDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+		dbCommand.Parameters("@error").Size = 4000
+		If debug.HasValue Then
+			db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+		Else
+			db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		Try
+			dbCommand.CommandTimeout = Pelravia.Practices.EnterpriseLibrary.Data.ConfigManager.CommandTimeOut
+
+			Dim returnValue As DataSet
+			If transaction Is Nothing Then
+				returnValue = db.ExecuteDataSet(dbCommand)
+			Else
+				returnValue = db.ExecuteDataSet(dbCommand, transaction)
+			End If
+
+			If Not IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE")) Then
+				return_value = CType(db.GetParameterValue(dbCommand, "@RETURN_VALUE"), Nullable(Of Int32))
+			End If
+			If Not IsDBNull(db.GetParameterValue(dbCommand, "@error")) Then
+				[error] = CType(db.GetParameterValue(dbCommand, "@error"), String)
+			End If
+
+			Return returnValue
+		Catch ex As Exception
+			Throw ex
+		Finally
+			If transaction Is Nothing AndAlso Not dbCommand.Connection Is Nothing AndAlso dbCommand.Connection.State = ConnectionState.Open Then
+				dbCommand.Connection.Close()
+			End If
+		End Try
+	End Function
+
+	''' <summary>Executes Pr_x_r_GetTermDepositRegister </summary>
 	Public Shared Function Pr_x_r_GetTermDepositRegister(ByRef return_value As Nullable(Of Integer), p_accountheadid As Nullable(Of Integer), p_fromdate As Nullable(Of DateTime), p_todate As Nullable(Of DateTime), ByRef [error] As String, debug As Nullable(Of Boolean)) As DataSet
 		' Forwards with no transaction and no connection name, so the configured default
 		' database is used outside any transaction.

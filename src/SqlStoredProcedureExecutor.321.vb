@@ -680,6 +680,56 @@ Partial Public Class SqlStoredProcedureExecutor
 #Region " pr_x_r_getPurposeWiseClassificationOfAdvances "
 
     ''' <summary>
+    ''' Gets the <seealso cref="DataSet"/> by executing the procedure pr_x_r_getPurposeWiseClassificationOfAdvances.
+    ''' </summary>
+    ''' <param name="return_value">Represents the <c>Nullable&lt;Int32&gt;</c> return value.</param>
+    ''' <param name="p_asondate">Maps to the parameter <c>@p_asOnDate</c> of data type <c>DateTime</c>.</param>
+    ''' <param name="debug">Maps to the parameter <c>@debug</c> of data type <c>Boolean</c>.</param>
+    ''' <returns>DataSet;</returns>
+    Public Shared Function pr_x_r_getPurposeWiseClassificationOfAdvances(transaction As DbTransaction, ByRef return_value As System.Nullable(Of Int32), p_asondate As System.Nullable(Of DateTime), debug As System.Nullable(Of Boolean), connectionStringName As String) As DataSet
+
+        Dim db As Database
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(Practices.EnterpriseLibrary.Data.ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim command As DbCommand = db.GetStoredProcCommand("pr_x_r_getPurposeWiseClassificationOfAdvances")
+        db.AddParameter(command, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If p_asondate IsNot Nothing Then
+            db.AddParameter(command, "@p_asOnDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_asondate)
+        Else
+            db.AddParameter(command, "@p_asOnDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If debug IsNot Nothing Then
+            db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        Try
+            command.CommandTimeout = Practices.EnterpriseLibrary.Data.ConfigManager.CommandTimeOut
+            Dim results As DataSet
+            If (transaction Is Nothing) Then
+                results = db.ExecuteDataSet(command)
+            Else
+                results = db.ExecuteDataSet(command, transaction)
+            End If
+
+            If Not IsDBNull(db.GetParameterValue(command, "@RETURN_VALUE")) Then
+                return_value = CType(db.GetParameterValue(command, "@RETURN_VALUE"), System.Nullable(Of Int32))
+            End If
+
+            Return results
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing AndAlso command.Connection IsNot Nothing AndAlso command.Connection.State = System.Data.ConnectionState.Open Then
+                command.Connection.Close()
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Forwards with no transaction and the configured default connection; return_value is passed
     ''' on ByRef.
     ''' </summary>

@@ -746,6 +746,91 @@ Partial Public Class SqlStoredProcedureExecutor
 #Region "pr_x_r_headWiseTransactionJournal"
 
 	''' <summary>
+	''' See <see cref="pr_x_r_headWiseTransactionJournal(DbTransaction, Nullable(Of Int32), Nullable(Of Int32), Nullable(Of DateTime), ByRef String, Nullable(Of Boolean))"/>.
+	''' </summary>
+	Public Overloads Shared Function pr_x_r_headWiseTransactionJournal( _
+		transaction As DbTransaction, _
+		ByRef return_value As Nullable(Of Int32), _
+		p_accountheadid As Nullable(Of Int32), _
+		p_transactiondate As Nullable(Of DateTime), _
+		ByRef [error] As String, _
+		debug As Nullable(Of Boolean), _
+		connectionStringName As String _
+	) As DataSet
+
+		Dim db As Database = Nothing
+		If String.IsNullOrEmpty(connectionStringName) Then
+			db = DatabaseFactory.CreateDatabase( _
+			ConfigManager.ConnectionStringName)
+		Else
+			db = DatabaseFactory.CreateDatabase(connectionStringName)
+		End If
+		Dim cmd As DbCommand
+		cmd = db.GetStoredProcCommand("pr_x_r_headWiseTransactionJournal")
+		db.AddParameter( _
+			cmd, _
+			"@RETURN_VALUE", _
+			DbType.Int32, _
+			ParameterDirection.ReturnValue, _
+			"", _
+			DataRowVersion.Current, _
+			return_value)
+		If p_accountheadid.HasValue Then
+			db.AddParameter(cmd, "@p_accountHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_accountheadid)
+		Else
+			db.AddParameter(cmd, "@p_accountHeadId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		If p_transactiondate.HasValue Then
+			db.AddParameter(cmd, "@p_transactionDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_transactiondate)
+		Else
+			db.AddParameter(cmd, "@p_transactionDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		db.AddParameter( _
+			cmd, _
+			"@error", _
+			DbType.AnsiString, _
+			ParameterDirection.InputOutput, _
+			"", _
+			DataRowVersion.Current, _
+			[error])
+		cmd.Parameters("@error").Size = 4000
+		If debug.HasValue Then
+			db.AddParameter(cmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+		Else
+			db.AddParameter(cmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+		Try
+
+			cmd.CommandTimeout = ConfigManager.CommandTimeOut
+
+			Dim returnValue As DataSet
+			If (transaction Is Nothing) Then
+				returnValue = db.ExecuteDataSet(cmd)
+			Else
+				returnValue = db.ExecuteDataSet(cmd, transaction)
+			End If
+			If (Not IsDBNull(db.GetParameterValue(cmd, "@RETURN_VALUE"))) Then
+				return_value = CType(db.GetParameterValue(cmd, "@RETURN_VALUE"), Global.System.Nullable(Of Global.System.Int32))
+			End If
+
+			If (Not IsDBNull(db.GetParameterValue(cmd, "@error"))) Then
+				[error] = CType(db.GetParameterValue(cmd, "@error"), Global.System.String)
+			End If
+
+			Return returnValue
+
+		Catch ex As Exception
+			Throw ex
+		Finally
+			If ((transaction Is Nothing) AndAlso ((Not cmd.Connection Is Nothing) AndAlso (cmd.Connection.State = ConnectionState.Open))) Then
+				cmd.Connection.Close()
+			End If
+
+		End Try
+
+	End Function
+
+	''' <summary>
 	''' See <see cref="pr_x_r_headWiseTransactionJournal(Nullable(Of Int32), Nullable(Of Int32), Nullable(Of DateTime), ByRef String, Nullable(Of Boolean))"/>.
 	''' </summary>
 	Public Overloads Shared Function pr_x_r_headWiseTransactionJournal( _

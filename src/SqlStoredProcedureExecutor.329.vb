@@ -415,6 +415,62 @@ Public Partial Class SqlStoredProcedureExecutor
     End Function
 
     ''' <summary>
+    ''' Runs the dormant-account reactivation register for one account head. return_value and
+    ''' error change only when the call completes.
+    ''' </summary>
+    Public Shared Function pr_x_r_reactivationDormantAccountRegister(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As System.Nullable(Of Integer), ByVal p_accountheadid As System.Nullable(Of Integer), ByRef [error] As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As System.Data.DataSet
+
+        Dim db As Database
+
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+
+        Dim dbCommand As System.Data.Common.DbCommand = db.GetStoredProcCommand("pr_x_r_reactivationDormantAccountRegister")
+        db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, System.Data.ParameterDirection.ReturnValue, "", System.Data.DataRowVersion.Current, return_value)
+        If Not p_accountheadid Is Nothing Then
+            db.AddParameter(dbCommand, "@p_accountHeadId", DbType.Int32, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, p_accountheadid)
+        Else
+            db.AddParameter(dbCommand, "@p_accountHeadId", DbType.Int32, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, DBNull.Value)
+        End If
+        db.AddParameter(dbCommand, "@error", DbType.AnsiString, System.Data.ParameterDirection.InputOutput, "", System.Data.DataRowVersion.Current, [error])
+        dbCommand.Parameters("@error").Size = 4000
+        If Not debug Is Nothing Then
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, System.Data.ParameterDirection.Input, "", System.Data.DataRowVersion.Current, DBNull.Value)
+        End If
+        Try
+            dbCommand.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim dataSet As System.Data.DataSet
+
+            If transaction Is Nothing Then
+                dataSet = db.ExecuteDataSet(dbCommand)
+            Else
+                dataSet = db.ExecuteDataSet(dbCommand, transaction)
+            End If
+
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE")) Then
+                return_value = CType(db.GetParameterValue(dbCommand, "@RETURN_VALUE"), System.Nullable(Of Integer))
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@error")) Then
+                [error] = CType(db.GetParameterValue(dbCommand, "@error"), String)
+            End If
+            Return dataSet
+        Catch ex As Exception
+            Throw ex
+        Finally
+
+            If (transaction Is Nothing) AndAlso (Not dbCommand.Connection Is Nothing) AndAlso (dbCommand.Connection.State = ConnectionState.Open) Then
+                dbCommand.Connection.Close()
+            End If
+
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Runs the dormant-account reactivation register for one account head, outside any
     ''' transaction, on the default connection string.
     ''' </summary>

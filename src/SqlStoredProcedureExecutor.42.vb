@@ -596,6 +596,62 @@ Partial Public Class SqlStoredProcedureExecutor
     '''<summary>
     '''pr_a_getModules
     '''</summary>
+    Public Shared Function pr_a_getModules(ByVal transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), ByVal p_userid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+
+        ' Runs pr_a_getModules for one user and returns all its result sets.
+        Const spName As String = "pr_a_getModules"
+
+        Dim db As Microsoft.Practices.EnterpriseLibrary.Data.Database = If(String.IsNullOrEmpty(connectionStringName), DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName), DatabaseFactory.CreateDatabase(connectionStringName))
+        Dim command As DbCommand = db.GetStoredProcCommand(spName)
+
+        db.AddParameter(command, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+
+        If p_userid.HasValue Then
+            db.AddParameter(command, "@p_userId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_userid)
+        Else
+            db.AddParameter(command, "@p_userId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        db.AddParameter(command, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        command.Parameters("@error").Size = 4000
+        If debug.HasValue Then
+            db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(command, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        Try
+
+            command.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim returnValue As DataSet
+
+            If transaction Is Nothing Then
+                returnValue = db.ExecuteDataSet(command)
+            Else
+                returnValue = db.ExecuteDataSet(command, transaction)
+            End If
+            If Not IsDBNull(db.GetParameterValue(command, "@RETURN_VALUE")) Then
+                return_value = DirectCast(db.GetParameterValue(command, "@RETURN_VALUE"), Nullable(Of Integer))
+            End If
+            If Not IsDBNull(db.GetParameterValue(command, "@error")) Then
+                [error] = CStr(db.GetParameterValue(command, "@error"))
+            End If
+
+            Return returnValue
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing Then
+                If Not (command.Connection Is Nothing) AndAlso command.Connection.State = ConnectionState.Open Then
+                    command.Connection.Close()
+                End If
+            End If
+        End Try
+
+    End Function
+
+    '''<summary>
+    '''pr_a_getModules
+    '''</summary>
     Public Shared Function pr_a_getModules(ByRef return_value As Nullable(Of Integer), ByVal p_userid As Nullable(Of Integer), ByRef [error] As String, ByVal debug As Nullable(Of Boolean)) As DataSet
         ' Runs pr_a_getModules for one user with no transaction on the configured default
         ' connection.

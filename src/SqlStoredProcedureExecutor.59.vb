@@ -354,6 +354,75 @@ Partial Public Class SqlStoredProcedureExecutor
     End Function
 
     ''' <summary>
+    ''' Runs pr_b_ReportTemplet for a report id and as-on date and returns every result set it
+    ''' produces. Error text comes back through [error].
+    ''' </summary>
+    Public Shared Function pr_b_ReportTemplet(transaction As DbTransaction, ByRef return_value As Nullable(Of Integer), p_templetreportid As Nullable(Of Integer), p_asondate As Nullable(Of DateTime), p_formula As Nullable(Of Boolean), p_returntemptable As Nullable(Of Boolean), ByRef [error] As String, debug As Nullable(Of Boolean), connectionStringName As String) As DataSet
+        Dim db As Database
+
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+
+        Dim dbCommand As DbCommand = db.GetStoredProcCommand("pr_b_ReportTemplet")
+        db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If p_templetreportid.HasValue Then
+            db.AddParameter(dbCommand, "@p_templetReportId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_templetreportid)
+        Else
+            db.AddParameter(dbCommand, "@p_templetReportId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If p_asondate.HasValue Then
+            db.AddParameter(dbCommand, "@p_asOnDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_asondate)
+        Else
+            db.AddParameter(dbCommand, "@p_asOnDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If p_formula.HasValue Then
+            db.AddParameter(dbCommand, "@p_formula", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, p_formula)
+        Else
+            db.AddParameter(dbCommand, "@p_formula", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If p_returntemptable.HasValue Then
+            db.AddParameter(dbCommand, "@p_returntemptable", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, p_returntemptable)
+        Else
+            db.AddParameter(dbCommand, "@p_returntemptable", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        dbCommand.Parameters("@error").Size = 4000
+        If debug.HasValue Then
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+
+        Try
+            dbCommand.CommandTimeout = ConfigManager.CommandTimeOut
+            Dim ds As DataSet
+            If transaction Is Nothing Then
+                ds = db.ExecuteDataSet(dbCommand)
+            Else
+                ds = db.ExecuteDataSet(dbCommand, transaction)
+            End If
+
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE")) Then
+                return_value = db.GetParameterValue(dbCommand, "@RETURN_VALUE")
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@error")) Then
+                [error] = db.GetParameterValue(dbCommand, "@error")
+            End If
+
+            Return ds
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If transaction Is Nothing AndAlso Not dbCommand.Connection Is Nothing AndAlso dbCommand.Connection.State = ConnectionState.Open Then
+                dbCommand.Connection.Close()
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Overload with no transaction and the default connection. The report id, as-on date and
     ''' the two flags go to pr_b_ReportTemplet. Error text comes back through [error].
     ''' </summary>

@@ -521,6 +521,93 @@ Partial Public Class SqlStoredProcedureExecutor
 #Region "Generated Overloads"
 
     ''' <summary>
+    ''' Full overload that the shorter one delegates to. The maturity amount and error text
+    ''' are InputOutput values written back into the ByRef arguments when not NULL.
+    ''' </summary>
+    Public Shared Function pr_b_RdFdReadyRecknor_V2(ByVal transaction As System.Data.Common.DbTransaction, ByRef return_value As System.Nullable(Of Int32), ByVal p_accounttype As String, ByVal p_amount As System.Nullable(Of Decimal), ByVal p_interestrate As System.Nullable(Of Decimal), ByVal p_period As System.Nullable(Of Int32), ByVal p_periodunit As String, ByVal p_calculationmethod As System.Nullable(Of Int32), ByVal p_inttcalcfrequency As System.Nullable(Of Int32), ByRef p_out_maturityamount As System.Nullable(Of Decimal), ByRef [error] As String, ByVal debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
+        Dim db As Microsoft.Practices.EnterpriseLibrary.Data.Database
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+        End If
+        Dim sqlStatment As String = "pr_b_RdFdReadyRecknor_V2"
+        Dim dbCommand As DbCommand = db.GetStoredProcCommand(sqlStatment)
+        db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If (Not (p_accounttype) Is Nothing) Then
+            db.AddParameter(dbCommand, "@p_AccountType", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, p_accounttype)
+        Else
+            db.AddParameter(dbCommand, "@p_AccountType", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (p_amount.HasValue) Then
+            db.AddParameter(dbCommand, "@p_Amount", DbType.Currency, ParameterDirection.Input, "", DataRowVersion.Current, p_amount)
+        Else
+            db.AddParameter(dbCommand, "@p_Amount", DbType.Currency, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (p_interestrate.HasValue) Then
+            db.AddParameter(dbCommand, "@p_interestRate", DbType.Decimal, ParameterDirection.Input, "", DataRowVersion.Current, p_interestrate)
+        Else
+            db.AddParameter(dbCommand, "@p_interestRate", DbType.Decimal, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (p_period.HasValue) Then
+            db.AddParameter(dbCommand, "@p_period", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_period)
+        Else
+            db.AddParameter(dbCommand, "@p_period", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (Not (p_periodunit) Is Nothing) Then
+            db.AddParameter(dbCommand, "@p_PeriodUnit", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, p_periodunit)
+        Else
+            db.AddParameter(dbCommand, "@p_PeriodUnit", DbType.AnsiString, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (p_calculationmethod.HasValue) Then
+            db.AddParameter(dbCommand, "@p_CalculationMethod", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_calculationmethod)
+        Else
+            db.AddParameter(dbCommand, "@p_CalculationMethod", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        If (p_inttcalcfrequency.HasValue) Then
+            db.AddParameter(dbCommand, "@p_inttcalcfrequency", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_inttcalcfrequency)
+        Else
+            db.AddParameter(dbCommand, "@p_inttcalcfrequency", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        db.AddParameter(dbCommand, "@p_out_MaturityAmount", DbType.Currency, ParameterDirection.InputOutput, "", DataRowVersion.Current, p_out_maturityamount)
+        db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        dbCommand.Parameters("@error").Size = 4000
+        If (debug.HasValue) Then
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        Dim dataSet As DataSet
+        Try
+            dbCommand.CommandTimeout = ConfigManager.CommandTimeOut
+            If (transaction Is Nothing) Then
+                dataSet = db.ExecuteDataSet(dbCommand)
+            Else
+                dataSet = db.ExecuteDataSet(dbCommand, transaction)
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE")) Then
+                return_value = CType(db.GetParameterValue(dbCommand, "@RETURN_VALUE"), Global.System.Nullable(Of Int32))
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@p_out_MaturityAmount")) Then
+                p_out_maturityamount = CType(db.GetParameterValue(dbCommand, "@p_out_MaturityAmount"), Global.System.Nullable(Of Decimal))
+            End If
+            If Not IsDBNull(db.GetParameterValue(dbCommand, "@error")) Then
+                [error] = CType(db.GetParameterValue(dbCommand, "@error"), String)
+            End If
+
+            Return dataSet
+        Catch ex As Exception
+            Throw ex
+        Finally
+            If (transaction Is Nothing) Then
+                If (dbCommand.Connection IsNot Nothing) Then
+                    If (dbCommand.Connection.State = ConnectionState.Open) Then dbCommand.Connection.Close()
+                End If
+            End If
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Maturity calculator for the given account type, amount, rate, period and unit. It runs
     ''' without a transaction on the default connection. p_out_maturityamount and error are
     ''' ByRef and are forwarded to the full overload, which writes back the computed maturity

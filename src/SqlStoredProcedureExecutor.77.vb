@@ -424,6 +424,56 @@ Partial Public Class SqlStoredProcedureExecutor
 
 	End Function
 	''' <summary>
+	''' Runs pr_d_GetFDSchemeForRecknor with no business inputs. The schemes come back in the dataset,
+	''' and the outcome comes back through return_value and error.
+	''' </summary>
+	Public Shared Function pr_d_GetFDSchemeForRecknor(transaction As DbTransaction, ByRef return_value As System.Nullable(Of System.Int32), ByRef [error] As String, debug As System.Nullable(Of System.Boolean), connectionStringName As String) As DataSet
+		Dim db As Database
+		If String.IsNullOrEmpty(connectionStringName) Then
+			db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+		Else
+			db = DatabaseFactory.CreateDatabase(connectionStringName)
+		End If
+
+		Dim dbCommand As DbCommand
+
+		dbCommand = db.GetStoredProcCommand("pr_d_GetFDSchemeForRecknor")
+
+		db.AddParameter(dbCommand, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+		db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+		dbCommand.Parameters("@error").Size = 4000
+		If debug.HasValue Then
+			db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+		Else
+			db.AddParameter(dbCommand, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		Dim dataSetValue As DataSet
+		Try
+			dbCommand.CommandTimeout = ConfigManager.CommandTimeOut
+			If transaction Is Nothing Then
+				dataSetValue = db.ExecuteDataSet(dbCommand)
+			Else
+				dataSetValue = db.ExecuteDataSet(dbCommand, transaction)
+			End If
+			If Not IsDBNull(db.GetParameterValue(dbCommand, "@RETURN_VALUE")) Then
+				return_value = db.GetParameterValue(dbCommand, "@RETURN_VALUE")
+			End If
+			If Not IsDBNull(db.GetParameterValue(dbCommand, "@error")) Then
+				[error] = db.GetParameterValue(dbCommand, "@error")
+			End If
+			Return dataSetValue
+		Catch ex As Exception
+			Throw ex
+		Finally
+			If transaction Is Nothing AndAlso dbCommand.Connection IsNot Nothing AndAlso dbCommand.Connection.State = ConnectionState.Open Then
+				dbCommand.Connection.Close()
+			End If
+		End Try
+
+	End Function
+
+	''' <summary>
 	''' Same overload pattern. Passing Nothing for the transaction gives the call its own
 	''' connection, and passing Nothing for the connection string name selects the default database.
 	''' </summary>

@@ -678,6 +678,69 @@ Partial Public Class SqlStoredProcedureExecutor
     '/// This method provides access to stored procedure "pr_h_GetNextOfKins".
     '/// Note, all IN(Input) and INOUT (Input & Output parameters) must be passed in.
     '/// </summary>
+    Public Shared Function pr_h_GetNextOfKins(ByVal transaction As DbTransaction, ByRef return_value As Int32?, ByVal employeeid As Int32?, ByRef [error] As String, ByVal debug As Boolean?, ByVal connectionStringName As String) As DataSet
+
+        Dim db As Database = Nothing
+
+        If String.IsNullOrEmpty(connectionStringName) Then
+            db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+        Else
+            db = DatabaseFactory.CreateDatabase(connectionStringName)
+
+        End If
+
+        Dim comm As DbCommand = db.GetStoredProcCommand("pr_h_GetNextOfKins")
+        db.AddParameter(comm, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If employeeid.HasValue Then
+            db.AddParameter(comm, "@employeeId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, employeeid)
+        Else
+            db.AddParameter(comm, "@employeeId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        db.AddParameter(comm, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        comm.Parameters("@error").Size = 4000
+        If debug.HasValue Then
+            db.AddParameter(comm, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+        Else
+            db.AddParameter(comm, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
+        Try
+
+            comm.CommandTimeout = ConfigManager.CommandTimeOut
+
+            Dim results As DataSet
+            If transaction Is Nothing Then
+                results = db.ExecuteDataSet(comm)
+            Else
+                results = db.ExecuteDataSet(comm, transaction)
+            End If
+
+            If Not IsDBNull(db.GetParameterValue(comm, "@RETURN_VALUE")) Then
+                return_value = CType(db.GetParameterValue(comm, "@RETURN_VALUE"), Int32?)
+            End If
+            If Not IsDBNull(db.GetParameterValue(comm, "@error")) Then
+                [error] = CType(db.GetParameterValue(comm, "@error"), String)
+            End If
+
+            Return results
+
+        Catch e As Exception
+            Throw e
+        Finally
+            If transaction Is Nothing Then
+                If comm.Connection IsNot Nothing Then
+                    If (comm.Connection.State = ConnectionState.Open) Then
+                        comm.Connection.Close()
+                    End If
+                End If
+            End If
+        End Try
+
+    End Function
+
+    '/// <summary>
+    '/// This method provides access to stored procedure "pr_h_GetNextOfKins".
+    '/// Note, all IN(Input) and INOUT (Input & Output parameters) must be passed in.
+    '/// </summary>
     Public Shared Function pr_h_GetNextOfKins(ByRef return_value As Int32?, ByVal employeeid As Int32?, ByRef [error] As String, ByVal debug As Boolean?) As DataSet
         ' Passes Nothing for the transaction and the connection name, so the call uses the
         ' configured default database on its own connection.

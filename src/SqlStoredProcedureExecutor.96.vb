@@ -473,6 +473,90 @@ Partial Public Class SqlStoredProcedureExecutor
 		End Try
 	End Function
 	''' <summary>
+	''' Runs pr_i_DepriciationCalculation as on a date for an inventory category and branch, with the
+	''' given method and type.
+	''' </summary>
+	Public Shared Function pr_i_DepriciationCalculation(ByVal transaction as DbTransaction, ByRef return_value As Nullable(Of Integer),  ByVal p_asondate As Nullable(Of DateTime), ByVal p_inventorycategoryid As Nullable(Of Integer), ByVal p_branchid As Nullable(Of Integer), ByVal p_method As Nullable(Of Integer), ByVal p_type As Nullable(Of Integer), ByRef [error] As string,  ByVal debug As Nullable(Of Boolean), connectionStringName as string) As DataSet
+
+		Dim db As Database
+		If String.IsNullOrEmpty(connectionStringName) Then
+			db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
+		Else
+			db = DatabaseFactory.CreateDatabase(connectionStringName)
+		End If
+		Dim pr_i_DepriciationCalculationCmd As DbCommand = db.GetStoredProcCommand( "pr_i_DepriciationCalculation")
+
+		db.AddParameter(pr_i_DepriciationCalculationCmd, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+
+		If p_asondate.HasValue Then
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_asOnDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, p_asondate)
+		Else
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_asOnDate", DbType.DateTime, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		If p_inventorycategoryid.HasValue Then
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_InventoryCategoryId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_inventorycategoryid)
+		Else
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_InventoryCategoryId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		If p_branchid.HasValue Then
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_BranchId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_branchid)
+		Else
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_BranchId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		If p_method.HasValue Then
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_method", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_method)
+		Else
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_method", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		If p_type.HasValue Then
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_type", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_type)
+		Else
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@p_type", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		db.AddParameter(pr_i_DepriciationCalculationCmd, "@error", DbType.AnsiString, ParameterDirection.InputOutput,  "", DataRowVersion.Current, [error])
+		pr_i_DepriciationCalculationCmd.Parameters("@error").Size = 4000
+
+		If debug.HasValue Then
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, debug)
+		Else
+			db.AddParameter(pr_i_DepriciationCalculationCmd, "@debug", DbType.Boolean, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+		End If
+
+		Try
+			pr_i_DepriciationCalculationCmd.CommandTimeout = ConfigManager.CommandTimeOut
+			Dim dataSetRecords As DataSet
+			If transaction is Nothing Then
+				dataSetRecords = db.ExecuteDataSet(pr_i_DepriciationCalculationCmd)
+			Else
+				dataSetRecords = db.ExecuteDataSet(pr_i_DepriciationCalculationCmd, transaction)
+			End If
+
+			If Not IsDBNull(db.GetParameterValue(pr_i_DepriciationCalculationCmd, "@RETURN_VALUE")) Then
+				return_value = db.GetParameterValue(pr_i_DepriciationCalculationCmd, "@RETURN_VALUE")
+			End If
+
+			If Not IsDBNull(db.GetParameterValue(pr_i_DepriciationCalculationCmd, "@error")) Then
+				[error] = db.GetParameterValue(pr_i_DepriciationCalculationCmd, "@error")
+			End If
+			Return dataSetRecords
+
+		Catch commandException As Exception
+			Throw commandException
+		Finally
+			If transaction Is Nothing Then
+				If (Not (pr_i_DepriciationCalculationCmd.Connection) Is Nothing) AndAlso (pr_i_DepriciationCalculationCmd.Connection.State = ConnectionState.Open) Then
+					pr_i_DepriciationCalculationCmd.Connection.Close
+				End If
+			End If
+		End Try
+	End Function
+
+	''' <summary>
 	''' Runs pr_i_DepriciationCalculation on the default connection, without a transaction.
 	''' </summary>
 	Public Shared Function pr_i_DepriciationCalculation( ByRef return_value As Nullable(Of Integer),  ByVal p_asondate As Nullable(Of DateTime), ByVal p_inventorycategoryid As Nullable(Of Integer), ByVal p_branchid As Nullable(Of Integer), ByVal p_method As Nullable(Of Integer), ByVal p_type As Nullable(Of Integer), ByRef [error] As string,  ByVal debug As Nullable(Of Boolean)) As DataSet

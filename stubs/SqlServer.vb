@@ -55,9 +55,18 @@ Namespace StandIn
             Return If(result, New DataSet())
         End Function
 
-        ''' <summary>The T-SQL tail of a generated insert becomes SQLite's last inserted row id.</summary>
+        ''' <summary>What T-SQL reads otherwise than SQLite: the tail of a generated insert becomes SQLite's last
+        ''' inserted row id, Limit (a keyword of SQLite only) a column name, and a date written as text the
+        ''' form in which the stand-in stores dates.</summary>
         Friend Shared Function Translate(query As String) As String
-            Return Regex.Replace(query, "\s+select\s+scope_identity\(\)\s*$", "; select last_insert_rowid()", RegexOptions.IgnoreCase)
+            query = Regex.Replace(query, "\s+select\s+scope_identity\(\)\s*$", "; select last_insert_rowid()", RegexOptions.IgnoreCase)
+            query = Regex.Replace(query, "(?<![\[\w@'])Limit\b(?=\s*[=<>,)])", "[Limit]", RegexOptions.IgnoreCase)
+            Return Regex.Replace(query, "'\d{1,4}[-/.]\d{1,2}[-/.]\d{1,4}( [\d:.]+( [AP]M)?)?'",
+                Function(literal)
+                    Dim value As DateTime
+                    If Not DateTime.TryParse(literal.Value.Trim("'"c), value) Then Return literal.Value
+                    Return "'" & value.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
+                End Function)
         End Function
 
         ''' <summary>Reads every result set, each column typed as SQL Server's client would type it.</summary>

@@ -62,7 +62,7 @@ create table [a_CashierLimit] (
 );
 
 create table [a_Menus] (
-    [MenuId] integer primary key,
+    [MenuId] decimal primary key,
     [ModuleId] int,
     [MenuCaption] nvarchar,
     [Description] nvarchar,
@@ -81,6 +81,7 @@ create table [a_Menus] (
     [BankReportNo] nvarchar,
     [MenuCode] int
 );
+create trigger [a_Menus identity] after insert on [a_Menus] when new.[MenuId] is null begin update [a_Menus] set [MenuId] = new.rowid where rowid = new.rowid; end;
 
 create table [a_Module] (
     [ModuleId] integer primary key,
@@ -94,7 +95,7 @@ create table [a_Module] (
 );
 
 create table [a_ResponsibilityRights] (
-    [ResponsibilityRightsId] integer primary key,
+    [ResponsibilityRightsId] decimal primary key,
     [MenuId] decimal,
     [ResponsibilityId] int,
     [CreatedBy] int,
@@ -102,6 +103,7 @@ create table [a_ResponsibilityRights] (
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [a_ResponsibilityRights identity] after insert on [a_ResponsibilityRights] when new.[ResponsibilityRightsId] is null begin update [a_ResponsibilityRights] set [ResponsibilityRightsId] = new.rowid where rowid = new.rowid; end;
 
 create table [a_ResponsibilityRightsHistory] (
     [ResponsibilityRightsHistoryId] integer primary key,
@@ -127,7 +129,7 @@ create table [a_ResponsibilityUser] (
 );
 
 create table [a_Role] (
-    [RoleId] integer primary key,
+    [RoleId] decimal primary key,
     [RoleName] nvarchar,
     [DesignationId] int,
     [ModuleId] int,
@@ -136,9 +138,10 @@ create table [a_Role] (
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [a_Role identity] after insert on [a_Role] when new.[RoleId] is null begin update [a_Role] set [RoleId] = new.rowid where rowid = new.rowid; end;
 
 create table [a_RoleOnMenu] (
-    [RoleMenuId] integer primary key,
+    [RoleMenuId] decimal primary key,
     [RoleId] decimal,
     [MenuId] decimal,
     [CreatedBy] int,
@@ -147,9 +150,10 @@ create table [a_RoleOnMenu] (
     [LastModifiedOn] datetime,
     [msrepl_tran_version] uniqueidentifier
 );
+create trigger [a_RoleOnMenu identity] after insert on [a_RoleOnMenu] when new.[RoleMenuId] is null begin update [a_RoleOnMenu] set [RoleMenuId] = new.rowid where rowid = new.rowid; end;
 
 create table [a_User] (
-    [UserId] integer primary key,
+    [UserId] decimal primary key,
     [LoginName] nvarchar,
     [Password] varbinary,
     [OrgElementId] int,
@@ -167,9 +171,10 @@ create table [a_User] (
     [IsSelfAuthorisationAllowed] bit,
     [CCODLimit] decimal
 );
+create trigger [a_User identity] after insert on [a_User] when new.[UserId] is null begin update [a_User] set [UserId] = new.rowid where rowid = new.rowid; end;
 
 create table [a_UserInModule] (
-    [UserInModuleId] integer primary key,
+    [UserInModuleId] decimal primary key,
     [UserId] decimal,
     [ModuleId] int,
     [CreatedBy] int,
@@ -177,9 +182,10 @@ create table [a_UserInModule] (
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [a_UserInModule identity] after insert on [a_UserInModule] when new.[UserInModuleId] is null begin update [a_UserInModule] set [UserInModuleId] = new.rowid where rowid = new.rowid; end;
 
 create table [a_UserRights] (
-    [UserRightsId] integer primary key,
+    [UserRightsId] decimal primary key,
     [UserId] decimal,
     [MenuId] decimal,
     [RoleId] decimal,
@@ -190,6 +196,7 @@ create table [a_UserRights] (
     [ResponsibilityRightsId] int,
     [msrepl_tran_version] uniqueidentifier
 );
+create trigger [a_UserRights identity] after insert on [a_UserRights] when new.[UserRightsId] is null begin update [a_UserRights] set [UserRightsId] = new.rowid where rowid = new.rowid; end;
 
 create table [a_UserRightsHistory] (
     [UserRightsHistoryId] integer primary key,
@@ -1141,7 +1148,7 @@ create table [b_LoginPolicy] (
 );
 
 create table [b_MachineTransactionMapping] (
-    [MachineTransactionMappingId] integer primary key,
+    [MachineTransactionMappingId] decimal primary key,
     [OrgelementId] decimal,
     [MacAddress] nvarchar,
     [IsCashierTerminal] bit,
@@ -1151,6 +1158,7 @@ create table [b_MachineTransactionMapping] (
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [b_MachineTransactionMapping identity] after insert on [b_MachineTransactionMapping] when new.[MachineTransactionMappingId] is null begin update [b_MachineTransactionMapping] set [MachineTransactionMappingId] = new.rowid where rowid = new.rowid; end;
 
 create table [b_MemberType] (
     [MemberId] integer primary key,
@@ -3031,6 +3039,24 @@ create table [g_Relation] (
     [IsSysEntry] bit
 );
 
+create table [g_ReportSettings] (
+    [ReportId] integer primary key,
+    [ModuleId] int,
+    [ParentReportId] int,
+    [MenuCaption] nvarchar,
+    [Heading] nvarchar,
+    [Description] nvarchar,
+    [MelleLioReportNo] nvarchar,
+    [BankReportNo] nvarchar,
+    [NavigateUrl] nvarchar,
+    [IsActive] bit,
+    [CreatedBy] int,
+    [CreatedOn] datetime,
+    [LastModifiedBy] int,
+    [LastModifiedOn] datetime,
+    [SequenceNumber] int
+);
+
 create table [g_ServiceMaster] (
     [ServiceId] integer primary key,
     [NAME] nvarchar,
@@ -4097,16 +4123,17 @@ create table [LCPaymentDetail] (
 );
 
 create table [l_Author] (
-    [AuthorId] integer primary key,
+    [AuthorId] decimal primary key,
     [AuthorName] nvarchar,
     [CreatedBy] int,
     [CreatedOn] datetime,
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [l_Author identity] after insert on [l_Author] when new.[AuthorId] is null begin update [l_Author] set [AuthorId] = new.rowid where rowid = new.rowid; end;
 
 create table [l_Category] (
-    [CategoryId] integer primary key,
+    [CategoryId] decimal primary key,
     [CategoryName] nvarchar,
     [IssueDays] decimal,
     [CreatedBy] int,
@@ -4114,9 +4141,10 @@ create table [l_Category] (
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [l_Category identity] after insert on [l_Category] when new.[CategoryId] is null begin update [l_Category] set [CategoryId] = new.rowid where rowid = new.rowid; end;
 
 create table [l_Item] (
-    [ItemId] integer primary key,
+    [ItemId] decimal primary key,
     [CategoryId] decimal,
     [AuthorId] decimal,
     [LanguageId] decimal,
@@ -4141,9 +4169,10 @@ create table [l_Item] (
     [PlaceOfPublication] nvarchar,
     [PurchaseDate] datetime
 );
+create trigger [l_Item identity] after insert on [l_Item] when new.[ItemId] is null begin update [l_Item] set [ItemId] = new.rowid where rowid = new.rowid; end;
 
 create table [l_ItemTransaction] (
-    [ItemTransactionId] integer primary key,
+    [ItemTransactionId] decimal primary key,
     [EmployeeId] int,
     [Description] nvarchar,
     [UserID] decimal,
@@ -4159,33 +4188,37 @@ create table [l_ItemTransaction] (
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [l_ItemTransaction identity] after insert on [l_ItemTransaction] when new.[ItemTransactionId] is null begin update [l_ItemTransaction] set [ItemTransactionId] = new.rowid where rowid = new.rowid; end;
 
 create table [l_ItemType] (
-    [ItemTypeId] integer primary key,
+    [ItemTypeId] decimal primary key,
     [ItemType] nvarchar,
     [CreatedBy] int,
     [CreatedOn] datetime,
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [l_ItemType identity] after insert on [l_ItemType] when new.[ItemTypeId] is null begin update [l_ItemType] set [ItemTypeId] = new.rowid where rowid = new.rowid; end;
 
 create table [l_Language] (
-    [LanguageId] integer primary key,
+    [LanguageId] decimal primary key,
     [Name] nvarchar,
     [CreatedBy] int,
     [CreatedOn] datetime,
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [l_Language identity] after insert on [l_Language] when new.[LanguageId] is null begin update [l_Language] set [LanguageId] = new.rowid where rowid = new.rowid; end;
 
 create table [l_Publisher] (
-    [PublisherID] integer primary key,
+    [PublisherID] decimal primary key,
     [PublisherName] nvarchar,
     [CreatedBy] int,
     [CreatedOn] datetime,
     [LastModifyBy] int,
     [LastModifiedOn] datetime
 );
+create trigger [l_Publisher identity] after insert on [l_Publisher] when new.[PublisherID] is null begin update [l_Publisher] set [PublisherID] = new.rowid where rowid = new.rowid; end;
 
 create table [oss_alm_Group] (
     [GroupId] integer primary key,
@@ -4329,6 +4362,424 @@ create table [psd_BGAppraisalData] (
     [BGAppraisalConfigId] int,
     [AnalysisDate] datetime,
     [DataValue] nvarchar
+);
+
+create table [psd_SSAnalysis] (
+    [SSAnalysisId] integer primary key,
+    [BankId] int,
+    [AnalysisDate] datetime,
+    [CashEquivalent] decimal,
+    [PerCashEquivalent] decimal,
+    [Bills] decimal,
+    [PerBills] decimal,
+    [QuotedInvestments] decimal,
+    [PerQuotedInvestments] decimal,
+    [LiquidAssets] decimal,
+    [PerLiquidAssets] decimal,
+    [BalNigerianBank] decimal,
+    [PerBalNigerianBank] decimal,
+    [BalOutNigerianBank] decimal,
+    [PerBalOutNigerianBank] decimal,
+    [BalOtherFls] decimal,
+    [PerBalOtherFls] decimal,
+    [ProvNonPref] decimal,
+    [PerProvNonPref] decimal,
+    [Totalbalance] decimal,
+    [PerTotalbalance] decimal,
+    [DirectLoanAdvGross] decimal,
+    [PerDirectLoanAdvGross] decimal,
+    [CummLnLossProv] decimal,
+    [PerCummLnLossProv] decimal,
+    [DirectLnAdvNet] decimal,
+    [PerDirectLnAdvNet] decimal,
+    [AdvUndFinLeaseNet] decimal,
+    [PerAdvUndFinLeaseNet] decimal,
+    [TotalLoanNet] decimal,
+    [PerTotalLoanNet] decimal,
+    [IntRecvAccInc] decimal,
+    [PerIntRecvAccInc] decimal,
+    [OthFacilities] decimal,
+    [PerOthFacilities] decimal,
+    [PrePayments] decimal,
+    [PerPrePayments] decimal,
+    [IntPaidAdv] decimal,
+    [PerIntPaidAdv] decimal,
+    [OthAccRecv] decimal,
+    [PerOthAccRecv] decimal,
+    [ProvDoubtAcc] decimal,
+    [PerProvDoubtAcc] decimal,
+    [TotalOthAssets] decimal,
+    [PerTotalOthAssets] decimal,
+    [RestrictFunds] decimal,
+    [PerRestrictFunds] decimal,
+    [UndConsSubAssoc] decimal,
+    [PerUndConsSubAssoc] decimal,
+    [OthLngTrmInvst] decimal,
+    [PerOthLngTrmInvst] decimal,
+    [TotOthLngTrmAssets] decimal,
+    [PerTotOthLngTrmAssets] decimal,
+    [FxdAsstOpLease] decimal,
+    [PerFxdAsstOpLease] decimal,
+    [PPEForOwn] decimal,
+    [PerPPEForOwn] decimal,
+    [GwillOthIntAsst] decimal,
+    [PerGwillOthIntAsst] decimal,
+    [TotFxdAsstIntan] decimal,
+    [PerTotFxdAsstIntan] decimal,
+    [TotalAssets] decimal,
+    [PerTotalAssets] decimal,
+    [AccDirCrSubAsst] decimal,
+    [PerAccDirCrSubAsst] decimal,
+    [GrntIndemnitiesAsst] decimal,
+    [PerGrntIndemnitiesAsst] decimal,
+    [OthContingentAsst] decimal,
+    [PerOthContingentAsst] decimal,
+    [TotContingentAsst] decimal,
+    [PerTotContingentAsst] decimal,
+    [TotAsstContingent] decimal,
+    [PerTotAsstContingent] decimal,
+    [ShareCapital] decimal,
+    [PerShareCapital] decimal,
+    [SharePremimum] decimal,
+    [PerSharePremimum] decimal,
+    [StatReserve] decimal,
+    [PerStatReserve] decimal,
+    [ExDiffReserve] decimal,
+    [PerExDiffReserve] decimal,
+    [DepForShares] decimal,
+    [PerDepForShares] decimal,
+    [ReserveForBonus] decimal,
+    [PerReserveForBonus] decimal,
+    [ReserveForGeneral] decimal,
+    [PerReserveForGeneral] decimal,
+    [Tier1Capital] decimal,
+    [PerTier1Capital] decimal,
+    [RevalueSurplus] decimal,
+    [PerRevalueSurplus] decimal,
+    [RedeemShare] decimal,
+    [PerRedeemShare] decimal,
+    [OthLngTrmLiab] decimal,
+    [PerOthLngTrmLiab] decimal,
+    [Tier2Capital] decimal,
+    [PerTier2Capital] decimal,
+    [DmndCurrAcc] decimal,
+    [PerDmndCurrAcc] decimal,
+    [SavingAccount] decimal,
+    [PerSavingAccount] decimal,
+    [Time_] decimal,
+    [PerTime] decimal,
+    [InterBankTakings] decimal,
+    [PerInterBankTakings] decimal,
+    [CustFxBalance] decimal,
+    [PerCustFxBalance] decimal,
+    [TotDepLiab] decimal,
+    [PerTotDepLiab] decimal,
+    [AccrRebates] decimal,
+    [PerAccrRebates] decimal,
+    [UnEarnIntDisc] decimal,
+    [PerUnEarnIntDisc] decimal,
+    [ProvForContigen] decimal,
+    [PerProvForContigen] decimal,
+    [TaxPayable] decimal,
+    [PerTaxPayable] decimal,
+    [DividendPayable] decimal,
+    [PerDividendPayable] decimal,
+    [OthAccPayable] decimal,
+    [PerOthAccPayable] decimal,
+    [TotOthLiab] decimal,
+    [PerTotOthLiab] decimal,
+    [TotCapLiab] decimal,
+    [PerTotCapLiab] decimal,
+    [AccDirCrSubCont] decimal,
+    [PerAccDirCrSubCont] decimal,
+    [GrntIndemnitiesCont] decimal,
+    [PerGrntIndemnitiesCont] decimal,
+    [OthContingents] decimal,
+    [PerOthContingents] decimal,
+    [TotContLiab] decimal,
+    [PerTotContLiab] decimal,
+    [TotCapLiabCont] decimal,
+    [PerTotCapLiabCont] decimal,
+    [Check_] decimal,
+    [PerCheck_] decimal,
+    [INCSTIntIncome] decimal,
+    [PerINCSTIntIncome] decimal,
+    [INCSTIntExpenses] decimal,
+    [PerINCSTIntExpenses] decimal,
+    [NetIntMarginB4LL] decimal,
+    [PerNetIntMarginB4LL] decimal,
+    [LnLossExpRecov] decimal,
+    [PerLnLossExpRecov] decimal,
+    [NetIntMarginAfterLL] decimal,
+    [PerNetIntMarginAfterLL] decimal,
+    [INCSTFrgnExchange] decimal,
+    [PerINCSTFrgnExchange] decimal,
+    [INCSTCommissions] decimal,
+    [PerINCSTCommissions] decimal,
+    [INCSTFeesOthIncome] decimal,
+    [PerINCSTFeesOthIncome] decimal,
+    [NetEarnings] decimal,
+    [PerNetEarnings] decimal,
+    [INCSTStaffCost] decimal,
+    [PerINCSTStaffCost] decimal,
+    [INCSTDepExpenses] decimal,
+    [PerINCSTDepExpenses] decimal,
+    [INCSTOthOpExpenses] decimal,
+    [PerINCSTOthOpExpenses] decimal,
+    [OperExpenses] decimal,
+    [PerOperExpenses] decimal,
+    [ProfitB4UnusualTax] decimal,
+    [PerProfitB4UnusualTax] decimal,
+    [INCSTUnusualIncome] decimal,
+    [PerINCSTUnusualIncome] decimal,
+    [INCSTUnusualExp] decimal,
+    [PerINCSTUnusualExp] decimal,
+    [ProfitB4TaxAfUsuItem] decimal,
+    [PerProfitB4TaxAfUsuItem] decimal,
+    [INCSTTaxExpenses] decimal,
+    [PerINCSTTaxExpenses] decimal,
+    [INCSTProfitAftTax] decimal,
+    [PerINCSTProfitAftTax] decimal,
+    [INCSTStatResv] decimal,
+    [PerINCSTStatResv] decimal,
+    [INCSTDebRedReserve] decimal,
+    [PerINCSTDebRedReserve] decimal,
+    [INCSTPropDividend] decimal,
+    [PerINCSTPropDividend] decimal,
+    [INCSTScripIssues] decimal,
+    [PerINCSTScripIssues] decimal,
+    [INCSTBonusIssue] decimal,
+    [PerINCSTBonusIssue] decimal,
+    [INCSTRetainedProfit] decimal,
+    [PerINCSTRetainedProfit] decimal,
+    [INCSTRetainedProfitBF] decimal,
+    [PerINCSTRetainedProfitBF] decimal,
+    [INCSTRetainedProfitCF] decimal,
+    [PerINCSTRetainedProfitCF] decimal,
+    [INCSTCheck] decimal,
+    [PerINCSTCheck] decimal,
+    [INCSTGrossEarnings] decimal,
+    [PerINCSTGrossEarnings] decimal,
+    [PRNetIntMargin] decimal,
+    [PerPRNetIntMargin] decimal,
+    [PRLLExpByIntInc] decimal,
+    [PerPRLLExpByIntInc] decimal,
+    [PROpExpByNetEarnings] decimal,
+    [PerPROpExpByNetEarnings] decimal,
+    [PRReturnOnAssets] decimal,
+    [PerPRReturnOnAssets] decimal,
+    [PRReturnOnEquity] decimal,
+    [PerPRReturnOnEquity] decimal,
+    [PRNetIntIncByTotLnNet] decimal,
+    [PerPRNetIntIncByTotLnNet] decimal,
+    [PRBreakEvenYield] decimal,
+    [PerPRBreakEvenYield] decimal,
+    [PRGrossEarnAsstYield] decimal,
+    [PerPRGrossEarnAsstYield] decimal,
+    [PROthIncByAdjOpInc] decimal,
+    [PerPROthIncByAdjOpInc] decimal,
+    [PRIntExpByTotLnNet] decimal,
+    [PerPRIntExpByTotLnNet] decimal,
+    [LRTotLnByTotAsstCont] decimal,
+    [PerLRTotLnByTotAsstCont] decimal,
+    [LRTotLnByTotDepLiab] decimal,
+    [PerLRTotLnByTotDepLiab] decimal,
+    [LRBalByTotDepLiab] decimal,
+    [PerLRBalByTotDepLiab] decimal,
+    [LRDmndDepByTotDep] decimal,
+    [PerLRDmndDepByTotDep] decimal,
+    [LRSavDepByTotDep] decimal,
+    [PerLRSavDepByTotDep] decimal,
+    [LRTimeDepByTotDep] decimal,
+    [PerLRTimeDepByTotDep] decimal,
+    [LRFrgnBBalByTotDep] decimal,
+    [PerLRFrgnBBalByTotDep] decimal,
+    [LRCustFxdBalByTotDep] decimal,
+    [PerLRCustFxdBalByTotDep] decimal,
+    [LRLiquidRatio] decimal,
+    [PerLRLiquidRatio] decimal,
+    [LRFundingRatio] decimal,
+    [PerLRFundingRatio] decimal,
+    [LRLrgLiabDependence] decimal,
+    [PerLRLrgLiabDependence] decimal,
+    [MPDLUnd1Month] decimal,
+    [PerMPDLUnd1Month] decimal,
+    [MPDL1To3Months] decimal,
+    [PerMPDL1To3Months] decimal,
+    [MPDL3To6Months] decimal,
+    [PerMPDL3To6Months] decimal,
+    [MPDL6To12Months] decimal,
+    [PerMPDL6To12Months] decimal,
+    [MPDLOvr12Months] decimal,
+    [PerMPDLOvr12Months] decimal,
+    [TotalLiabilities] decimal,
+    [PerTotalLiabilities] decimal,
+    [MPLAUnd1Month] decimal,
+    [PerMPLAUnd1Month] decimal,
+    [MPLA1To3Months] decimal,
+    [PerMPLA1To3Months] decimal,
+    [MPLA3To6Months] decimal,
+    [PerMPLA3To6Months] decimal,
+    [MPLA6To12Months] decimal,
+    [PerMPLA6To12Months] decimal,
+    [MPLA1To3Years] decimal,
+    [PerMPLA1To3Years] decimal,
+    [MPLAOvr3Years] decimal,
+    [PerMPLAOvr3Years] decimal,
+    [TotLoanAdvances] decimal,
+    [PerTotLoanAdvances] decimal,
+    [CCIUnd1Month] decimal,
+    [PerCCIUnd1Month] decimal,
+    [CCI1To3Months] decimal,
+    [PerCCI1To3Months] decimal,
+    [CCI3To6Months] decimal,
+    [PerCCI3To6Months] decimal,
+    [CCI6To12Months] decimal,
+    [PerCCI6To12Months] decimal,
+    [CCIOvr12Months] decimal,
+    [PerCCIOvr12Months] decimal,
+    [MCCIUnd1Month] decimal,
+    [PerMCCIUnd1Month] decimal,
+    [MCCI1To3Months] decimal,
+    [PerMCCI1To3Months] decimal,
+    [MCCI3To6Months] decimal,
+    [PerMCCI3To6Months] decimal,
+    [MCCI6To12Months] decimal,
+    [PerMCCI6To12Months] decimal,
+    [MCCIOvr12Months] decimal,
+    [PerMCCIOvr12Months] decimal,
+    [PerformingLoans] decimal,
+    [PerPerformingLoans] decimal,
+    [NPLSubStdLoans] decimal,
+    [PerNPLSubStdLoans] decimal,
+    [NPLDoubtLoans] decimal,
+    [PerNPLDoubtLoans] decimal,
+    [NPLLostLoans] decimal,
+    [PerNPLLostLoans] decimal,
+    [TotNonPerfLoans] decimal,
+    [PerTotNonPerfLoans] decimal,
+    [TotalLoans] decimal,
+    [PerTotalLoans] decimal,
+    [NPLByTotLnGross] decimal,
+    [PerNPLByTotLnGross] decimal,
+    [LLPByTotLnGross] decimal,
+    [PerLLPByTotLnGross] decimal,
+    [LLPByNPL] decimal,
+    [PerLLPByNPL] decimal,
+    [NPLByCapReserve] decimal,
+    [PerNPLByCapReserve] decimal,
+    [LoanYield] decimal,
+    [PerLoanYield] decimal,
+    [LoanLossChargeOff] decimal,
+    [PerLoanLossChargeOff] decimal,
+    [CARTier1Capital] decimal,
+    [PerCARTier1Capital] decimal,
+    [CARTier2Capital] decimal,
+    [PerCARTier2Capital] decimal,
+    [CARAdjCapital] decimal,
+    [PerCARAdjCapital] decimal,
+    [CARRiskWeightAsst] decimal,
+    [PerCARRiskWeightAsst] decimal,
+    [CARAdjCptlByRisWAsst] decimal,
+    [PerCARAdjCptlByRisWAsst] decimal,
+    [CARAdjCptlRatio] decimal,
+    [PerCARAdjCptlRatio] decimal,
+    [CARTotFxdAsstByCptl] decimal,
+    [PerCARTotFxdAsstByCptl] decimal,
+    [CARTCptlFormRatio] decimal,
+    [PerCARTCptlFormRatio] decimal,
+    [CARTDividPayout] decimal,
+    [PerCARTDividPayout] decimal,
+    [EBFundBased] decimal,
+    [PerEBFundBased] decimal,
+    [EBForeignExchange] decimal,
+    [PerEBForeignExchange] decimal,
+    [EBCommisions] decimal,
+    [PerEBCommisions] decimal,
+    [EBFeesOther] decimal,
+    [PerEBFeesOther] decimal,
+    [SIAvgEmployees] decimal,
+    [PerSIAvgEmployees] decimal,
+    [SIAvgStaffCTC] decimal,
+    [PerSIAvgStaffCTC] decimal,
+    [SINetEarnings] decimal,
+    [PerSINetEarnings] decimal,
+    [SICTCByNetEarnings] decimal,
+    [PerSICTCByNetEarnings] decimal,
+    [SICTCByOpExpenses] decimal,
+    [PerSICTCByOpExpenses] decimal,
+    [IRCAAdjCptWeiAsst] decimal,
+    [PerIRCAAdjCptWeiAsst] decimal,
+    [IRCATier1Cpt] decimal,
+    [PerIRCATier1Cpt] decimal,
+    [IRANPLByLoans] decimal,
+    [PerIRANPLByLoans] decimal,
+    [IRALLProvByLn] decimal,
+    [PerIRALLProvByLn] decimal,
+    [IRLLProvByNPLn] decimal,
+    [PerIRLLProvByNPLn] decimal,
+    [IRLLAByTotDep] decimal,
+    [PerIRLLAByTotDep] decimal,
+    [IRLTotLnBy] decimal,
+    [PerIRLTotLnBy] decimal,
+    [IRLDDByTotDep] decimal,
+    [PerIRLDDByTotDep] decimal,
+    [IRLSaveDep] decimal,
+    [PerIRLSaveDep] decimal,
+    [IRLTimeDep] decimal,
+    [PerIRLTimeDep] decimal,
+    [IRLPubSecDep] decimal,
+    [PerIRLPubSecDep] decimal,
+    [IRLCBNLR] decimal,
+    [PerIRLCBNLR] decimal,
+    [IRLCBNCRes] decimal,
+    [PerIRLCBNCRes] decimal,
+    [IREPROE] decimal,
+    [PerIREPROE] decimal,
+    [IREPROA] decimal,
+    [PerIREPROA] decimal,
+    [IREPNIM] decimal,
+    [PerIREPNIM] decimal,
+    [IREPOpExp] decimal,
+    [PerIREPOpExp] decimal,
+    [IREPGrossEarn] decimal,
+    [PerIREPGrossEarn] decimal,
+    [IREPStaffCTC] decimal,
+    [PerIREPStaffCTC] decimal,
+    [IREPEarnPerShare] decimal,
+    [PerIREPEarnPerShare] decimal,
+    [BRCaptAdeq] decimal,
+    [PerBRCaptAdeq] decimal,
+    [BRAsstQuty] decimal,
+    [PerBRAsstQuty] decimal,
+    [BRLiquidity] decimal,
+    [PerBRLiquidity] decimal,
+    [BRProfitability] decimal,
+    [PerBRProfitability] decimal,
+    [BRContLiab] decimal,
+    [PerBRContLiab] decimal,
+    [BRQuantScore] decimal,
+    [PerBRQuantScore] decimal,
+    [BRMngQuality] decimal,
+    [PerBRMngQuality] decimal,
+    [BRPubConf] decimal,
+    [PerBRPubConf] decimal,
+    [BRMrktDom] decimal,
+    [PerBRMrktDom] decimal,
+    [BRQltyOfFin] decimal,
+    [PerBRQltyOfFin] decimal,
+    [BRExRating] decimal,
+    [PerBRExRating] decimal,
+    [BRStPrBeh] decimal,
+    [PerBRStPrBeh] decimal,
+    [BRQltyScore] decimal,
+    [PerBRQltyScore] decimal,
+    [BRRating] decimal,
+    [PerBRRating] decimal,
+    [CreatedBy] int,
+    [CreatedOn] datetime,
+    [LastModifiedBy] int,
+    [LastModifiedOn] datetime
 );
 
 create table [psd_SSAnalysisConfig] (
@@ -4559,6 +5010,25 @@ create table [p_ApplicantBank] (
     [BankName] nvarchar,
     [AccountNo] nvarchar,
     [AccountType] nvarchar,
+    [Remarks] nvarchar,
+    [CreatedBy] int,
+    [CreatedOn] datetime,
+    [LastModifiedBy] int,
+    [LastModifiedOn] datetime
+);
+
+create table [p_ApplicantInDebted] (
+    [ApplicantInDebtedId] integer primary key,
+    [ApplicantId] int,
+    [BankName] nvarchar,
+    [Amount] int,
+    [LoanPurposeId] int,
+    [AmountPaid] int,
+    [Tenor] int,
+    [ApprovalDate] datetime,
+    [RepaymentDate] datetime,
+    [ExpiryDate] datetime,
+    [SecurityDetails] nvarchar,
     [Remarks] nvarchar,
     [CreatedBy] int,
     [CreatedOn] datetime,
@@ -5188,6 +5658,18 @@ create table [p_MeetingFrequency] (
     [CommitteeId] int,
     [ApplicableDate] datetime,
     [Frequency] decimal,
+    [Remarks] nvarchar,
+    [Status] int,
+    [CreatedBy] int,
+    [CreatedOn] datetime,
+    [LastModifiedBy] int,
+    [LastModifiedOn] datetime
+);
+
+create table [p_Operator] (
+    [OperatorId] integer primary key,
+    [Code] nvarchar,
+    [Name] nvarchar,
     [Remarks] nvarchar,
     [Status] int,
     [CreatedBy] int,
@@ -6221,6 +6703,18 @@ create table [s_ReliefDetails] (
     [CreatedOn] datetime,
     [LastModifyBy] int,
     [LastModifiedOn] datetime
+);
+
+create table [s_Salary] (
+    [SalaryId] integer primary key,
+    [SalaryDate] datetime,
+    [NetPay] decimal,
+    [EmployeeId] int,
+    [CreatedBy] int,
+    [CreatedOn] datetime,
+    [LastModifyBy] int,
+    [LastModifiedOn] datetime,
+    [TaxAmount] decimal
 );
 
 create table [s_SalaryDetail] (

@@ -21,4 +21,35 @@ Public Class TableRowsTests
         Assert.Null(a_CashierLimitDalc.RetrieveByKey(id))
     End Sub
 
+    <Fact>
+    Public Sub NothingGoesAsNullAndUpdateLeavesItsColumnButWritesNullForMinValue()
+        Dim id As Integer = 0
+        a_CashierLimitDalc.Insert(New a_CashierLimit() With {.EmployeeId = 8, .DebitLimit = 10D, .VoucherWithdrawal = 5D}, id)
+        Dim stored As a_CashierLimit = a_CashierLimitDalc.RetrieveByKey(id)
+        Assert.Null(stored.ChequeWithdrawal)
+        Assert.Null(stored.CreatedOn)
+
+        stored.EmployeeId = Nothing
+        stored.DebitLimit = Decimal.MinValue
+        a_CashierLimitDalc.Update(stored)
+        stored = a_CashierLimitDalc.RetrieveByKey(id)
+        Assert.Equal(8, stored.EmployeeId.Value)
+        Assert.Null(stored.DebitLimit)
+        Assert.Equal(5D, stored.VoucherWithdrawal.Value)
+        a_CashierLimitDalc.Delete(stored)
+    End Sub
+
+    <Fact>
+    Public Sub AnAbsentRowAndEmptyTablesGiveNothing()
+        Assert.Null(a_CashierLimitDalc.RetrieveByKey(987654))
+        Assert.Null(a_CashierLimitDalc.ToListOfObjects(New DataTable()))
+        Assert.Null(a_CashierLimitDalc.ToDataTable(New List(Of a_CashierLimit)()))
+    End Sub
+
+    <Fact>
+    Public Sub ACriteriaTheDatabaseRefusesComesBackAsTheException()
+        Assert.Throws(Of Microsoft.Data.Sqlite.SqliteException)(Function() a_CashierLimitDalc.Retrieve("NoSuchColumn = 1"))
+        Assert.Throws(Of Microsoft.Data.Sqlite.SqliteException)(Function() a_CashierLimitDalc.Delete("NoSuchColumn = 1"))
+    End Sub
+
 End Class

@@ -36,6 +36,10 @@ Namespace StandIn
             procedures(name) = body
         End Sub
 
+        Public Shared Sub DropProcedure(name As String)
+            procedures.TryRemove(name, Nothing)
+        End Sub
+
         Friend Shared Function RunProcedure(procedureCall As DbCommand, sql As SqliteCommand) As DataSet
             Dim body As Func(Of DbCommand, SqliteCommand, DataSet) = Nothing
             If Not procedures.TryGetValue(procedureCall.CommandText, body) Then

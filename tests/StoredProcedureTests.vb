@@ -101,7 +101,7 @@ Public Class StoredProcedureTests
                     connection.Open()
                     transaction = connection.BeginTransaction()
                     arguments(i) = transaction
-                ElseIf ps(i).Name = "connectionStringName" Then
+                ElseIf String.Equals(ps(i).Name, "connectionStringName", StringComparison.OrdinalIgnoreCase) Then
                     arguments(i) = "Branch"
                     If transaction Is Nothing Then expectedSource = "branch.db"
                 ElseIf ps(i).Name <> "return_value" Then
@@ -119,7 +119,7 @@ Public Class StoredProcedureTests
 
             Dim named As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             For i As Integer = 0 To ps.Length - 1
-                If ps(i).ParameterType.Equals(GetType(DbTransaction)) OrElse ps(i).Name = "connectionStringName" Then Continue For
+                If ps(i).ParameterType.Equals(GetType(DbTransaction)) OrElse String.Equals(ps(i).Name, "connectionStringName", StringComparison.OrdinalIgnoreCase) Then Continue For
                 Dim parameter As DbParameter = Nothing
                 If ps(i).Name = "return_value" Then
                     parameter = received.Parameters.Values.FirstOrDefault(Function(p) p.Direction = ParameterDirection.ReturnValue)
@@ -159,6 +159,7 @@ Public Class StoredProcedureTests
                 Case DbType.Double : type = GetType(Double)
                 Case DbType.DateTime, DbType.Date : type = GetType(DateTime)
                 Case DbType.Boolean : type = GetType(Boolean)
+                Case DbType.Guid : type = GetType(Guid)
                 Case Else : type = GetType(String)
             End Select
         End If

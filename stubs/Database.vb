@@ -92,8 +92,8 @@ Namespace Microsoft.Practices.EnterpriseLibrary.Data
             Return ExecuteDataSet(command).CreateDataReader()
         End Function
 
+        ''' <summary>The code passes CommandType.Text only.</summary>
         Public Function ExecuteReader(commandType As CommandType, commandText As String) As IDataReader
-            If commandType = CommandType.StoredProcedure Then Return ExecuteReader(GetStoredProcCommand(commandText))
             Return ExecuteReader(GetSqlStringCommand(commandText))
         End Function
 

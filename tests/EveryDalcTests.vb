@@ -24,8 +24,9 @@ Public Class EveryDalcTests
 
     Friend Shared Sub Exercise(dalc As Type)
         Dim model As Type = dalc.GetMethod("ToListOfObjects").ReturnType.GetGenericArguments()(0)
+        Dim modelColumns As List(Of PropertyInfo) = Columns(model)
         Dim retrieveByKey As MethodInfo = Method(dalc, "RetrieveByKey", Function(p) p.All(Function(x) Not x.Name.Equals("connectionStringName", StringComparison.OrdinalIgnoreCase)))
-        Dim keys As PropertyInfo() = If(retrieveByKey Is Nothing, {Columns(model)(0)}, retrieveByKey.GetParameters().Select(Function(p) Column(model, p.Name)).ToArray())
+        Dim keys As PropertyInfo() = If(retrieveByKey Is Nothing, {modelColumns(0)}, retrieveByKey.GetParameters().Select(Function(p) Column(model, p.Name)).ToArray())
         Dim insert As MethodInfo = dalc.GetMethods().Where(Function(m) m.Name = "Insert").OrderByDescending(Function(m) m.GetParameters().Length).First()
         Dim identity As PropertyInfo = If(insert.GetParameters().Last().ParameterType.IsByRef, Column(model, insert.GetParameters().Last().Name), Nothing)
 
@@ -37,7 +38,7 @@ Public Class EveryDalcTests
         ' rp_ExcelReportConfigDalc_temp keeps its rows in rp_ExcelReportConfig.
         Dim tableName As String = model.Name.Replace("_temp", "")
         Dim stored As DataRow = Assert.Single(db.ExecuteDataSet(db.GetSqlStringCommand("select * from [" & tableName & "] where " & Criteria(keys, first))).Tables(0).Rows)
-        Dim unhandled As String() = Columns(model).Where(Function(p) IsDBNull(stored(p.Name))).Select(Function(p) p.Name).ToArray()
+        Dim unhandled As String() = modelColumns.Where(Function(p) IsDBNull(stored(p.Name))).Select(Function(p) p.Name).ToArray()
         Check("RetrieveByKey after Insert", first, ByKey(dalc, retrieveByKey, keys, first), unhandled)
         Check("Retrieve by criteria", first, Assert.Single(Retrieve(dalc, Criteria(keys, first))), unhandled)
 
@@ -50,12 +51,13 @@ Public Class EveryDalcTests
         If dalc.GetMethod("Delete", {GetType(String)}) Is Nothing Then
             Return
         End If
-        ' Update by key changes a value (where the Dalc stores a column besides the key).
-        Dim changed As Integer = Columns(model).FindIndex(Function(p) Not keys.Contains(p) AndAlso p IsNot identity AndAlso Not unhandled.Contains(p.Name))
+        ' A second row, which Update and Delete by criteria must leave apart from the first.
         Dim second As Object = Filled(model, 2, identity)
         InsertRow(insert, second, identity)
+        ' Update by key changes a value (where the Dalc stores a column besides the key).
+        Dim changed As Integer = modelColumns.FindIndex(Function(p) Not keys.Contains(p) AndAlso p IsNot identity AndAlso Not unhandled.Contains(p.Name))
         If changed >= 0 Then
-            Columns(model)(changed).SetValue(first, Value(Columns(model)(changed).PropertyType, 3002 + changed))
+            modelColumns(changed).SetValue(first, Value(modelColumns(changed).PropertyType, 3002 + changed))
             Assert.Equal(1, CInt(Invoke(dalc, "Update", first)))
             Check("RetrieveByKey after Update", first, ByKey(dalc, retrieveByKey, keys, first), unhandled)
 

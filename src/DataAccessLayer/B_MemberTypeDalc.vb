@@ -198,6 +198,10 @@ Public Class b_MemberTypeDalc
 				updateFields.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If updateFields.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				updateFields.AppendFormat("  where  MemberId = {0}", db.BuildParameterName("MemberId"))
 			Else

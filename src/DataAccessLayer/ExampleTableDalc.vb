@@ -163,7 +163,7 @@ Public Class ExampleTableDalc
         Else
             sb.AppendFormat(" where {0}", criteria)
         End If
-        sb.Insert(0, "update ExampleTable set ")
+        sb.Insert(0, "update ExampleTable set PriKey = PriKey")
 
         Dim o_cmdIo As DbCommand
         o_cmdIo = db.GetSqlStringCommand(sb.ToString)

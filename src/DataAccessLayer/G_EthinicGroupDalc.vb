@@ -158,6 +158,9 @@ Public Class g_EthinicGroupDalc
             End If
             sqlSetCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If String.IsNullOrEmpty(sqlSetCmd.ToString) Then
+            Return 0
+        End If
         If String.IsNullOrEmpty(criteria) Then
             sqlSetCmd.AppendFormat("  where  EthenicGroupId = {0}", db.BuildParameterName("EthenicGroupId"))
         Else

@@ -636,6 +636,11 @@ Public Class i_ItemPurchaseDalc
         End If
 
 
+        ' nothing to set, so no record is changed
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         ' add the where clause to filter based on keys
 
         If String.IsNullOrEmpty(criteria) Then

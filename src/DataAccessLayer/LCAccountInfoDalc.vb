@@ -199,6 +199,9 @@ Public Class LCAccountInfoDalc
             End If
             updateQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If updateQuery.Length = 0 Then
+            Return 0
+        End If
         If String.IsNullOrEmpty(criteria) Then
             updateQuery.AppendFormat("  where  LCAccountInfoId = {0}", db.BuildParameterName("LCAccountInfoId"))
         Else

@@ -307,6 +307,9 @@ Public Class rp_BankSavingPercentageDalc
 			End If
 			sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
+		If sqlCommand.Length = 0 Then
+			Return 0
+		End If
 		If String.IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  PercentId = {0}", db.BuildParameterName("PercentId"))
 		Else

@@ -333,6 +333,10 @@ Public Class x_ScrollDalc
 
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  ScrollId = {0}", db.BuildParameterName("ScrollId"))
         Else

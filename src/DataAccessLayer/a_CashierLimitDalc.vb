@@ -364,6 +364,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("ChequeWithdrawal = {0}", db.BuildParameterName("ChequeWithdrawal"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  CashierLimitId = {0}", db.BuildParameterName("CashierLimitId"))
             Else

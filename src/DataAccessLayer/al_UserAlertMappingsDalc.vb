@@ -211,6 +211,10 @@ Namespace DataAccessLayer
                 updateText.AppendFormat("LastModifiedOn = {0}", dataBase.BuildParameterName("LastModifiedOn"))
             End If
 
+            If updateText.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 updateText.AppendFormat("  where  UserAlertMappingId = {0}", dataBase.BuildParameterName("UserAlertMappingId"))
             Else

@@ -214,6 +214,10 @@ Public Class audit_AuditObjectDalc
             sqlCommand.AppendFormat("CreatedOn = {0}", genericDatabase.BuildParameterName("CreatedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  AuditObjectId = {0}", genericDatabase.BuildParameterName("AuditObjectId"))
         Else

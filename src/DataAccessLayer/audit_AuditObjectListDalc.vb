@@ -246,6 +246,9 @@ Public Class audit_AuditObjectListDalc
             End If
             sqlCmd.AppendFormat("IsActive = {0}", db.BuildParameterName("IsActive"))
         End If
+        If (String.IsNullOrEmpty(sqlCmd.ToString())) Then
+            Return 0
+        End If
 
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCmd.AppendFormat("  where  AuditObjectListId = {0}", db.BuildParameterName("AuditObjectListId"))

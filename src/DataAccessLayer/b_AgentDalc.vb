@@ -260,6 +260,9 @@ Public Shared Function Update(ByVal b_agent As b_Agent, ByVal criteria As String
 			End If
 			genericSqlQuery.AppendFormat("LastModifiedOn = {0}", genericDatabase.BuildParameterName("LastModifiedOn"))
 		End If
+		If genericSqlQuery.Length = 0 Then
+			Return 0
+		End If
 		If String.IsNullOrEmpty(criteria) Then
 			genericSqlQuery.AppendFormat("  where  AgentId = {0}", genericDatabase.BuildParameterName("AgentId"))
 		Else

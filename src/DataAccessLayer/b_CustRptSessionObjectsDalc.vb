@@ -235,6 +235,9 @@ Namespace DataAccessLayer
                 End If
                 sb.AppendFormat("IsRender = {0}", db.BuildParameterName("IsRender"))
             End If
+            If sb.Length = 0 Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 sb.AppendFormat("  where  CustRptSessionObjId = {0}", db.BuildParameterName("CustRptSessionObjId"))
             Else

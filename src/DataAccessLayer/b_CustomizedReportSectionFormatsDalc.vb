@@ -175,6 +175,10 @@ Public Class b_CustomizedReportSectionFormatsDalc
 			builder.AppendFormat("EnableSuppress = {0}", db.BuildParameterName("EnableSuppress"))
 		End If
 
+		If String.IsNullOrEmpty(builder.ToString()) Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			builder.AppendFormat("  where  CustomizedReportSectionFormatId = {0}", db.BuildParameterName("CustomizedReportSectionFormatId"))
 		Else

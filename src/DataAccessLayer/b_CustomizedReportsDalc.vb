@@ -266,6 +266,10 @@ Namespace DataAccessLayer
 				sqlCommand.AppendFormat("ReportPath = {0}", db.BuildParameterName("ReportPath"))
 			End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  CustomizedReportId = {0}", db.BuildParameterName("CustomizedReportId"))
 			Else

@@ -349,6 +349,10 @@ Namespace DataAccessLayer
                 updateCmd.AppendFormat("LastModifiedOn = {0}", genericDatabase.BuildParameterName("LastModifiedOn"))
             End If
 
+            If updateCmd.Length = 0 Then
+                Return 0
+            End If
+
             If [String].IsNullOrEmpty(criteria) Then
                 updateCmd.AppendFormat("  where  DormantHistoryId = {0}", genericDatabase.BuildParameterName("DormantHistoryId"))
             Else

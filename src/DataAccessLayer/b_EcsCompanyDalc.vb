@@ -231,6 +231,9 @@ Public Class b_EcsCompanyDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
       
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  EcsCompanyId = {0}", db.BuildParameterName("EcsCompanyId"))
         Else

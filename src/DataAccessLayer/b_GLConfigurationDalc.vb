@@ -233,6 +233,10 @@ End Function
             sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sb.AppendFormat("  where  GLConfigurationId = {0}", db.BuildParameterName("GLConfigurationId"))
         Else

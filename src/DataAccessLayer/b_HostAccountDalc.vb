@@ -204,6 +204,10 @@ Public Class b_HostAccountDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If String.IsNullOrEmpty(sqlCommand.ToString()) Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  HostAccountId = {0}", db.BuildParameterName("HostAccountId"))
         Else

@@ -347,6 +347,10 @@ Public Class b_IndustryDalc
 			strSql.Append(String.Format("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn")))
 		End If
 
+		If String.IsNullOrEmpty(strSql.ToString) Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			strSql.Append(String.Format("  where  IndustryId = {0}", db.BuildParameterName("IndustryId")))
 		Else

@@ -368,6 +368,10 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("LastInterestChargedOn = {0}", db.BuildParameterName("LastInterestChargedOn"))
             End If
+            If (sqlCommand.Length = 0) Then
+                'nothing to update
+                Return 0
+            End If
             If (String.IsNullOrEmpty(criteria)) Then
                 'update with pk
                 sqlCommand.AppendFormat("  where  InterestId = {0}", db.BuildParameterName("InterestId"))

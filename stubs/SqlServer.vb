@@ -65,11 +65,11 @@ Namespace StandIn
         Friend Shared Function Translate(query As String) As String
             query = Regex.Replace(query, "\s+select\s+scope_identity\(\)\s*$", "; select last_insert_rowid()", RegexOptions.IgnoreCase)
             query = Regex.Replace(query, "(?<![\[\w@'])Limit\b(?=\s*[=<>,)])", "[Limit]", RegexOptions.IgnoreCase)
-            Return Regex.Replace(query, "'\d{1,4}[-/.]\d{1,2}[-/.]\d{1,4}( [\d:.]+( [AP]M)?)?'",
+            Return Regex.Replace(query, "'\d{1,4}[-/.]\d{1,2}[-/.]\d{1,4}([ T][\d:.]+( [AP]M)?)?'",
                 Function(literal)
                     Dim value As DateTime
                     If Not DateTime.TryParse(literal.Value.Trim("'"c), value) Then Return literal.Value
-                    Return "'" & value.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture) & "'"
+                    Return "'" & value.ToString("yyyy-MM-dd HH:mm:ss.FFFFFFF", CultureInfo.InvariantCulture) & "'"
                 End Function)
         End Function
 

@@ -319,6 +319,10 @@ Public Class b_LoginPolicyDalc
             sbSqlQuery.AppendFormat("IsPasswordSpecialChar = {0}", db.BuildParameterName("IsPasswordSpecialChar"))
         End If
 
+        If sbSqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sbSqlQuery.AppendFormat("  where  ApplicableDate = {0}", db.BuildParameterName("ApplicableDate"))
         Else
@@ -550,7 +554,7 @@ Public Class b_LoginPolicyDalc
     ''' <returns>b_LoginPolicy object</returns>
     Public Shared Function RetrieveByKey(ByVal applicabledate As DateTime, ByVal connectionStringName As String) As b_LoginPolicy
 
-        Dim collection As List(Of b_LoginPolicy) = Retrieve([String].Format("ApplicableDate = '{0}'", applicabledate), connectionStringName)
+        Dim collection As List(Of b_LoginPolicy) = Retrieve([String].Format(System.Globalization.CultureInfo.InvariantCulture, "ApplicableDate = '{0:yyyy-MM-ddTHH:mm:ss.fff}'", applicabledate), connectionStringName)
 
         If collection.Count = 0 Then
             Return Nothing

@@ -340,6 +340,10 @@ Namespace DataAccessLayer
                 strSql.AppendFormat("MinimumInterestAmount = {0}", db.BuildParameterName("MinimumInterestAmount"))
             End If
 
+            If String.IsNullOrEmpty(strSql.ToString()) Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
 
                 strSql.AppendFormat("  where  SavingInterestChartId = {0}", db.BuildParameterName("SavingInterestChartId"))

@@ -316,6 +316,10 @@ Public Class b_TDSExceptionDalc
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 
         End If
+        If sqlQuery.Length = 0 Then
+
+            Return 0
+        End If
         ' With criteria, the where text is used verbatim and the record's TDSExceptionId is
         ' ignored. Without criteria, exactly one row is targeted by key.
         If String.IsNullOrEmpty(criteria) Then

@@ -300,6 +300,8 @@ Namespace DataAccessLayer
                 sqlText.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
             
+            If sqlText.Length = 0 Then Return 0
+
 			If  String.IsNullOrEmpty(criteria) then
 			sqlText.AppendFormat("  where  CommunityId = {0}", db.BuildParameterName("CommunityId"))
             Else

@@ -382,6 +382,10 @@ Namespace DataAccessLayer
 			End If
 
 
+			If builder.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				builder.AppendFormat("  where  GoldDetailsId = {0}", db.BuildParameterName("GoldDetailsId"))
 			Else

@@ -1059,6 +1059,9 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("LoanAgainstType = {0}", db.BuildParameterName("LoanAgainstType"))
             End If
+            If String.IsNullOrEmpty(sqlCommand.ToString) Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  LoanId = {0}", db.BuildParameterName("LoanId"))
             Else

@@ -375,6 +375,7 @@ Namespace DataAccessLayer
                 If Not String.IsNullOrEmpty(sql.ToString()) Then sql.Append(", ")
                 sql.AppendFormat("CalculationToDate = {0}", db.BuildParameterName("CalculationToDate"))
             End If
+            If sql.Length = 0 Then Return 0
             If String.IsNullOrEmpty(criteria) Then
                 sql.AppendFormat("  where  LoanProductId = {0}", db.BuildParameterName("LoanProductId"))
             Else

@@ -380,6 +380,10 @@ Public Class c_RepaymentScheduleDalc
             sql_builder.AppendFormat("IsExecuted = {0}", _db.BuildParameterName("IsExecuted"))
         End If
 
+        If sql_builder.Length = 0 Then
+            Return 0
+        End If
+
         ' With empty or Nothing criteria, the row is matched by key. Otherwise the criteria text
         ' follows WHERE exactly as given, and every row it matches is updated with the same
         ' values. The return value is the affected row count.

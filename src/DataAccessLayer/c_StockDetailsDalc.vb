@@ -368,6 +368,10 @@ Public Class c_StockDetailsDalc
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  StockDetailsId = {0}", db.BuildParameterName("StockDetailsId"))
         Else

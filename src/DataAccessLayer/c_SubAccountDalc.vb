@@ -324,6 +324,10 @@ Namespace DataAccessLayer
 			End If
 
 
+			If String.IsNullOrEmpty(sb.ToString()) Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sb.AppendFormat("  where  SubAccountId = {0}", db.BuildParameterName("SubAccountId"))
 			Else

@@ -356,6 +356,9 @@ Namespace DataAccessLayer
                 End If
                 sqlQueryBuilder.AppendFormat("LastModifiedBy = {0}", db.BuildParameterName("LastModifiedBy"))
             End If
+            If sqlQueryBuilder.Length = 0 Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 sqlQueryBuilder.AppendFormat("  where  SubsidyId = {0}", db.BuildParameterName("SubsidyId"))
             Else

@@ -510,6 +510,10 @@ Public Class d_DepositSchemeDalc
             strSql.AppendFormat("Factor = {0}", DatabaseInstance.BuildParameterName("Factor"))
         End If
 
+        If strSql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strSql.AppendFormat("  where  DepositSchemeId = {0}", DatabaseInstance.BuildParameterName("DepositSchemeId"))
         Else

@@ -345,6 +345,10 @@ Namespace DataAccessLayer
                 sqlBuilder.AppendFormat("Post = {0}", db.BuildParameterName("Post"))
             End If
 
+            If String.IsNullOrEmpty(sqlBuilder.ToString()) Then
+                Return 0
+            End If
+
 
             If String.IsNullOrEmpty(criteria) Then
                 sqlBuilder.AppendFormat("  where  TDSId = {0}", db.BuildParameterName("TDSId"))

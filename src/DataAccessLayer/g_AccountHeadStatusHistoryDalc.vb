@@ -251,6 +251,10 @@ Namespace DataAccessLayer
 				sqlCommand.AppendFormat("StatusChangeDate = {0}", db.BuildParameterName("StatusChangeDate"))
 			End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  AccountHeadStatusHistoryId = {0}", db.BuildParameterName("AccountHeadStatusHistoryId"))
 			Else

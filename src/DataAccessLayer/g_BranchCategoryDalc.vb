@@ -178,6 +178,9 @@ Namespace DataAccessLayer
 				End If
 				sql.AppendFormat("LastModifiedOn = {0}", (db.BuildParameterName("LastModifiedOn")))
 			End If
+			If String.IsNullOrEmpty(sql.ToString) Then
+				Return 0
+			End If
 			If String.IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  BranchCategoryCode = {0}", (db.BuildParameterName("BranchCategoryCode")))
 			Else

@@ -375,7 +375,7 @@ Public Class g_EventLogDalc
             End If
         End If
 
-        If String.IsNullOrEmpty(criteria) Then
+        If String.IsNullOrEmpty(criteria) OrElse (g_eventlog IsNot Nothing AndAlso g_eventlog.EventLogId.HasValue) Then
             db.AddInParameter(dbCommand, db.BuildParameterName("EventLogId"), DbType.Int32, g_eventlog.EventLogId)
         End If
 
@@ -484,7 +484,7 @@ Public Class g_EventLogDalc
 
         dbCommand = db.GetSqlStringCommand(sb.ToString())
 
-        If String.IsNullOrEmpty(criteria) Then
+        If String.IsNullOrEmpty(criteria) OrElse (g_eventlog IsNot Nothing AndAlso g_eventlog.EventLogId.HasValue) Then
             db.AddInParameter(dbCommand, db.BuildParameterName("EventLogId"), DbType.Int32, g_eventlog.EventLogId)
         End If
 

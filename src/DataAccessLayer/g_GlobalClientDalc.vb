@@ -1338,6 +1338,10 @@ Namespace DataAccessLayer
 
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  GlobalClientId = {0}", db.BuildParameterName("GlobalClientId"))
             Else

@@ -240,6 +240,10 @@ Namespace DataAccessLayer
 			sqlUpdateCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlUpdateCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
 
 			    sqlUpdateCommand.AppendFormat("  where  HOGLId = {0}", db.BuildParameterName("HOGLId"))

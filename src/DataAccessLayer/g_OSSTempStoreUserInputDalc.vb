@@ -266,6 +266,10 @@ Public Class g_OSSTempStoreUserInputDalc
         End If
         
         
+        If String.IsNullOrEmpty(sqlCmd.ToString()) Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCmd.AppendFormat("  where  UserInputId = {0}", db.BuildParameterName("UserInputId"))
 

@@ -273,6 +273,10 @@ Public Class g_ServiceMasterDalc
             sqlQuery.AppendFormat("IncomeAmount = {0}", db.BuildParameterName("IncomeAmount"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         '-- Add to the update query the condition
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  ServiceId = {0}", db.BuildParameterName("ServiceId"))

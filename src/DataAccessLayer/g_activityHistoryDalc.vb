@@ -365,6 +365,9 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("tag2 = {0}", db.BuildParameterName("tag2"))
             End If
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  activityHistoryId = {0}", db.BuildParameterName("activityHistoryId"))
             Else

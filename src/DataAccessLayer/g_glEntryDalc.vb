@@ -336,6 +336,9 @@ Public Class g_glEntryDalc
 			End If
 			builder.AppendFormat("LastModifiedBy = {0}", db.BuildParameterName("LastModifiedBy"))
 		End If
+		If (builder.Length = 0) Then
+			Return 0
+		End If
 		If String.IsNullOrEmpty(criteria) Then
 			builder.AppendFormat("  where  GlEntryId = {0}", db.BuildParameterName("GlEntryId"))
 		Else

@@ -303,6 +303,10 @@ Public Class h_DiscipActionDalc
 			updateQuery.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If String.IsNullOrEmpty(updateQuery.ToString()) Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			updateQuery.AppendFormat("  where  DiscipActionId = {0}", database.BuildParameterName("DiscipActionId"))
 		Else

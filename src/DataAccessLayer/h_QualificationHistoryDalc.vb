@@ -367,6 +367,9 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 'Primary key is treated as criteria when no criteria is passed
                 sqlCommand.AppendFormat("  where  QualificationHistoryId = {0}", db.BuildParameterName("QualificationHistoryId"))

@@ -358,6 +358,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
 		    If String.IsNullOrEmpty(criteria) Then
 			    sqlQuery.AppendFormat("  where  TransferTypeId = {0}", database.BuildParameterName("TransferTypeId"))
             Else

@@ -198,6 +198,7 @@ Public Class hd_lc_PaymentDetailDalc
                 LCPaymentDetailId = CType(db.ExecuteScalar(dbCommand, transaction), Integer)
 
             End If
+            hd_lc_paymentdetail.LCPaymentDetailId = LCPaymentDetailId
         Catch ex As Exception
             '-- log the exception and  throw:if required
             Throw ex
@@ -363,6 +364,10 @@ Public Class hd_lc_PaymentDetailDalc
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
 
         If String.IsNullOrEmpty(criteria) Then
 

@@ -352,6 +352,10 @@ Namespace DataAccessLayer
                 End If
             End If
 
+            If sql.Length = 0 Then
+                Return (0)
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sql.Append(String.Format("  where  BudgetEstimateId = {0}", db.BuildParameterName("BudgetEstimateId")))
             Else

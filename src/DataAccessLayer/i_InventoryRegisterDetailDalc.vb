@@ -275,6 +275,10 @@ Namespace DataAccessLayer
                 sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             ' The key placeholder is used only when criteria is empty; caller criteria replace the
             ' key match entirely.
             If String.IsNullOrEmpty(criteria) Then

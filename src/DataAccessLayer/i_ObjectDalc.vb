@@ -198,6 +198,9 @@ Namespace DataAccessLayer
                 End If
                 sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If (sb.Length = 0) Then
+                Return 0
+            End If
             If (String.IsNullOrEmpty(criteria)) Then
                 sb.AppendFormat("  where  ObjectId = {0}", db.BuildParameterName("ObjectId"))
             Else

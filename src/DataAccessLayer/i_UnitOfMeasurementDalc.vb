@@ -308,6 +308,11 @@ Namespace DataAccessLayer
 
 		End If
 
+		' With nothing to set there is no statement to run, so no row is affected.
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		' A criteria replaces the key match entirely and is inserted as written.
 		' UnitOfMeasurementId is then ignored.
 		If String.IsNullOrEmpty(criteria) Then

@@ -211,6 +211,9 @@ Namespace DataAccessLayer
 				End If
 				sqlCommand.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 			End If
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  LockerRenewalId = {0}", database.BuildParameterName("LockerRenewalId"))
 			Else

@@ -221,6 +221,9 @@ Public Class k_LockerReturnDalc
 
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  LockerReturnId = {0}", db.BuildParameterName("LockerReturnId"))
         Else

@@ -186,6 +186,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
             End If
 
+            If String.IsNullOrEmpty(sqlCommand.ToString()) Then
+                Return 0
+            End If
+
 			If string.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  ItemTypeId = {0}", database.BuildParameterName("ItemTypeId"))
 			Else

@@ -212,6 +212,9 @@ Public Class l_PublisherDalc
             End If
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  PublisherID = {0}", db.BuildParameterName("PublisherID"))
         Else

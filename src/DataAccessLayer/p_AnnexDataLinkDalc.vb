@@ -392,6 +392,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("LinkPeriodicColId = {0}", db.BuildParameterName("LinkPeriodicColId"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  AnnexDataLinkId = {0}", db.BuildParameterName("AnnexDataLinkId"))
             Else

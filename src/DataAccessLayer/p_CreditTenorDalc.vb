@@ -312,6 +312,10 @@ Public Class p_CreditTenorDalc
 			BuildUpdateSql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If BuildUpdateSql.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			BuildUpdateSql.AppendFormat("  where  CreditTenorId = {0}", db.BuildParameterName("CreditTenorId"))
 		Else

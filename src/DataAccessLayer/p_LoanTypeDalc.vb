@@ -383,6 +383,10 @@ Public Class p_LoanTypeDalc
 
         End If
 
+        If sCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sCommand.AppendFormat("  where  LoanTypeId = {0}", db.BuildParameterName("LoanTypeId"))
         Else

@@ -252,6 +252,8 @@ Public Class p_OperatorDalc
             builder.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
         End If
 
+        If (builder.Length = 0) Then Return 0
+
         If (String.IsNullOrEmpty(criteria)) Then
             builder.AppendFormat("  where  OperatorId = {0}", database.BuildParameterName("OperatorId"))
         Else

@@ -154,6 +154,9 @@ Namespace DataAccessLayer
                 End If
                 sb.AppendFormat("ChildBaseAnnexId = {0}", db.BuildParameterName("ChildBaseAnnexId"))
             End If
+            If String.IsNullOrEmpty(sb.ToString()) Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 sb.AppendFormat("  where  BaseAnnexLinkId = {0}", db.BuildParameterName("BaseAnnexLinkId"))
             Else

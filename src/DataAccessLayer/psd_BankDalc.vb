@@ -886,6 +886,10 @@ Namespace DataAccessLayer
 
 				End If
 	
+				If selParamString.Length = 0 Then
+					Return 0
+				End If
+
 				If String.IsNullOrEmpty(criteria) Then
 					selParamString.AppendFormat("  where  BankId = {0}", db.BuildParameterName("BankId"))
 				Else

@@ -245,6 +245,10 @@ Public Class psd_SSAnalysisLinkDalc
             sqlCommand.AppendFormat("ColNumber = {0}", db.BuildParameterName("ColNumber"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  SSAnalysisLinkId = {0}", db.BuildParameterName("SSAnalysisLinkId"))
         Else

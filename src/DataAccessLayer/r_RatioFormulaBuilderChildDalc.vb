@@ -294,6 +294,10 @@ Public Class r_RatioFormulaBuilderChildDalc
             sqlCommand.AppendFormat("SeqNo = {0}", db.BuildParameterName("SeqNo"))
         End If
 
+        If (sqlCommand.Length = 0) Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCommand.AppendFormat("  where  RatioFormulaBuilderChildId = {0}", db.BuildParameterName("RatioFormulaBuilderChildId"))
         Else

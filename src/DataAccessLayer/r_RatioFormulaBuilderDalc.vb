@@ -297,6 +297,11 @@ Public Class r_RatioFormulaBuilderDalc
 
         End If
 
+        ' Nothing to set, so no record is updated
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  RatioFormulaBuilderId = {0}", db.BuildParameterName("RatioFormulaBuilderId"))
         Else

@@ -355,6 +355,11 @@ Public Class rbi_Statement10Dalc
 			commandString.AppendFormat("RiskWeightPercentage = {0}", db.BuildParameterName("RiskWeightPercentage"))
 		End If
 
+		' Nothing to set, so no record is changed
+		If commandString.Length = 0 Then
+			Return 0
+		End If
+
 		' Fill in the update criteria
 		If String.IsNullOrEmpty(criteria) Then
 			commandString.AppendFormat("  where  StatementId = {0}", db.BuildParameterName("StatementId"))

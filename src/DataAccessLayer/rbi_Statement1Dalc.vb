@@ -321,6 +321,9 @@ Public Class rbi_Statement1Dalc
             End If
             sql.AppendFormat("ParamValue = {0}", genericDatabase.BuildParameterName("ParamValue"))
         End If
+        If sql.Length = 0 Then
+            Return 0
+        End If
 		If String.IsNullOrEmpty(criteria) Then
 			sql.AppendFormat("  where  StatementId = {0}", genericDatabase.BuildParameterName("StatementId"))
 		Else

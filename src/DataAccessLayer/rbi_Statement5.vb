@@ -359,6 +359,10 @@ Namespace DataAccessLayer
                 sqlCmd.AppendFormat("ParamValue = {0}", db.BuildParameterName("ParamValue"))
             End If
 
+            If sqlCmd.Length = 0 Then
+                Return 0
+            End If
+
             'Appending the where clause to the update query
             If String.IsNullOrEmpty(criteria) Then
                 sqlCmd.AppendFormat("  where  StatementId = {0}", db.BuildParameterName("StatementId"))

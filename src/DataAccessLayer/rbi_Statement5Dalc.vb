@@ -184,6 +184,10 @@ Namespace DataAccessLayer
 				End If
 				sqlQuery.AppendFormat("ParamValue = {0}", db.BuildParameterName("ParamValue"))
 			End If
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  StatementId = {0}", db.BuildParameterName("StatementId"))
 			Else

@@ -249,6 +249,10 @@ Public Class rbi_Statement6Dalc
 			sqlCommand.AppendFormat("ParamValue = {0}", db.BuildParameterName("ParamValue"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
 
 		' Without criteria the row is matched on the entity's StatementId. With criteria the text
 		' is appended as given, and every matching row receives the same values.

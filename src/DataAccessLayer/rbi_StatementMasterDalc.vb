@@ -210,6 +210,9 @@ Public Class rbi_StatementMasterDalc
             End If
             BaseSql.AppendFormat("IsActive = {0}", db.BuildParameterName("IsActive"))
         End If
+        If String.IsNullOrEmpty(BaseSql.ToString) Then
+            Return 0
+        End If
         If String.IsNullOrEmpty(criteria) Then
             BaseSql.AppendFormat("  where  StatementMasterId = {0}", db.BuildParameterName("StatementMasterId"))
         Else

@@ -225,6 +225,9 @@ Public Class re_OwnerDalc
             End If
             sqlCommand.AppendFormat("AMCExpiryDate = {0}", db.BuildParameterName("AMCExpiryDate"))
         End If
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  OwnerId = {0}", db.BuildParameterName("OwnerId"))
         Else

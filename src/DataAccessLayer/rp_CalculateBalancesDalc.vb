@@ -126,6 +126,9 @@ Public Class rp_CalculateBalancesDalc
             End If
             sbCommandText.AppendFormat("BalanceType = {0}", myDb.BuildParameterName("BalanceType"))
         End If
+        If String.IsNullOrEmpty(sbCommandText.ToString()) Then
+            Return 0
+        End If
         If String.IsNullOrEmpty(criteria) Then
             sbCommandText.AppendFormat("  where  CalBalId = {0}", myDb.BuildParameterName("CalBalId"))
         Else

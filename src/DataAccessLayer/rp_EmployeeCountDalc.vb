@@ -313,6 +313,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If String.IsNullOrEmpty(sqlQuery.ToString()) Then
+                Return 0
+            End If
+
             If (String.IsNullOrEmpty(criteria)) Then
                 sqlQuery.AppendFormat("  where  EmployeeCountId = {0}", db.BuildParameterName("EmployeeCountId"))
             Else

@@ -302,6 +302,9 @@ Public Class rp_ReportGrpNotesMappingDalc
 
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+		If sqlCommand.Length = 0 Then
+			Return 0
+		End If
 
 		If String.IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  ExcelReportConfigId = {0}", db.BuildParameterName("ExcelReportConfigId"))

@@ -286,6 +286,10 @@ Public Class s_SalaryDetailDalc
             SqlStringBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If SqlStringBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
 
             SqlStringBuilder.AppendFormat("  where  SalaryDetailId = {0}", db.BuildParameterName("SalaryDetailId"))

@@ -267,6 +267,12 @@ Namespace DataAccessLayer
 
             End If
 
+            If sqlQuery.Length = 0 Then
+
+                Return 0
+
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
 
                 sqlQuery.AppendFormat("  where  DividendCalculationMethodId = {0}", db.BuildParameterName("DividendCalculationMethodId"))

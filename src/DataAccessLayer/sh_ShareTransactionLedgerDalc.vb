@@ -96,7 +96,7 @@ Namespace DataAccessLayer
                 resultValue = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("MemberId"), DbType.Int32, resultValue)
-            If sh_sharetransactionledger.TransactionDate IsNot Nothing Then
+            If sh_sharetransactionledger.TransactionDate IsNot Nothing AndAlso sh_sharetransactionledger.TransactionDate.Value <> DateTime.MinValue Then
                 resultValue = sh_sharetransactionledger.TransactionDate
             Else
                 resultValue = DBNull.Value
@@ -108,7 +108,7 @@ Namespace DataAccessLayer
                 resultValue = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CertificateNo"), DbType.Int32, resultValue)
-            If sh_sharetransactionledger.CertificateDate IsNot Nothing Then
+            If sh_sharetransactionledger.CertificateDate IsNot Nothing AndAlso sh_sharetransactionledger.CertificateDate.Value <> DateTime.MinValue Then
                 resultValue = sh_sharetransactionledger.CertificateDate
             Else
                 resultValue = DBNull.Value
@@ -156,7 +156,7 @@ Namespace DataAccessLayer
                 resultValue = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("ResolNo"), DbType.Int32, resultValue)
-            If sh_sharetransactionledger.ResolDate IsNot Nothing Then
+            If sh_sharetransactionledger.ResolDate IsNot Nothing AndAlso sh_sharetransactionledger.ResolDate.Value <> DateTime.MinValue Then
                 resultValue = sh_sharetransactionledger.ResolDate
             Else
                 resultValue = DBNull.Value

@@ -193,6 +193,9 @@ Public Class sms_bufferDalc
 
             sb.AppendFormat("noOfAttempts = {0}", db.BuildParameterName("noOfAttempts"))
         End If
+        If sb.Length = 0 Then
+            Return 0
+        End If
         ' With empty criteria, the row is matched by sms_buffer.bufferId. Otherwise criteria is
         ' used as the whole WHERE text, and bufferId is neither used nor bound.
         If String.IsNullOrEmpty(criteria) Then

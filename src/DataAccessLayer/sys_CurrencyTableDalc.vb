@@ -208,6 +208,9 @@ Namespace DataAccessLayer
 				End If
 				cmdText.AppendFormat("WithdrawlFactor = {0}", db.BuildParameterName("WithdrawlFactor"))
 			End if
+			If String.IsNullOrEmpty(cmdText.ToString()) Then
+				Return 0
+			End If
 			If String.IsNullOrEmpty(criteria) Then
 				cmdText.AppendFormat("  where  CurrencyCode = {0}", db.BuildParameterName("CurrencyCode"))
 			Else

@@ -203,6 +203,10 @@ Public Class t_AppraisalDalc
             sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If String.IsNullOrEmpty(sb.ToString()) Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sb.AppendFormat("  where  AppraisalId = {0}", db.BuildParameterName("AppraisalId"))
         Else

@@ -390,6 +390,9 @@ Namespace DataAccessLayer
                 End If
                 builder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If builder.Length = 0 Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 builder.AppendFormat("  where  budgetHeadId = {0}", db.BuildParameterName("budgetHeadId"))
             Else

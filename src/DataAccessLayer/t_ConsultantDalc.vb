@@ -216,6 +216,10 @@ Namespace DataAccessLayer
 					cmdText.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 				End If
 
+				If String.IsNullOrEmpty(cmdText.ToString()) Then
+					Return 0
+				End If
+
 				If String.IsNullOrEmpty(criteria) Then
 				cmdText.AppendFormat("  where  ConsultantId = {0}", db.BuildParameterName("ConsultantId"))
 					Else

@@ -179,6 +179,7 @@ Public Class t_CourseBudgetDalc
 				Else
 				CourseBudgetId = CInt(db.ExecuteScalar(sqlCommand, transaction))
 			End If
+			t_coursebudget.CourseBudgetId = CourseBudgetId
 		Catch ex As Exception
 			Throw ex
 		Finally

@@ -297,6 +297,8 @@ Namespace DataAccessLayer
 				sqlCmd.AppendFormat("Remarks = {0}", dbInstance.BuildParameterName("Remarks"))
 			End If
 
+			If sqlCmd.Length = 0 Then Return 0
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCmd.AppendFormat("  where  BatchTransactionTemplateId = {0}", dbInstance.BuildParameterName("BatchTransactionTemplateId"))
 			Else

@@ -454,6 +454,10 @@ Public Class x_ChargesProvisionDalc
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  ChargesProvisionId = {0}", db.BuildParameterName("ChargesProvisionId"))
         Else

@@ -390,6 +390,9 @@ Namespace DataAccessLayer
                 End If
                 sqlComm.AppendFormat("IsPrinting = {0}", db.BuildParameterName("IsPrinting"))
             End If
+            If sqlComm.Length = 0 Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 sqlComm.AppendFormat("  where  ChequeBookDetailId = {0}", db.BuildParameterName("ChequeBookDetailId"))
             Else

@@ -248,6 +248,10 @@ Public Class x_ChequeReturnReasonDalc
 			sbSql.AppendFormat("Param1 = {0}", database.BuildParameterName("Param1"))
 		End If
 
+		If sbSql.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sbSql.AppendFormat("  where  ChequeReturnReasonId = {0}", database.BuildParameterName("ChequeReturnReasonId"))
 		Else

@@ -181,6 +181,8 @@ Public Class x_ClearingLotDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then Return 0
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  ClearingLotId = {0}", db.BuildParameterName("ClearingLotId"))
         Else

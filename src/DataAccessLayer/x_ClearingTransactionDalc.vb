@@ -639,6 +639,10 @@ Public Class x_ClearingTransactionDalc
             setClause.AppendFormat("MicrCodeId = {0}", dbInstance.BuildParameterName("MicrCodeId"))
         End If
 
+        If setClause.Length = 0 Then
+            Return 0
+        End If
+
         'The part for WHERE (condition) of update statement
         Dim whereClause As New StringBuilder()
 

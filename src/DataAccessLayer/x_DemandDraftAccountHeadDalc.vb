@@ -195,6 +195,9 @@ Public Class x_DemandDraftAccountHeadDalc
                     End If
                     Sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
                 End If
+                If Sql.Length = 0 Then
+                    Return 0
+                End If
 
                 If String.IsNullOrEmpty(criteria) Then
                     Sql.AppendFormat("  where  DemandDraftAccountHeadId = {0}", db.BuildParameterName("DemandDraftAccountHeadId"))

@@ -505,6 +505,10 @@ Namespace DataAccessLayer
                 sqlFields.AppendFormat("LastModifiedOn = {0}", databaseInstance.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlFields.Length = 0 Then
+                Return 0
+            End If
+
             ' With no criteria the row is matched by the object's key. The key parameter is added
             ' further down under the same test, and the two tests must change together so the text
             ' never refers to a parameter that was not added.

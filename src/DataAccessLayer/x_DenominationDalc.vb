@@ -268,6 +268,11 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("DenominationUnitId = {0}", db.BuildParameterName("DenominationUnitId"))
             End If
 
+            ' With no property set there is nothing to change, so no statement is sent.
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             ' When criteria is given, it becomes the whole where clause, written as SQL over the
             ' table's column names, and the record's DenominationId is ignored. The returned count
             ' can then cover many rows.

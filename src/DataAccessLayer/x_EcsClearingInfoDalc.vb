@@ -342,6 +342,10 @@ Namespace DataAccessLayer
 				sqlQuery.AppendFormat("AccountId = {0}", db.BuildParameterName("AccountId"))
 			End If
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  EcsClearingInfoId = {0}", db.BuildParameterName("EcsClearingInfoId"))
 			Else

@@ -231,6 +231,9 @@ Namespace DataAccessLayer
                 End If
                 sqlBuilder.Append(String.Format("LastModifiedOn = {0}", currentDatabase.BuildParameterName("LastModifiedOn")))
             End If
+            If (sqlBuilder.Length = 0) Then
+                Return 0
+            End If
             If (String.IsNullOrEmpty(criteria)) Then
                 sqlBuilder.Append(String.Format("  where  ExceptionId = {0}", currentDatabase.BuildParameterName("ExceptionId")))
             Else

@@ -397,6 +397,10 @@ Public Class x_InwardReturnTransactionDalc
             sqlCommand.AppendFormat("BranchListId = {0}", db.BuildParameterName("BranchListId"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  InwardReturnTransactionId = {0}", db.BuildParameterName("InwardReturnTransactionId"))
         Else

@@ -286,6 +286,10 @@ Namespace DataAccessLayer
                 sqlUpdate.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If String.IsNullOrEmpty(sqlUpdate.ToString()) Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlUpdate.AppendFormat("  where  NHFColLedgerMappingId = {0}", db.BuildParameterName("NHFColLedgerMappingId"))
             Else

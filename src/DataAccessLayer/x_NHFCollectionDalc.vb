@@ -398,6 +398,10 @@ Namespace DataAccessLayer
        End If
        sqlCommand.AppendFormat("NHFCollectionDataFileId = {0}", db.BuildParameterName("NHFCollectionDataFileId"))
       End If	
+      
+      If sqlCommand.Length = 0 Then
+        Return 0
+      End If
        
       If String.IsNullOrEmpty(criteria) Then
  				sqlCommand.AppendFormat("  where  NHFCollectionId = {0}", db.BuildParameterName("NHFCollectionId"))

@@ -361,6 +361,9 @@ Namespace DataAccessLayer
 				sqlQuery.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  PMIBatchId = {0}", database.BuildParameterName("PMIBatchId"))
 			Else

@@ -214,6 +214,9 @@ Namespace DataAccessLayer
 				End If
 				sqlQuery.AppendFormat("RecsPosted = {0}", db.BuildParameterName("RecsPosted"))
 			End If
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  RDIntCalHistoryId = {0}", db.BuildParameterName("RDIntCalHistoryId"))
 			Else

@@ -275,6 +275,10 @@ Namespace DataAccessLayer
 
 			End If
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  ReconciliationHeadId = {0}", dbHelper.BuildParameterName("ReconciliationHeadId"))
 

@@ -240,6 +240,9 @@ Public Class x_TransactionDescriptionDalc
             End If
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If String.IsNullOrEmpty(sqlCommand.ToString()) Then
+            Return 0
+        End If
         If [String].IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  TransactionDescriptionId = {0}", db.BuildParameterName("TransactionDescriptionId"))
         Else

@@ -378,6 +378,9 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("Status = {0}", db.BuildParameterName("Status"))
             End If
                                     
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  PdcId = {0}", db.BuildParameterName("PdcId"))
             Else

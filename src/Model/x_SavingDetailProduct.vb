@@ -69,7 +69,7 @@ Public Class x_SavingDetailProduct
 	''' The column is an identity and read-only, so the database generates this value and a new row
 	''' has none to supply.
 	''' </summary>
-	<AdDbColumnInfo(DbType:=DbType.Int32, ColumnDescription:="", ColumnName:="SavingDetailProductId", ColumnOrdinal:=0, ColumnSize:=4, IsUnique:=False, IsKey:=False, AllowDbNull:=False, IsIdentity:=True, IsAutoIncrement:=True, DataTypeName:=Nothing, DataType:=GetType(Int32), IsPrimaryKey:=True, HasDefaultValue:=False, DefaultValue:=Nothing, IsReadOnly:=True, IsForeignKey:=True, FkColumnName:="AccountId", FkTableName:="b_Account", NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(SqlInt32), CoreDbType:="int")> _
+	<AdDbColumnInfo(DbType:=DbType.Int32, ColumnDescription:="", ColumnName:="SavingDetailProductId", ColumnOrdinal:=0, ColumnSize:=4, IsUnique:=False, IsKey:=False, AllowDbNull:=False, IsIdentity:=True, IsAutoIncrement:=True, DataTypeName:=Nothing, DataType:=GetType(Int32), IsPrimaryKey:=True, HasDefaultValue:=False, DefaultValue:=Nothing, IsReadOnly:=True, IsForeignKey:=False, FkColumnName:=Nothing, FkTableName:=Nothing, NumericPrecision:=10, NumericScale:=255, ProviderSpecificDataType:=GetType(SqlInt32), CoreDbType:="int")> _
 	Public Overridable Property SavingDetailProductId() As Int32?
 		Get
 			Return _SavingDetailProductId

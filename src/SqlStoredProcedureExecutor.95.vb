@@ -61,7 +61,7 @@ Partial Public Class SqlStoredProcedureExecutor
         Else
             db.AddParameter(dbCommand, "@p_pin", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
         End If
-        db.AddParameter(dbCommand, "@error", DbType.AnsiStringFixedLength, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
+        db.AddParameter(dbCommand, "@error", DbType.AnsiString, ParameterDirection.InputOutput, "", DataRowVersion.Current, [error])
         ' Size must be set after adding this in/out string. Otherwise its length follows the value
         ' passed in, and a Nothing or short [error] would leave no room for the text the procedure
         ' writes back. The message returned is capped at 4000 characters.

@@ -57,6 +57,15 @@ Public Class EveryDalcTests
         ' Update by key changes a value (where the Dalc stores a column besides the key).
         Dim changed As Integer = modelColumns.FindIndex(Function(p) Not keys.Contains(p) AndAlso p IsNot identity AndAlso Not unhandled.Contains(p.Name))
         If changed >= 0 Then
+            ' An Update that carries nothing but the key has nothing to write and changes no row.
+            Dim keyOnly As Object = Activator.CreateInstance(model)
+            For Each key As PropertyInfo In keys.Concat({identity}).Where(Function(k) k IsNot Nothing)
+                key.SetValue(keyOnly, key.GetValue(first))
+            Next
+            If modelColumns.All(Function(p) keys.Contains(p) OrElse p Is identity OrElse p.GetValue(keyOnly) Is Nothing) Then
+                Assert.Equal(0, CInt(Invoke(dalc, "Update", keyOnly)))
+            End If
+
             modelColumns(changed).SetValue(first, Value(modelColumns(changed).PropertyType, 3002 + changed))
             Assert.Equal(1, CInt(Invoke(dalc, "Update", first)))
             Check("RetrieveByKey after Update", first, ByKey(dalc, retrieveByKey, keys, first), unhandled)

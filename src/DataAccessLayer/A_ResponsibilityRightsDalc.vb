@@ -280,6 +280,10 @@ Public Class a_ResponsibilityRightsDalc
 				sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlCmd.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCmd.AppendFormat("  where  ResponsibilityRightsId = {0}",  db.BuildParameterName("ResponsibilityRightsId"))
 			Else

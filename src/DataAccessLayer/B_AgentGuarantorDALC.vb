@@ -316,6 +316,10 @@ Public Class b_AgentGuarantorDalc
 			sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlCmd.Length = 0 Then
+			Return 0
+		End If
+
 		If [String].IsNullOrEmpty(criteria) Then
 			sqlCmd.AppendFormat("  where  AgentGuarantorId = {0}", db.BuildParameterName("AgentGuarantorId"))
 		Else

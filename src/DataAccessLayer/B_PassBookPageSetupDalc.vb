@@ -360,6 +360,10 @@ Public Class b_PassBookPageSetupDalc
             sqlCommand.AppendFormat("space = {0}", db.BuildParameterName("space"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  PassBookPageSetupId = {0}", db.BuildParameterName("PassBookPageSetupId"))
         Else

@@ -599,6 +599,11 @@ Namespace DataAccessLayer
 				End If
 				sql.AppendFormat("NPADefaultOnDate = {0}", db.BuildParameterName("NPADefaultOnDate"))
 			End If
+
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  NPAAccountSettingId = {0}", db.BuildParameterName("NPAAccountSettingId"))
 			Else

@@ -493,6 +493,10 @@ Public Class c_OtherSecurityDalc
 
         End If
 
+        If queryStringBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             queryStringBuilder.AppendFormat("  where  OtherSecurityDetailsId = {0}", genericDatabase.BuildParameterName("OtherSecurityDetailsId"))
 

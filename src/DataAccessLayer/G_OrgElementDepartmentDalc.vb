@@ -404,6 +404,10 @@ Public Class g_OrgElementDepartmentDalc
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  OrgElementDepartmentId = {0}", db.BuildParameterName("OrgElementDepartmentId"))
         Else

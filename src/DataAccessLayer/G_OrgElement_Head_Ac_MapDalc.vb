@@ -266,6 +266,10 @@ Namespace DataAccessLayer
                 updateCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If updateCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 updateCommand.AppendFormat("  where  OrgElement_Head_Ac_MapId = {0}", db.BuildParameterName("OrgElement_Head_Ac_MapId"))
             Else

@@ -649,6 +649,10 @@ Public Class LCApplicationDalc
             sqlQuery.AppendFormat("LastModifiedOn = {0}", dbLCApp.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  LCApplicationId = {0}", dbLCApp.BuildParameterName("LCApplicationId"))
         Else

@@ -355,6 +355,10 @@ Public Class LCClaimDalc
             sqlCommand.AppendFormat("ScrollId = {0}", db.BuildParameterName("ScrollId"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  LCClaimId = {0}", db.BuildParameterName("LCClaimId"))
         Else

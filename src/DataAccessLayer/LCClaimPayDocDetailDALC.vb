@@ -242,6 +242,11 @@ Namespace DataAccessLayer
 
                 sqlStr.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlStr.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlStr.AppendFormat("  where  LCClaimPayDocDetailId = {0}", db.BuildParameterName("LCClaimPayDocDetailId"))
             Else

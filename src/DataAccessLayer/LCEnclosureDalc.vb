@@ -221,6 +221,10 @@ Public Class LCEnclosureDalc
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  LCEnclosureId = {0}", db.BuildParameterName("LCEnclosureId"))
 		Else

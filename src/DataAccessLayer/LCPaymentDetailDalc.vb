@@ -307,6 +307,11 @@ Namespace DataAccessLayer
             End If
             stringBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If stringBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             stringBuilder.AppendFormat("  where  LCPaymentDetailId = {0}", db.BuildParameterName("LCPaymentDetailId"))
         Else

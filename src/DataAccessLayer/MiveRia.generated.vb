@@ -252,6 +252,10 @@ Public Class a_UserInModuleDalc
             str.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
     
         End If
+        If str.Length = 0 Then
+            Return 0
+        End If
+
         ' With no criteria, the row is matched by its key parameter. With criteria, the text is
         ' used as the whole WHERE clause and may change many rows.
         If String.IsNullOrEmpty(criteria) Then

@@ -209,6 +209,11 @@ Namespace DataAccessLayer
 				End If
 				strBuilder.Append(String.Format("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn")))
 			End If
+
+			If strBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				strBuilder.Append(String.Format("  where  LoanAnnexPeriodicColId = {0}", db.BuildParameterName("LoanAnnexPeriodicColId")))
 			Else

@@ -317,6 +317,10 @@ Namespace DataAccessLayer
 				End If
 				sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+					If sqlCommand.Length = 0 Then
+						Return 0
+					End If
+
 					If String.IsNullOrEmpty(criteria) Then
 						sqlCommand.AppendFormat("  where  MaxCreditAmountId = {0}", db.BuildParameterName("MaxCreditAmountId"))
 					Else

@@ -283,6 +283,10 @@ Public Class s_EmployeeConfigurationDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         ' Without criteria the row is matched on EmployeeConfigurationID. With criteria the text
         ' is used verbatim as the WHERE clause, so every matching row gets the same values, and
         ' the return value is the number of rows changed.

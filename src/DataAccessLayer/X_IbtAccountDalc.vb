@@ -205,6 +205,10 @@ Namespace DataAccessLayer
 				sqlInsertQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+            If sqlInsertQuery.Length = 0 Then
+                Return 0
+            End If
+
             'Setting the Where Clause
             If String.IsNullOrEmpty(criteria) Then
                 sqlInsertQuery.AppendFormat("  where  IbtAccountId = {0}", db.BuildParameterName("IbtAccountId"))

@@ -364,6 +364,10 @@ Public Class a_MenusDalc
 			sql.AppendFormat("SequenceNo = {0}", db.BuildParameterName("SequenceNo"))
 		End If
 
+		If sql.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sql.AppendFormat("  where  MenuId = {0}", db.BuildParameterName("MenuId"))
 		Else

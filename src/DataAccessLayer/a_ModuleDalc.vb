@@ -234,6 +234,10 @@ Namespace DataAccessLayer
                 sqlCommandBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCommandBuilder.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommandBuilder.AppendFormat("  where  ModuleId = {0}", db.BuildParameterName("ModuleId"))
             Else

@@ -246,6 +246,10 @@ Public Class a_ResponsibilityRightsHistoryDalc
 			sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sql.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sql.AppendFormat("  where  ResponsibilityRightsHistoryId = {0}", db.BuildParameterName("ResponsibilityRightsHistoryId"))
 		Else

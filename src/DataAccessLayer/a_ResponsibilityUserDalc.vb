@@ -307,6 +307,10 @@ Public Class a_ResponsibilityUserDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCommand.AppendFormat("  where  ResponsibilityUserId = {0}", db.BuildParameterName("ResponsibilityUserId"))
         Else

@@ -253,6 +253,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If [String].IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  RoleId = {0}", db.BuildParameterName("RoleId"))
             Else

@@ -302,6 +302,10 @@ Public Class a_RoleOnMenuDalc
             commandText.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+		If commandText.Length = 0 Then
+			Return 0
+		End If
+
 		If (String.IsNullOrEmpty(criteria)) Then
 			commandText.AppendFormat("  where  RoleMenuId = {0}", db.BuildParameterName("RoleMenuId"))
 		Else

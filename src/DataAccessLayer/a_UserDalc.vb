@@ -443,6 +443,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If (String.IsNullOrEmpty(criteria)) Then
                 sqlQuery.AppendFormat("  where  UserId = {0}", db.BuildParameterName("UserId"))
             Else

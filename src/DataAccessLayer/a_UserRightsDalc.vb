@@ -231,6 +231,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) = True Then
                 sqlQuery.AppendFormat("  where  UserRightsId = {0}", db.BuildParameterName("UserRightsId"))
             Else

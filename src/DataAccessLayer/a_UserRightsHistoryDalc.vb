@@ -320,6 +320,11 @@ Namespace DataAccessLayer
 
                 sqlCmd.AppendFormat("LastModifiedOn = {0}", _db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlCmd.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCmd.AppendFormat("  where  UserRightsHistoryId = {0}", _db.BuildParameterName("UserRightsHistoryId"))
             Else

@@ -266,6 +266,10 @@ Public Class al_AlertsDalc
 
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         ' Without criteria, the row is matched by al_alerts.AlertId. With criteria, every matching
         ' row gets the same values and AlertId is ignored.
         If String.IsNullOrEmpty(criteria) Then

@@ -875,6 +875,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If [String].IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  AccountId = {0}", db.BuildParameterName("AccountId"))
             Else

@@ -243,6 +243,10 @@ db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.Dat
         sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
     End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  AccountLockDetailsId = {0}",db.BuildParameterName("AccountLockDetailsId"))
         Else

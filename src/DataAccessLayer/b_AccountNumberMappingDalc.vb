@@ -269,6 +269,10 @@ Public Class b_AccountNumberMappingDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         ' Criteria is placed into the statement text as given, with no parameters, and must be a
         ' complete condition. When criteria is given, the object's key is ignored and every
         ' matching row is changed.

@@ -290,6 +290,10 @@ Public Class b_AccountSocietyMappingDalc
 
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  AccountSocietyMappingId = {0}", db.BuildParameterName("AccountSocietyMappingId"))
         Else

@@ -421,6 +421,10 @@ Public Class b_AddressDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  AddressId = {0}", db.BuildParameterName("AddressId"))
         Else

@@ -479,6 +479,11 @@ Public Shared Function Update(ByVal b_agentclient As b_AgentClient) As Int32
 
 				sqlBuilder.AppendFormat("ClientCategoryId = {0}", database.BuildParameterName("ClientCategoryId"))
 			End If
+
+			If sqlBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlBuilder.AppendFormat("  where  AgentClientId = {0}", database.BuildParameterName("AgentClientId"))
 			Else

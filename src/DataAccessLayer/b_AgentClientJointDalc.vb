@@ -351,6 +351,10 @@ Public Class b_AgentClientJointDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  AgentClientJointId = {0}", db.BuildParameterName("AgentClientJointId"))
         Else

@@ -246,6 +246,10 @@ Public Class b_ApplicationConfigDalc
 			commandBuilder.AppendFormat("DefaultBackupPath = {0}", db.BuildParameterName("DefaultBackupPath"))
 		End If
 
+		If commandBuilder.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			commandBuilder.AppendFormat("  where  ApplicationConfigId = {0}", db.BuildParameterName("ApplicationConfigId"))
 		Else

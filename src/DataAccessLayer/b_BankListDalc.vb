@@ -221,6 +221,11 @@ Public Class b_BankListDalc
             End If
             sqlQuery.AppendFormat("FateDays = {0}", db.BuildParameterName("FateDays"))
         End If
+
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlQuery.AppendFormat("  where  BankListId = {0}", db.BuildParameterName("BankListId"))
         Else

@@ -415,6 +415,10 @@ Public Shared Function Update( b_branchlist As b_BranchList,criteria As string, 
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  BranchListId = {0}", db.BuildParameterName("BranchListId"))
         Else

@@ -222,6 +222,10 @@ Public Class b_BranchListWeeklyHolidayDalc
         End If
 
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  WeeklyHolidayId = {0}", db.BuildParameterName("WeeklyHolidayId"))
 

@@ -398,6 +398,10 @@ Namespace DataAccessLayer
         sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
       End If
 
+      If sqlCmd.Length = 0 Then
+          Return 0
+      End If
+
       ' With no criteria the row is found by CardNo, and CardNo is never in the SET list, so this
       ' path cannot change a card's key. With criteria the text follows "where" as given, and the
       ' same values are written to every matching row.

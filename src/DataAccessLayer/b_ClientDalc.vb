@@ -684,6 +684,11 @@ Namespace DataAccessLayer
 				End If
 				sqlQuery.AppendFormat("TDSExceptionId = {0}", db.BuildParameterName("TDSExceptionId"))
             End If
+
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  ClientId = {0}", db.BuildParameterName("ClientId"))
 			Else

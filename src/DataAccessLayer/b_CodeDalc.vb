@@ -367,6 +367,10 @@ Namespace DataAccessLayer
                 commandText.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If commandText.Length = 0 Then
+                Return 0
+            End If
+
             If [String].IsNullOrEmpty(criteria) Then
                 commandText.AppendFormat("  where  CodeId = {0}", db.BuildParameterName("CodeId"))
             Else

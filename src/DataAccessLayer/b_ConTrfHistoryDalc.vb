@@ -424,6 +424,10 @@ Public Class b_ConTrfHistoryDalc
             sqlCommand.AppendFormat("LastModifiedBy = {0}", db.BuildParameterName("LastModifiedBy"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCommand.AppendFormat("  where  ConTrfHistoryId = {0}", db.BuildParameterName("ConTrfHistoryId"))
         Else

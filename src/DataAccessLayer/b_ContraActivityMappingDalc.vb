@@ -285,6 +285,10 @@ Namespace DataAccessLayer
 						sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 					End If
 					
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		if string.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  ContraActivityMappingId = {0}", db.BuildParameterName("ContraActivityMappingId"))
 		Else

@@ -263,6 +263,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If _sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             ' Without criteria, the row is chosen by b_court.CourtId. With criteria, the text is
             ' appended as the WHERE clause as it stands and CourtId is not used. Example: with
             ' CourtName and LastModifiedOn set and no criteria, this gives "update b_Court set

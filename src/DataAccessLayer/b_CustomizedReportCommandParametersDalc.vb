@@ -215,6 +215,10 @@ Public Class b_CustomizedReportCommandParametersDalc
             str.AppendFormat("IsOptional = {0}", db.BuildParameterName("IsOptional"))
         End If
 
+        If str.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             str.AppendFormat("  where  CustomizedReportCommandParameterId = {0}", db.BuildParameterName("CustomizedReportCommandParameterId"))
         Else

@@ -274,6 +274,11 @@ Public Class b_CustomizedReportObjectsDalc
             End If
             sqlBuilder.AppendFormat("EnableSuppress = {0}", db.BuildParameterName("EnableSuppress"))
         End If
+
+        If sqlBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlBuilder.AppendFormat("  where  CustomizedReportObjectId = {0}", db.BuildParameterName("CustomizedReportObjectId"))
         Else

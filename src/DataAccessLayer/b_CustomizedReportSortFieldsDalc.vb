@@ -209,6 +209,10 @@ Public Class b_CustomizedReportSortFieldsDalc
 		End If
 			
 
+		If sbUpdate.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sbUpdate.AppendFormat("  where  b_CustomizedReportSortFieldId = {0}", db.BuildParameterName("b_CustomizedReportSortFieldId"))
 		Else

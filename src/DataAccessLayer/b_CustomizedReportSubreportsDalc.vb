@@ -220,6 +220,11 @@ Namespace DataAccessLayer
 					End If
 					sqlCommand.AppendFormat("DataTableIndex = {0}", db.BuildParameterName("DataTableIndex"))
 				End If
+
+				If sqlCommand.Length = 0 Then
+					Return 0
+				End If
+
 				If String.IsNullOrEmpty(criteria) Then
 					sqlCommand.AppendFormat("  where  CustomizedReportSubreportId = {0}", db.BuildParameterName("CustomizedReportSubreportId"))
 				Else

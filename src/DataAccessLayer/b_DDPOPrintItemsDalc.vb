@@ -325,6 +325,10 @@ Public Class b_DDPOPrintItemsDalc
             strQuery.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
         End If
 
+        If strQuery.Length = 0 Then
+            Return 0
+        End If
+
         ' With blank criteria, only the row whose key equals DDPOPrintItemId is changed. Otherwise
         ' criteria is used as the whole WHERE clause, the key is ignored, and one call can change
         ' many rows.

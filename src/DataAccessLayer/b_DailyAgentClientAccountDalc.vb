@@ -404,6 +404,11 @@ Public Class b_DailyAgentClientAccountDalc
 			End If
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
+
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  DailyAgentClientAccountId = {0}", db.BuildParameterName("DailyAgentClientAccountId"))
 		Else

@@ -320,6 +320,10 @@ Public Class b_DailyAgentDepositAccountDetailDalc
 
 		End If
 
+		If sbSqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sbSqlQuery.AppendFormat("  where  DailyAgentDepositAccountDetailId = {0}", db.BuildParameterName("DailyAgentDepositAccountDetailId"))
 

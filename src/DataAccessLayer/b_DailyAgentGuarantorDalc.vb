@@ -338,6 +338,11 @@ Namespace DataAccessLayer
                 If Not String.IsNullOrEmpty(sqlCommand.ToString()) Then sqlCommand.Append(", ")
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  DailyAgentGuarantorId = {0}", db.BuildParameterName("DailyAgentGuarantorId"))
             Else

@@ -396,6 +396,10 @@ Public Class b_DailyDepositInterestChartDalc
 			sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sql.Length = 0 Then
+			Return 0
+		End If
+
 		If (String.IsNullOrEmpty(criteria)) Then
 			sql.AppendFormat("  where  DailyDepositInterestChartId = {0}", db.BuildParameterName("DailyDepositInterestChartId"))
 		Else

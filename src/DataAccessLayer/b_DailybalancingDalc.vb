@@ -247,6 +247,10 @@ Public Class b_DailybalancingDalc
             sqlCmd.AppendFormat("ModifiedOn = {0}", database.BuildParameterName("ModifiedOn"))
         End If
 
+        If sqlCmd.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCmd.AppendFormat("  where  DailyBalancingId = {0}", database.BuildParameterName("DailyBalancingId"))
         Else

@@ -232,6 +232,10 @@ Namespace DataAccessLayer
                 updateCommand.AppendFormat("sessionnumber = {0}", db.BuildParameterName("sessionnumber"))
             End If
 
+            If updateCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 updateCommand.AppendFormat("  where  DayEndLogId = {0}", db.BuildParameterName("DayEndLogId"))
             Else

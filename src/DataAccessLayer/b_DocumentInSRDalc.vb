@@ -365,6 +365,10 @@ Public Class b_DocumentInSRDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", _database.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  DocumentInSRId = {0}", _database.BuildParameterName("DocumentInSRId"))
         Else

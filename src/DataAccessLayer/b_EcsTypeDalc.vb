@@ -303,6 +303,10 @@ Public Class b_EcsTypeDalc
 			stringBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If stringBuilder.Length = 0 Then
+			Return 0
+		End If
+
 		If (String.IsNullOrEmpty(criteria)) Then
 			stringBuilder.AppendFormat("  where  EcsTypeId = {0}", _
 									   db.BuildParameterName("EcsTypeId"))

@@ -337,6 +337,10 @@ Namespace DataAccessLayer
 				sbUpdateSQL.AppendFormat("OrgElementId = {0}", db.BuildParameterName("OrgElementId"))
 			End If
 
+			If sbUpdateSQL.Length = 0 Then
+				Return 0
+			End If
+
 			' With no criteria, the row is matched by the model's ExtCounterId, and the key
 			' parameter is added further down under the same test. Given criteria is appended as
 			' it stands, and no ExtCounterId parameter exists then. ExtCounterId is never in the

@@ -365,6 +365,10 @@ Namespace DataAccessLayer
             strSql.AppendFormat("YearClosingActivityDone = {0}", db.BuildParameterName("YearClosingActivityDone"))
         End If
 
+        If strSql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strSql.AppendFormat("  where  FinancialYearId = {0}", db.BuildParameterName("FinancialYearId"))
         Else

@@ -218,6 +218,11 @@ Public Class b_GLContraHeadMappingDalc
             End If
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  GLContraHeadMappingId = {0}", db.BuildParameterName("GLContraHeadMappingId"))
         Else

@@ -351,6 +351,10 @@ Namespace DataAccessLayer
 
 			End If
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			' With no criteria, the statement targets the object's own GLInterestMappingId. Any
 			' other text is inserted after "where" exactly as given and may match many rows.
 			If String.IsNullOrEmpty(criteria) Then

@@ -422,6 +422,10 @@ Public Class b_GLOpeningBalanceDalc
 
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  GLOpeningBalanceId = {0}", dbManager.BuildParameterName("GLOpeningBalanceId"))
         Else

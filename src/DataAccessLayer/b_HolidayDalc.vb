@@ -340,6 +340,10 @@ Public Class b_HolidayDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  HolidayId = {0}", db.BuildParameterName("HolidayId"))
         Else

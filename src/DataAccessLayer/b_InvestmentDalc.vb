@@ -1179,6 +1179,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("IsRenewal = {0}", db.BuildParameterName("IsRenewal"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  InvestmentId = {0}", db.BuildParameterName("InvestmentId"))
             Else

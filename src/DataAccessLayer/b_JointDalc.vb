@@ -532,6 +532,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             ' With no criteria, the row is found by b_joint.JointId. With criteria, the text is
             ' placed after where exactly as given, so it must be a complete condition without the
             ' where keyword. Every matching row then receives the same values.

@@ -296,6 +296,10 @@ Public Class b_LoanInterestRuleDalc
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  LoanInterestRuleId = {0}", db.BuildParameterName("LoanInterestRuleId"))
 		Else

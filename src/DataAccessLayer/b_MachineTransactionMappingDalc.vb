@@ -228,6 +228,11 @@ Namespace DataAccessLayer
                 End If
                 cmdText.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If cmdText.Length = 0 Then
+                Return 0
+            End If
+
             If (String.IsNullOrEmpty(criteria)) Then
                 cmdText.AppendFormat("  where  MachineTransactionMappingId = {0}", db.BuildParameterName("MachineTransactionMappingId"))
             Else

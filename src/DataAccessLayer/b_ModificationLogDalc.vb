@@ -426,6 +426,10 @@ Namespace DataAccessLayer
 				strUpdate.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If strUpdate.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				strUpdate.AppendFormat("  where  ModificationLogId = {0}", db.BuildParameterName("ModificationLogId"))
 			Else

@@ -206,6 +206,11 @@ Public Class b_NHFCollectionDataFileDalc
             End If
             sqlCommand = sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then sqlCommand.AppendFormat("  where  NHFCollectionDataFileId = {0}", db.BuildParameterName("NHFCollectionDataFileId")) Else sqlCommand.AppendFormat(" where {0}", criteria)
         sqlCommand.Insert(0, "update b_NHFCollectionDataFile set ")
         Dim cmd As DbCommand = db.GetSqlStringCommand(sqlCommand.ToString())

@@ -279,6 +279,11 @@ Public Class b_NPAClassMasterDalc
                             End If
                             BuildUpdateSqlStringResult.AppendFormat("IsSysEntry = {0}", db.BuildParameterName("IsSysEntry"))
 		End If
+
+		If BuildUpdateSqlStringResult.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
                             BuildUpdateSqlStringResult.AppendFormat("  where  NPAClassMasterId = {0}", db.BuildParameterName("NPAClassMasterId"))
 		Else

@@ -450,6 +450,10 @@ Public Class b_NPAMasterDalc
             sql.AppendFormat("NonPeriodTo = {0}", db.BuildParameterName("NonPeriodTo"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  NPAMasterId = {0}", db.BuildParameterName("NPAMasterId"))
         Else

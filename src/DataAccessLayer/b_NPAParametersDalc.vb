@@ -227,6 +227,10 @@ Namespace DataAccessLayer
                 selectCommand.AppendFormat("LastModifiedOn = {0}", genericConsDB.BuildParameterName("LastModifiedOn"))
             End If
 
+            If selectCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 selectCommand.AppendFormat("  where  NPAParameterId = {0}", genericConsDB.BuildParameterName("NPAParameterId"))
             Else

@@ -203,6 +203,11 @@ Namespace DataAccessLayer
                 End If
                 sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sql.AppendFormat("  where  PassBookFormatId = {0}", db.BuildParameterName("PassBookFormatId"))
             Else

@@ -279,6 +279,11 @@ Namespace DataAccessLayer
                 End If
                 strSQL.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If strSQL.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 strSQL.AppendFormat("  where  PassBookPrintItemId = {0}", db.BuildParameterName("PassBookPrintItemId"))
             Else

@@ -216,6 +216,11 @@ Public Class b_PmiEdlDetailDalc
             End If
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  PmiEdlDetailId = {0}", db.BuildParameterName("PmiEdlDetailId"))
         Else

@@ -346,6 +346,11 @@ Namespace DataAccessLayer
                 End If
                 builder.AppendFormat("toDate = {0}", genericDataAccess.BuildParameterName("toDate"))
             End If
+
+            If builder.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 builder.AppendFormat("  where  ProfitLossSummationId = {0}", genericDataAccess.BuildParameterName("ProfitLossSummationId"))
             Else

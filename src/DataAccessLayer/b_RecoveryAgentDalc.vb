@@ -239,6 +239,11 @@ Namespace DataAccessLayer
                 End If
                 sqlCommandStringBuilder.AppendFormat("LastModifyOn = {0}", db.BuildParameterName("LastModifyOn"))
             End If
+
+            If sqlCommandStringBuilder.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommandStringBuilder.AppendFormat("  where  RecoveryAgentId = {0}", db.BuildParameterName("RecoveryAgentId"))
             Else

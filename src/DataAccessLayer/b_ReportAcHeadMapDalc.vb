@@ -282,6 +282,10 @@ Namespace DataAccessLayer
                 strBuilder.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
             End If
 
+            If strBuilder.Length = 0 Then
+                Return 0
+            End If
+
             If (String.IsNullOrEmpty(criteria)) Then
                 strBuilder.AppendFormat("  where  ReportAcHeadMapId = {0}", database.BuildParameterName("ReportAcHeadMapId"))
             Else

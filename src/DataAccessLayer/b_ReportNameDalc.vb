@@ -200,6 +200,10 @@ Public Class b_ReportNameDalc
 
         End If
 
+        If Sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             Sql.AppendFormat("  where  ReportId = {0}", dbHelper.BuildParameterName("ReportId"))
         Else

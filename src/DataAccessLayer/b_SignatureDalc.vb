@@ -274,6 +274,11 @@ Public Class b_SignatureDalc
             End If
             txtSQLQuery.AppendFormat("PassedBy = {0}", db.BuildParameterName("PassedBy"))
         End If
+
+        If txtSQLQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             txtSQLQuery.AppendFormat("  where  SignatureId = {0}", db.BuildParameterName("SignatureId"))
         Else

@@ -472,6 +472,10 @@ Public Class b_SocietiesMasterDalc
 			setClause.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If setClause.Length = 0 Then
+			Return 0
+		End If
+
 		If (String.IsNullOrEmpty(criteria)) Then
 			setClause.AppendFormat("  where  SocietyId = {0}", db.BuildParameterName("SocietyId"))
 		Else

@@ -324,6 +324,10 @@ Public Class b_SocietyAuthorizationDalc
 			If Not String.IsNullOrEmpty(sqlQuery.ToString()) Then sqlQuery.Append(", ")
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		' With empty criteria the row is found by its key. Otherwise criteria is used as raw SQL
 		' text after where, and every matching row receives the same assignments.
 		If (String.IsNullOrEmpty(criteria)) Then

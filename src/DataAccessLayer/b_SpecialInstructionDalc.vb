@@ -339,6 +339,10 @@ Namespace DataAccessLayer
 				sqlCommandText.AppendFormat("InstructionGivenBy = {0}", db.BuildParameterName("InstructionGivenBy"))
 			End If
 
+			If sqlCommandText.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommandText.AppendFormat("  where  SpecialInstructionId = {0}", db.BuildParameterName("SpecialInstructionId"))
 			Else

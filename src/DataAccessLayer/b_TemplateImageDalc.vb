@@ -299,6 +299,10 @@ Public Class b_TemplateImageDalc
 		End If
 
 
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If [String].IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  TempletImageId = {0}", dbManager.BuildParameterName("TempletImageId"))
 		Else

@@ -228,6 +228,10 @@ Public Class b_TempletColumnsDalc
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlQuery.AppendFormat("  where  TempletColumnsId = {0}", db.BuildParameterName("TempletColumnsId"))
         Else

@@ -261,6 +261,10 @@ Namespace DataAccessLayer
                 sbSqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sbSqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sbSqlQuery.AppendFormat("  where  FormulaId = {0}", db.BuildParameterName("FormulaId"))
             Else

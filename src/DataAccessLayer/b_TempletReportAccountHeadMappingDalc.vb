@@ -319,6 +319,10 @@ Public Class b_TempletReportAccountHeadMappingDalc
             sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sb.AppendFormat("  where  TempletReportAccountHeadMappingId = {0}", db.BuildParameterName("TempletReportAccountHeadMappingId"))
         Else

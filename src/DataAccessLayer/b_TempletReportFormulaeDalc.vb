@@ -237,6 +237,10 @@ Public Class b_TempletReportFormulaeDalc
             setClause.Append(String.Format("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn")))
         End If
 
+        If setClause.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             setClause.Append(String.Format("  where  TempletReportFormulaId = {0}", db.BuildParameterName("TempletReportFormulaId")))
         Else

@@ -223,6 +223,11 @@ Public Class b_TempletReportHeaderDalc
             sql.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 
         End If
+
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  TempletReportHeaderId = {0}", database.BuildParameterName("TempletReportHeaderId"))
         Else

@@ -296,6 +296,10 @@ Public Class b_TempletReportRowsDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", dbSmartPortal.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  TempletReportRowId = {0}", dbSmartPortal.BuildParameterName("TempletReportRowId"))
         Else

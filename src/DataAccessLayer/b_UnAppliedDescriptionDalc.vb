@@ -272,6 +272,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             ' Criteria replace the id match entirely. The record's id is then ignored, and every
             ' row the condition matches gets the same values.
             If String.IsNullOrEmpty(criteria) Then

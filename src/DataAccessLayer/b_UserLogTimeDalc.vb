@@ -88,6 +88,7 @@ Public Class b_UserLogTimeDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("UserId"), DbType.Decimal, userlogtimeIdObject)
         '-------------------------------------------------------
+
         If Not b_userlogtime.SessionId Is Nothing Then
             userlogtimeIdObject = b_userlogtime.SessionId
         Else
@@ -302,8 +303,11 @@ Public Class b_UserLogTimeDalc
             End If
             sqlCommand.AppendFormat("LoginInfo = {0}", db.BuildParameterName("LoginInfo"))
         End If
-        '-------------------------------------------------------
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
 
+        '-------------------------------------------------------
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  UserLogTimeId = {0}", db.BuildParameterName("UserLogTimeId"))
         Else

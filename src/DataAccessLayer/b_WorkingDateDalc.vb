@@ -435,6 +435,10 @@ Namespace DataAccessLayer
 				sqlCommandbuilder.AppendFormat("OrgElementId = {0}", db.BuildParameterName("OrgElementId"))
 			End If
 
+			If sqlCommandbuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommandbuilder.AppendFormat("  where  WorkingDateId = {0}", db.BuildParameterName("WorkingDateId"))
 			Else

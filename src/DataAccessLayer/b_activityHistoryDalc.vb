@@ -269,6 +269,10 @@ Public Class b_activityHistoryDalc
         End If
 
 
+        If sqlCmd.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCmd.AppendFormat("  where  activityHistoryId = {0}", db.BuildParameterName("activityHistoryId"))
         Else

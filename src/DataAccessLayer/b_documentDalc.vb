@@ -377,6 +377,10 @@ Public Class b_documentDalc
             sql.AppendFormat("ReleaseDate = {0}", db.BuildParameterName("ReleaseDate"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) = True Then
             sql.AppendFormat("  where  DocumentId = {0}", db.BuildParameterName("DocumentId"))
         Else

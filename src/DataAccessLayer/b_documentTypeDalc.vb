@@ -272,6 +272,10 @@ Namespace DataAccessLayer
 				sb.AppendFormat("TypeId = {0}", db.BuildParameterName("TypeId"))
 			End If
 
+			If sb.Length = 0 Then
+				Return 0
+			End If
+
 			if string.IsNullOrEmpty(criteria) then
 				sb.AppendFormat("  where  documentTypeId = {0}", db.BuildParameterName("documentTypeId"))
 			else

@@ -266,6 +266,10 @@ Namespace DataAccessLayer
                 builder.AppendFormat("LastModifiedOn = {0}", dbHelper.BuildParameterName("LastModifiedOn"))
             End If
 
+            If builder.Length = 0 Then
+                Return 0
+            End If
+
             If (String.IsNullOrEmpty(criteria)) Then
                 builder.AppendFormat("  where  DocumentReleaseId = {0}", dbHelper.BuildParameterName("DocumentReleaseId"))
             Else

@@ -395,6 +395,10 @@ Namespace DataAccessLayer
 					sqlBuilder.AppendFormat("passedby = {0}", db.BuildParameterName("passedby"))
 			End If
 
+			If sqlBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlBuilder.AppendFormat("  where  ModificationLogId = {0}", db.BuildParameterName("ModificationLogId"))
 			else

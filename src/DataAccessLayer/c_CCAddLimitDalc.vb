@@ -301,6 +301,11 @@ Public Class c_CCAddLimitDalc
             End If
             query.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
          End If
+
+        If query.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             query.AppendFormat("  where  CcAddLimitId = {0}", database.BuildParameterName("CcAddLimitId"))
         Else

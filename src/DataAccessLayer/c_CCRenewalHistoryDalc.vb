@@ -277,6 +277,11 @@ Public Shared Sub Insert(ByVal c_ccrenewalhistory As c_CCRenewalHistory)
 			End If
 				sqlStringBuilder.AppendFormat("LastModifiedOn = {0}", dbHelper.BuildParameterName("LastModifiedOn"))
 		End If
+
+		If sqlStringBuilder.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlStringBuilder.AppendFormat("  where  CCRenewalHisoryId = {0}", dbHelper.BuildParameterName("CCRenewalHisoryId"))
 		Else

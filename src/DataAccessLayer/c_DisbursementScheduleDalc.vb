@@ -295,6 +295,10 @@ Namespace DataAccessLayer
 				whereSql.AppendFormat("Remarks = {0}", db.BuildParameterName("Remarks"))
 			End If
 
+			If whereSql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				whereSql.AppendFormat("  where  DisbursementScheduleId = {0}", db.BuildParameterName("DisbursementScheduleId"))
 			Else

@@ -365,6 +365,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("AgentClientId = {0}", db.BuildParameterName("AgentClientId"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  FdLienInfoId = {0}", db.BuildParameterName("FdLienInfoId"))
             Else

@@ -320,6 +320,11 @@ Namespace DataAccessLayer
 
                 builder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If builder.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 builder.AppendFormat("  where  GuarantorId = {0}", db.BuildParameterName("GuarantorId"))
             Else

@@ -409,6 +409,10 @@ Public Class c_InsuranceDalc
             updateCommand.AppendFormat("SurrenderDate = {0}", db.BuildParameterName("SurrenderDate"))
         End If
 
+        If updateCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             updateCommand.AppendFormat("  where  InsuranceId = {0}", db.BuildParameterName("InsuranceId"))
         Else

@@ -508,6 +508,10 @@ Namespace DataAccessLayer
                 cmdText.AppendFormat("PenalIRAllLimit = {0}", db.BuildParameterName("PenalIRAllLimit"))
             End If
 
+            If cmdText.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 cmdText.AppendFormat("  where  LoanInteresHistoryId = {0}", db.BuildParameterName("LoanInteresHistoryId"))
             Else

@@ -376,6 +376,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sbSql.Length = 0 Then
+                Return 0
+            End If
+
             If [String].IsNullOrEmpty(criteria) Then
                 sbSql.AppendFormat("  where  LoanNscDetailId = {0}", sqlDb.BuildParameterName("LoanNscDetailId"))
             Else

@@ -405,6 +405,10 @@ End Sub
                 sqlBuilder.AppendFormat("UnutilizedInterestRate = {0}", db.BuildParameterName("UnutilizedInterestRate"))
             End If
 
+            If sqlBuilder.Length = 0 Then
+                Return 0
+            End If
+
             If [String].IsNullOrEmpty(criteria) Then
                 sqlBuilder.AppendFormat("  where  LoanSchemeSlabId = {0}", db.BuildParameterName("LoanSchemeSlabId"))
             Else

@@ -402,6 +402,10 @@ Public Class c_LoanSuitDalc
 
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         'Condition If the update is done on basis of Criteria
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  LoanSuitId = {0}", db.BuildParameterName("LoanSuitId"))

@@ -234,6 +234,10 @@ Public Class c_NPAMethodMappingDalc
 				sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  NPAMethodMappingId = {0}", db.BuildParameterName("NPAMethodMappingId"))
 			Else

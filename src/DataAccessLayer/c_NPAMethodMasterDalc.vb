@@ -334,6 +334,11 @@ Public Class c_NPAMethodMasterDalc
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 
         End If
+
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  NPAMethodMasterId = {0}", db.BuildParameterName("NPAMethodMasterId"))
         Else

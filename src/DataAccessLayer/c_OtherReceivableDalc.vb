@@ -258,6 +258,10 @@ Public Class c_OtherReceivableDalc
 			End If
 			    
 					  
+		    If sql.Length = 0 Then
+		    	Return 0
+		    End If
+
 		    If String.IsNullOrEmpty(criteria) Then
 				sql.Append(String.Format("  where  OtherReceivableId = {0}", context.BuildParameterName("OtherReceivableId")))
 				

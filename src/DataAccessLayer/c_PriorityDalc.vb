@@ -232,6 +232,10 @@ Public Class c_PriorityDalc
             sqlCommand.AppendFormat("ShowInReport = {0}", db.BuildParameterName("ShowInReport"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCommand.AppendFormat("  where  PriorityId = {0}", db.BuildParameterName("PriorityId"))
         Else

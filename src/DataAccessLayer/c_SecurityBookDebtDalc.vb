@@ -277,6 +277,11 @@ Public Shared Function Update (ByVal c_securitybookdebt As c_SecurityBookDebt, c
         If builder.ToString() <> String.Empty Then builder.Append(", ")
         builder.AppendFormat("Remarks = {0}", db.BuildParameterName("Remarks"))
     End If
+
+    If builder.Length = 0 Then
+        Return 0
+    End If
+
     if String.IsNullOrEmpty(criteria) then
 		builder.AppendFormat("  where  SecurityBookDebtId = {0}", db.BuildParameterName("SecurityBookDebtId"))
 	else

@@ -248,6 +248,10 @@ Namespace DataAccessLayer
 				sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sb.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sb.AppendFormat("  where  SecurityByAccountId = {0}", db.BuildParameterName("SecurityByAccountId"))
 			Else

@@ -330,6 +330,10 @@ Public Class c_SecurityShareDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", dbManager.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  SecurityShareId = {0}", dbManager.BuildParameterName("SecurityShareId"))
         Else

@@ -316,6 +316,11 @@ Namespace DataAccessLayer
                 End If
                 sqlCommandText.AppendFormat("Remarks = {0}", database.BuildParameterName("Remarks"))
             End If
+
+            If sqlCommandText.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommandText.AppendFormat("  where  SecuritySuritySalaryId = {0}", database.BuildParameterName("SecuritySuritySalaryId"))
             Else

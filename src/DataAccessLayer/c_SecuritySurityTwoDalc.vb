@@ -268,6 +268,10 @@ Public Class c_SecuritySurityTwoDalc
             sql.AppendFormat("Remarks = {0}", db.BuildParameterName("Remarks"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sql.AppendFormat("  where  SecuritySurityTwoId = {0}", db.BuildParameterName("SecuritySurityTwoId"))
         Else

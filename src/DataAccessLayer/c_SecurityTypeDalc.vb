@@ -215,6 +215,10 @@ Public Class c_SecurityTypeDalc
             sqlUpdateCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlUpdateCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlUpdateCommand.AppendFormat("  where  SecurityTypeId = {0}", db.BuildParameterName("SecurityTypeId"))
         Else

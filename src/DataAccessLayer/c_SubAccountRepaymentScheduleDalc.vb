@@ -426,6 +426,11 @@ Public Class c_SubAccountRepaymentScheduleDalc
             End If
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  SubAccountRepaymentScheduleId = {0}", db.BuildParameterName("SubAccountRepaymentScheduleId"))
         Else

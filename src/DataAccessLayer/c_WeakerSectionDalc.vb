@@ -164,6 +164,11 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  WeakerSectionId = {0}", db.BuildParameterName("WeakerSectionId"))
             Else

@@ -282,6 +282,10 @@ Public Class c_vehicleDetailsDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  VehicleDetailId = {0}", db.BuildParameterName("VehicleDetailId"))
         Else

@@ -496,6 +496,11 @@ Namespace DataAccessLayer
 		End If
 		sql.AppendFormat("AccountNumberForDisplay = {0}", db.BuildParameterName("AccountNumberForDisplay"))
    End If
+
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  ClearingTransactionId = {0}", db.BuildParameterName("ClearingTransactionId"))
 			Else

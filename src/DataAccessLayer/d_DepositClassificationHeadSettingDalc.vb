@@ -302,6 +302,11 @@ Public Class d_DepositClassificationHeadSettingDalc
             strSql.AppendFormat("LastModifiedOn = {0}", _db.BuildParameterName("LastModifiedOn"))
 
         End If
+
+        If strSql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strSql.AppendFormat("  where  DepositClassificationHeadSettingId = {0}", _db.BuildParameterName("DepositClassificationHeadSettingId"))
         Else

@@ -281,6 +281,10 @@ Public Class d_DepositInsHeadSettingDalc
 
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         ' An empty criteria matches the single row whose key is in the object. Otherwise the
         ' criteria text is used as the where clause as given and may match any number of rows; the
         ' returned count reports how many.

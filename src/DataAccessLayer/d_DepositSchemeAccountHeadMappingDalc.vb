@@ -310,6 +310,10 @@ Namespace DataAccessLayer
                 sqlCommandBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCommandBuilder.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommandBuilder.AppendFormat("  where  DepositSchemeAcountHeadMappingId = {0}", db.BuildParameterName("DepositSchemeAcountHeadMappingId"))
             Else

@@ -488,6 +488,10 @@ Namespace DataAccessLayer
 				sbUpdateSQL.AppendFormat("ExtraRateForSociety = {0}", db.BuildParameterName("ExtraRateForSociety"))
 			End If
 
+			If sbUpdateSQL.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sbUpdateSQL.AppendFormat("  where  DepositSchemeSlabDetailId = {0}", db.BuildParameterName("DepositSchemeSlabDetailId"))
 			Else

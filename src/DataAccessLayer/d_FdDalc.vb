@@ -511,6 +511,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             'Append WHERE clause.
 
             If String.IsNullOrEmpty(criteria) Then

@@ -304,6 +304,10 @@ Public Class d_TDSCategoryWiseSettingDalc
             sqlClauseForUpdate.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlClauseForUpdate.Length = 0 Then
+            Return 0
+        End If
+
         'begin building the query
         If (String.IsNullOrEmpty(criteria)) Then
             sqlClauseForUpdate.AppendFormat("  where  TDSCategoryWiseSettingId = {0}", db.BuildParameterName("TDSCategoryWiseSettingId"))

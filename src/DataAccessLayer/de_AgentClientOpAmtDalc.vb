@@ -377,6 +377,10 @@ Public Class de_AgentClientOpAmtDalc
             sb.AppendFormat("ledgerAgentClientId = {0}", dbase.BuildParameterName("ledgerAgentClientId"))
         End If
 
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sb.AppendFormat("  where  AgentClientOpAmtId = {0}", dbase.BuildParameterName("AgentClientOpAmtId"))
         Else

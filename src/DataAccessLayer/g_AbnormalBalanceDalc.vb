@@ -251,6 +251,11 @@ Public Class g_AbnormalBalanceDalc
 			End If
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
+
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  AbnormalBalanceId = {0}", db.BuildParameterName("AbnormalBalanceId"))
 		Else

@@ -488,6 +488,10 @@ Public Class g_AccountHeadDalc
             sqlCommandText.AppendFormat("NotesId = {0}", db.BuildParameterName("NotesId"))
         End If
 
+        If sqlCommandText.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommandText.AppendFormat("  where  AccountHeadId = {0}", db.BuildParameterName("AccountHeadId"))
         Else

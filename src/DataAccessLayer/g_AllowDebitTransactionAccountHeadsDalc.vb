@@ -246,6 +246,10 @@ Namespace DataAccessLayer
                 sbUpdate.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sbUpdate.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sbUpdate.AppendFormat("  where  AllowDebitTransactionAccountHeadsId = {0}", database.BuildParameterName("AllowDebitTransactionAccountHeadsId"))
             Else

@@ -243,6 +243,10 @@ Public Class g_BankDirectorBranchesDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  BankDirectorBranchId = {0}", db.BuildParameterName("BankDirectorBranchId"))
         Else

@@ -304,6 +304,10 @@ Public Class g_BankDirectorsDalc
 			sqlQuery.AppendFormat("WorkPeriodEndDate = {0}", db.BuildParameterName("WorkPeriodEndDate"))
 		End If
 
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  BankDirectorId = {0}", db.BuildParameterName("BankDirectorId"))
 		Else

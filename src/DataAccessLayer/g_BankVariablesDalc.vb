@@ -341,6 +341,11 @@ Public Class g_BankVariablesDalc
             End If
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  BankVariableId = {0}", db.BuildParameterName("BankVariableId"))
         Else

@@ -297,6 +297,10 @@ Namespace DataAccessLayer
 				
 			End If
 
+			If sb.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sb.AppendFormat("  where  BranchVariableId = {0}", db.BuildParameterName("BranchVariableId"))
 			Else

@@ -240,6 +240,10 @@ Namespace DataAccessLayer
                 sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sql.AppendFormat("  where  BudgetCategoryId = {0}", db.BuildParameterName("BudgetCategoryId"))
                 Else 

@@ -315,6 +315,10 @@ Namespace DataAccessLayer
                 End If
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             ' criteria is appended after where exactly as given. Without it, the row is matched on
             ' the CityId parameter.
             If [String].IsNullOrEmpty(criteria) Then

@@ -442,6 +442,10 @@ Public Class g_ClientDocMapDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  ClientDocMapId = {0}", database.BuildParameterName("ClientDocMapId"))
         Else

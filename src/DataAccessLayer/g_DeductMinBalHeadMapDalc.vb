@@ -328,6 +328,10 @@ Public Class g_DeductMinBalHeadMapDalc
             updateQuery.Append(String.Format("ChequeChargesAmount = {0}", db.BuildParameterName("ChequeChargesAmount")))
         End If
 
+        If updateQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
 
             updateQuery.Append(String.Format("  where  DeductMinBalHeadMapId = {0}", db.BuildParameterName("DeductMinBalHeadMapId")))

@@ -291,6 +291,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  DesignationId = {0}", db.BuildParameterName("DesignationId"))
             Else

@@ -320,6 +320,10 @@ Public Class g_EventLogDalc
             sb.AppendFormat("ModifiedOn = {0}", db.BuildParameterName("ModifiedOn"))
         End If
 
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sb.AppendFormat("  where  EventLogId = {0}", db.BuildParameterName("EventLogId"))
         Else

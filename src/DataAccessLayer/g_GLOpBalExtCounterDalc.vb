@@ -286,6 +286,10 @@ Namespace DataAccessLayer
                updateCommand.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
           End If
 
+          If updateCommand.Length = 0 Then
+              Return 0
+          End If
+
           If String.IsNullOrEmpty(criteria) Then
                updateCommand.AppendFormat("  where  GLOpBalExtCounterId = {0}", database.BuildParameterName("GLOpBalExtCounterId"))
           Else

@@ -327,6 +327,11 @@ Namespace DataAccessLayer
                 End If
                 sb.AppendFormat("Param1 = {0}", db.BuildParameterName("Param1"))
             End If
+
+            If sb.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sb.AppendFormat("  where  GUIComponentId = {0}", db.BuildParameterName("GUIComponentId"))
             Else

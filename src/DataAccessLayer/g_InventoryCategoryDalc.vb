@@ -387,6 +387,10 @@ Namespace DataAccessLayer
 				sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			'Prepare where condition for update command
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  InventoryCategoryId = {0}", db.BuildParameterName("InventoryCategoryId"))

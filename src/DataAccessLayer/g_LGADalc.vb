@@ -296,6 +296,10 @@ Public Class g_LGADalc
 			sb.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sb.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sb.AppendFormat("  where  LGAId = {0}", database.BuildParameterName("LGAId"))
 		Else

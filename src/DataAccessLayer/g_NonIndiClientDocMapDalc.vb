@@ -313,6 +313,11 @@ Public Class g_NonIndiClientDocMapDalc
             End If
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
 			sql.AppendFormat("  where  NonIndiClientDocMapId = {0}", db.BuildParameterName("NonIndiClientDocMapId"))
 		Else

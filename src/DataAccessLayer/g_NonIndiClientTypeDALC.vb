@@ -280,6 +280,10 @@ Public Class g_NonIndiClientTypeDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  NonIndiClientTypeId = {0}", db.BuildParameterName("NonIndiClientTypeId"))
         Else

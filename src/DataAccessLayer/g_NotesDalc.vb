@@ -216,6 +216,10 @@ Public shared Function Update(g_notes as g_Notes, criteria as String, transactio
         sqlCmd.AppendFormat("ParentNotesId = {0}",db.BuildParameterName("ParentNotesId"))
     End if
 
+    If sqlCmd.Length = 0 Then
+        Return 0
+    End If
+
     if string.IsNullOrEmpty(criteria) then
         sqlCmd.AppendFormat("  where  NotesId = {0}",db.BuildParameterName("NotesId"))
     Else

@@ -430,6 +430,10 @@ Public Class g_OrgElementDalc
             sql.AppendFormat("MappedAccountHeadId = {0}", db.BuildParameterName("MappedAccountHeadId"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  OrgElementId = {0}", db.BuildParameterName("OrgElementId"))
         Else

@@ -295,6 +295,10 @@ Public Class g_OrgElementTypeDalc
 			sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+    If sqlCommand.Length = 0 Then
+        Return 0
+    End If
+
     ' Given criteria, the text is placed after "where" verbatim and must be a complete SQL
     ' condition; the key parameter is then neither referenced nor added.
     If String.IsNullOrEmpty(criteria) Then

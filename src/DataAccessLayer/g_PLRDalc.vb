@@ -303,6 +303,10 @@ Namespace DataAccessLayer
                 strSQL.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If strSQL.Length = 0 Then
+                Return 0
+            End If
+
             If string.IsNullOrEmpty(criteria) Then
                 strSQL.AppendFormat("  where  PLRId = {0}",  db.BuildParameterName("PLRId"))
             Else

@@ -212,6 +212,10 @@ Public Class g_RelationDalc
             sqlString.AppendFormat("IsSysEntry = {0}", db.BuildParameterName("IsSysEntry"))
         End If
 
+        If sqlString.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlString.AppendFormat("  where  RelationId = {0}", db.BuildParameterName("RelationId"))
         Else

@@ -357,6 +357,10 @@ Public Class g_ReportSettingsDalc
 	        	sqlCommand.AppendFormat("SequenceNumber = {0}", db.BuildParameterName("SequenceNumber"))
 	        End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If (String.IsNullOrEmpty(criteria)) Then
 	        	sqlCommand.AppendFormat("  where  ReportId = {0}", db.BuildParameterName("ReportId"))
 	        Else

@@ -328,6 +328,10 @@ Namespace DataAccessLayer
 				sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			' Use the criteria string for the where clause.
 			If String.IsNullOrEmpty(criteria) Then
 				' Without criteria, exactly the row whose ServiceStatusId equals the object's id

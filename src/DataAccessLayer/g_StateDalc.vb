@@ -273,6 +273,11 @@ Namespace DataAccessLayer
                 End If
                 strSqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If strSqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 strSqlQuery.AppendFormat("  where  StateId = {0}", db.BuildParameterName("StateId"))
             Else

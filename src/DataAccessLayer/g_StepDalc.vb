@@ -258,6 +258,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  StepId = {0}", db.BuildParameterName("StepId"))
             Else

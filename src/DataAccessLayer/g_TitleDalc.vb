@@ -347,6 +347,10 @@ Namespace DataAccessLayer
 				sqlStatement.AppendFormat("IsSysEntry = {0}", database.BuildParameterName("IsSysEntry"))
 			End If
 
+			If sqlStatement.Length = 0 Then
+				Return 0
+			End If
+
 			' If Criteria is not provided
 			If [String].IsNullOrEmpty(criteria) Then
 				sqlStatement.AppendFormat("  where  TitleId = {0}", database.BuildParameterName("TitleId"))

@@ -195,6 +195,11 @@ Public Class g_YearEndLogDalc
             End If
             sqlCommand.AppendFormat("CreatedOn = {0}", database.BuildParameterName("CreatedOn"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  YearEndLogId = {0}", database.BuildParameterName("YearEndLogId"))
         Else

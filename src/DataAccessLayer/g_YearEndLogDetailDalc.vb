@@ -232,6 +232,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("CreatedOn = {0}", db.BuildParameterName("CreatedOn"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             ' When criteria is given, it is placed into the statement as written and the entry's
             ' YearEndLogDetailId is not used. One criteria string can therefore change many rows.
             If (String.IsNullOrEmpty(criteria)) Then

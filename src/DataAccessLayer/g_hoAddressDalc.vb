@@ -325,6 +325,11 @@ Public Class g_hoAddressDalc
             End If
             sqlCommand.AppendFormat("stateid = {0}", db.BuildParameterName("stateid"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where " & " AddressId = {0}", db.BuildParameterName("AddressId"))
         Else

@@ -362,6 +362,10 @@ Public Class h_CourseHistoryDalc
                 End If
                 alSets.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If alSets.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 ' With no criteria, the row is matched by the object's CourseHistoryId. With
                 ' criteria, that text replaces the key match entirely, and the same values are

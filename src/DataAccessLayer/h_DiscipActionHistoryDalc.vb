@@ -271,6 +271,10 @@ Public Class h_DiscipActionHistoryDalc
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If 
 		
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) then
 			sqlQuery.AppendFormat("  where  DiscipActionHistoryId = {0}", db.BuildParameterName("DiscipActionHistoryId"))
 		Else

@@ -357,6 +357,11 @@ Namespace DataAccessLayer
                 If Not String.IsNullOrEmpty(sqlCommand.ToString()) Then sqlCommand.Append(", ")
                 sqlCommand.AppendFormat("ModifiedOn = {0}", db.BuildParameterName("ModifiedOn"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  EmpInsuranceId = {0}", db.BuildParameterName("EmpInsuranceId"))
             Else

@@ -733,6 +733,11 @@ Public Class h_EmployeeDalc
             End If
             sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sb.AppendFormat("  where  EmployeeId = {0}", db.BuildParameterName("EmployeeId"))
         Else

@@ -252,6 +252,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  EmployeeImageId = {0}", db.BuildParameterName("EmployeeImageId"))
             Else

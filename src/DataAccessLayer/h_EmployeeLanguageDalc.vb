@@ -207,6 +207,10 @@ Namespace DataAccessLayer
                 parameterValues.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+			If parameterValues.Length = 0 Then
+				Return 0
+			End If
+
 			If string.IsNullOrEmpty(criteria) Then
 				parameterValues.AppendFormat("  where  EmployeeLanguageId = {0}",db.BuildParameterName("EmployeeLanguageId"))
 			Else

@@ -398,6 +398,10 @@ Namespace DataAccessLayer
                 sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCmd.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCmd.AppendFormat("  where  EmployeeRefereeId = {0}", db.BuildParameterName("EmployeeRefereeId"))
             Else

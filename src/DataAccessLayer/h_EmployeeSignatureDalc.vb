@@ -242,6 +242,10 @@ Namespace DataAccessLayer
 				End If
 				sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			' if the where clause parameter is not specified then
 			'  by default update based on primary key(s)
 			If String.IsNullOrEmpty(criteria) Then

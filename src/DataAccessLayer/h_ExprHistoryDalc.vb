@@ -292,6 +292,10 @@ Public Class h_ExprHistoryDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  ExprHistoryId = {0}", db.BuildParameterName("ExprHistoryId"))
         Else

@@ -272,6 +272,10 @@ Public Class h_HonAwardDalc
             sbFields.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sbFields.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sbFields.AppendFormat("  where  HonAwardId = {0}", db.BuildParameterName("HonAwardId"))
         Else

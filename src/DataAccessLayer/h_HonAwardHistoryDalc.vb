@@ -266,6 +266,10 @@ Public Class h_HonAwardHistoryDalc
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  HonAwardHistoryId = {0}", db.BuildParameterName("HonAwardHistoryId"))
         Else

@@ -282,6 +282,10 @@ Namespace DataAccessLayer
 				sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			' if no filter criteria is passed in, we update only by primary key here.
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  LeaveAllocationId = {0}", db.BuildParameterName("LeaveAllocationId"))

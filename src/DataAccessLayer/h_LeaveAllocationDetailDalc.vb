@@ -370,6 +370,11 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", genericDataAccess.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  LeaveAllocationDetailId = {0}", genericDataAccess.BuildParameterName("LeaveAllocationDetailId"))
             Else

@@ -298,6 +298,10 @@ Public Class h_LeaveApplicationDalc
         builder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
     End If
 
+      If builder.Length = 0 Then
+          Return 0
+      End If
+
       If (String.IsNullOrEmpty(criteria))
          builder.AppendFormat("  where  LeaveApplicationId = {0}", db.BuildParameterName("LeaveApplicationId"))
       Else 

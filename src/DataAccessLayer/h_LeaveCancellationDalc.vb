@@ -371,6 +371,10 @@ Namespace DataAccessLayer
 				updateFields.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If updateFields.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				updateFields.AppendFormat("  where  LeaveCancellationId = {0}", db.BuildParameterName("LeaveCancellationId"))
 			Else

@@ -292,6 +292,11 @@ Namespace DataAccessLayer
           End If
       sql.AppendFormat("IsCarryForward = {0}", db.BuildParameterName("IsCarryForward"))
     End If
+
+    If sql.Length = 0 Then
+        Return 0
+    End If
+
     If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  LeaveTypeId = {0}", db.BuildParameterName("LeaveTypeId"))
           Else

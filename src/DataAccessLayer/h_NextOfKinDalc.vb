@@ -271,6 +271,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
             End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If string.IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  NextOfKinId = {0}", database.BuildParameterName("NextOfKinId"))
 			Else

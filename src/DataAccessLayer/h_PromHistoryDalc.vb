@@ -325,6 +325,10 @@ Public Class h_PromHistoryDalc
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  PromHistoryId = {0}", db.BuildParameterName("PromHistoryId"))
 		Else

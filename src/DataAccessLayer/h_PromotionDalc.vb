@@ -317,6 +317,10 @@ Namespace DataAccessLayer
                 cmdTxt.AppendFormat("IsDemotion = {0}", db.BuildParameterName("IsDemotion"))
             End If
 
+            If cmdTxt.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 cmdTxt.AppendFormat("  where  PromotionId = {0}", db.BuildParameterName("PromotionId"))
             Else

@@ -198,6 +198,10 @@ Namespace DataAccessLayer
         sqlCommand.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
       End If
 
+      If sqlCommand.Length = 0 Then
+          Return 0
+      End If
+
       If (String.IsNullOrEmpty(criteria)) Then
         sqlCommand.AppendFormat("  where  QualificationId = {0}", database.BuildParameterName("QualificationId"))
       Else

@@ -436,6 +436,10 @@ Public Class h_TransferDalc
               sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlCmd.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlCmd.AppendFormat("  where  TransferOrderId = {0}", db.BuildParameterName("TransferOrderId"))
         Else

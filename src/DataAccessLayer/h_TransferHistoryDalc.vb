@@ -330,6 +330,10 @@ Public Class h_TransferHistoryDalc
 			strsql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn")) 
 		End If
 		
+		If strsql.Length = 0 Then
+			Return 0
+		End If
+
 		If string.IsNullOrEmpty(criteria) then
 			strsql.AppendFormat("  where  TransferHistoryId = {0}", db.BuildParameterName("TransferHistoryId")) 
 		else

@@ -433,6 +433,10 @@ Public Class hd_MailRequestDalc
             updateSql.AppendFormat("IsRevoked = {0}", db.BuildParameterName("IsRevoked"))
         End If
 
+        If updateSql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             updateSql.AppendFormat("  where  MailRequestId = {0}", db.BuildParameterName("MailRequestId"))
         Else

@@ -269,6 +269,10 @@ Public Class hd_MailRequestDetailDalc
             updateSql.AppendFormat("Value = {0}", db.BuildParameterName("Value"))
         End If
 
+        If updateSql.Length = 0 Then
+            Return 0
+        End If
+
         ' Empty criteria updates the single row keyed by MailRequestDetailId. Otherwise criteria
         ' is appended verbatim as SQL and the key is ignored, so every matching row gets the same
         ' values.

@@ -204,6 +204,10 @@ Public Class hd_lc_AccountInfoDalc
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         'Append the WHERE condition
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  LCAccountInfoId = {0}", db.BuildParameterName("LCAccountInfoId"))

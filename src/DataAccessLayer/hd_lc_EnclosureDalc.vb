@@ -250,6 +250,11 @@ Namespace DataAccessLayer
 				End If
 				strSQL.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+
+			If strSQL.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				strSQL.AppendFormat("  where  LCEnclosureId = {0}", db.BuildParameterName("LCEnclosureId"))
 			Else

@@ -872,6 +872,10 @@ Public Class hd_lc_applicationDalc
             sqlCommand.AppendFormat("ShipmentTerms = {0}", db.BuildParameterName("ShipmentTerms"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  LCApplicationId = {0}", db.BuildParameterName("LCApplicationId"))
         Else

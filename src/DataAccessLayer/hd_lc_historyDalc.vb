@@ -745,6 +745,10 @@ Public Class hd_lc_historyDalc
             sqlQuery.AppendFormat("LCHistoryDate = {0}", db.BuildParameterName("LCHistoryDate"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  LCHistoryId = {0}", db.BuildParameterName("LCHistoryId"))
         Else

@@ -244,6 +244,11 @@ Namespace DataAccessLayer
                 If Not String.IsNullOrEmpty(sqlQuery.ToString()) Then sqlQuery.Append(", ")
                 sqlQuery.Append(String.Format("ReceiptNo = {0}", db.BuildParameterName("ReceiptNo")))
             End If
+
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.Append(String.Format("  where  AssetDisposalId = {0}", db.BuildParameterName("AssetDisposalId")))
             Else

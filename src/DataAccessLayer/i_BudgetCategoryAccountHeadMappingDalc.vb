@@ -206,6 +206,11 @@ Namespace DataAccessLayer
                 End If
                 sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlCmd.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCmd.AppendFormat("  where  BudgetCategoryAccountHeadMappingId = {0}", db.BuildParameterName("BudgetCategoryAccountHeadMappingId"))
             Else

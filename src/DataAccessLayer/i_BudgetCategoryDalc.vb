@@ -221,6 +221,10 @@ Namespace DataAccessLayer
 
 				End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
         sqlCommand.AppendFormat("  where  BudgetCategoryId = {0}", database.BuildParameterName("BudgetCategoryId"))
       Else

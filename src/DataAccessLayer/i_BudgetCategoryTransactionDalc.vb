@@ -682,6 +682,10 @@ Public Class i_BudgetCategoryTransactionDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  BudgetCategoryTransactionId = {0}", db.BuildParameterName("BudgetCategoryTransactionId"))
         Else

@@ -346,6 +346,10 @@ Namespace DataAccessLayer
 				sql.AppendFormat("InitialCost = {0}", db.BuildParameterName("InitialCost"))
 			End If
 			
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  DepriciationCalculationId = {0}", db.BuildParameterName("DepriciationCalculationId"))
 			Else

@@ -427,6 +427,10 @@ Public Class i_InventoryRegisterDalc
         End If
 
 
+        If sqlCommandBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommandBuilder.AppendFormat("  where  InventoryRegisterId = {0}", db.BuildParameterName("InventoryRegisterId"))
         Else

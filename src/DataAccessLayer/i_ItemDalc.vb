@@ -416,6 +416,10 @@ Namespace DataAccessLayer
 				sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 			
+			If sqlCmd.Length = 0 Then
+				Return 0
+			End If
+
 			If string.IsNullOrEmpty(criteria) Then
 				sqlCmd.AppendFormat("  where  ItemId = {0}", db.BuildParameterName("ItemId"))
 			Else		

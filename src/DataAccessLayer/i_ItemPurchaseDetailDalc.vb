@@ -330,6 +330,10 @@ Public Class i_ItemPurchaseDetailDalc
             sqlBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlBuilder.AppendFormat("  where  ItemPurchaseDetailId = {0}", db.BuildParameterName("ItemPurchaseDetailId"))
 

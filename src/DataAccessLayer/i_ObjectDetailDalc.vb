@@ -368,6 +368,10 @@ Public Class i_ObjectDetailDalc
 			sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlCommand.Length = 0 Then
+			Return 0
+		End If
+
 		If [String].IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  ObjectDetailId = {0}", db.BuildParameterName("ObjectDetailId"))
 

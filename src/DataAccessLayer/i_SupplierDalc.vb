@@ -369,6 +369,10 @@ Namespace DataAccessLayer
                 updateCriteria.AppendFormat("SupplierCode = {0}", db.BuildParameterName("SupplierCode"))
             End If
 
+            If updateCriteria.Length = 0 Then
+                Return 0
+            End If
+
             ''/// Adding WHERE clause to query
             If (String.IsNullOrEmpty(criteria)) Then
                 updateCriteria.AppendFormat("  where  SupplierId = {0}", db.BuildParameterName("SupplierId"))

@@ -416,6 +416,10 @@ Public Class k_LockerEntryDalc
 			sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlCommand.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  LockerEntryId = {0}", db.BuildParameterName("LockerEntryId"))
 		Else

@@ -455,6 +455,10 @@ Public Class k_LockerIssueDalc
 
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlQuery.Append(String.Format("  where  LockerIssueId = {0}", db.BuildParameterName("LockerIssueId")))
         Else

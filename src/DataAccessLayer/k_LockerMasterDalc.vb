@@ -304,6 +304,10 @@ Public Class k_LockerMasterDalc
             sqlUpdateCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlUpdateCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlUpdateCommand.AppendFormat("  where  LockerEntryId = {0}", db.BuildParameterName("LockerEntryId"))
         Else

@@ -246,6 +246,10 @@ Namespace DataAccessLayer
         End If
 
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         ' This test and the one before the LockerTypeId parameter must stay the same, so the
         ' parameter is added exactly when its placeholder is in the SQL. Criteria is raw SQL text
         ' without the "where" keyword, and it can match many rows.

@@ -260,6 +260,10 @@ Namespace DataAccessLayer
 				sql.AppendFormat("LastModifiedOn = {0}", dbManager.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			' With no criteria, the row is matched on the object's LockerVisitingId. With
 			' criteria, the text is placed after "where" as it stands, and the object's key is
 			' ignored.

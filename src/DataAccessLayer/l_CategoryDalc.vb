@@ -246,6 +246,10 @@ Public Class l_CategoryDalc
             strSqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If strSqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strSqlQuery.AppendFormat("  where  CategoryId = {0}", db.BuildParameterName("CategoryId"))
         Else

@@ -582,6 +582,10 @@ Namespace DataAccessLayer
                     query.AppendFormat("PurchaseDate = {0}", db.BuildParameterName("PurchaseDate")) 
                 End If
                 
+                If query.Length = 0 Then
+                    Return 0
+                End If
+
                 If String.IsNullOrEmpty(criteria) Then
 
                     query.AppendFormat("  where  ItemId = {0}", db.BuildParameterName("ItemId"))

@@ -367,6 +367,10 @@ Namespace DataAccessLayer
 				colNames.AppendFormat("LastModifiedOn = {0}", myDatabase.BuildParameterName("LastModifiedOn"))
 			End If
 	
+			If colNames.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				colNames.AppendFormat("  where  ItemTransactionId = {0}", myDatabase.BuildParameterName("ItemTransactionId"))
 			Else

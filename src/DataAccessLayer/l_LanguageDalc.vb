@@ -296,6 +296,10 @@ Namespace DataAccessLayer
 			End If
 
 
+			If stringBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If (String.IsNullOrEmpty(criteria)) Then
 				stringBuilder.AppendFormat("  where  LanguageId = {0}", db.BuildParameterName("LanguageId"))
 			Else

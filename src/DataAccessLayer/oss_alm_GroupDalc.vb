@@ -259,6 +259,10 @@ Namespace DataAccessLayer
                 sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCmd.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCmd.AppendFormat("  where  GroupId = {0}", db.BuildParameterName("GroupId"))
             Else

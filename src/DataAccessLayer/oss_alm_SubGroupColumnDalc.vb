@@ -290,6 +290,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlCmd.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCmd.AppendFormat("  where  SubGroupColumnId = {0}", db.BuildParameterName("SubGroupColumnId"))
             Else

@@ -240,6 +240,11 @@ Public Class oss_alm_SubGroupColumnFormulaDalc
             End If
             sqlQuery.AppendFormat("LastModifiedOn = {0}", genericDatabase.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  SubGroupColumnFormulaId = {0}", genericDatabase.BuildParameterName("SubGroupColumnFormulaId"))
         Else

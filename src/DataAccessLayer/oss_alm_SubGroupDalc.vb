@@ -299,6 +299,10 @@ Public Class oss_alm_SubGroupDalc
       End If
 		
 
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  SubGroupId = {0}", db.BuildParameterName("SubGroupId"))
 		Else

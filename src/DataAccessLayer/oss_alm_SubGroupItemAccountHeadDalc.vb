@@ -184,6 +184,11 @@ Namespace DataAccessLayer
                 End If
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) = true Then
             sqlQuery.AppendFormat("  where  SubGroupItemAccountHeadId = {0}", db.BuildParameterName("SubGroupItemAccountHeadId"))
             Else 

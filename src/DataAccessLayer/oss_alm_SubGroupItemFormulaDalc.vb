@@ -279,6 +279,10 @@ Public Class oss_alm_SubGroupItemFormulaDalc
     BuildUpdateSql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn") )
     End If
 
+    If BuildUpdateSql.Length = 0 Then
+        Return 0
+    End If
+
     If String.IsNullOrEmpty(criteria) Then
       BuildUpdateSql.AppendFormat("  where  SubGroupItemFormulaId = {0}", db.BuildParameterName("SubGroupItemFormulaId") )      
     Else

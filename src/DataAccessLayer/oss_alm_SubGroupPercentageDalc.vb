@@ -221,6 +221,11 @@ Public Class oss_alm_SubGroupPercentageDalc
             End If
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  SubGroupPercentageId = {0}", db.BuildParameterName("SubGroupPercentageId"))
         Else

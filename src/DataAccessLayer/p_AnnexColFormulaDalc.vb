@@ -279,6 +279,10 @@ Namespace DataAccessLayer
 				commandText.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If commandText.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				commandText.AppendFormat("  where  AnnexColFormulaId = {0}", database.BuildParameterName("AnnexColFormulaId"))
 			Else	

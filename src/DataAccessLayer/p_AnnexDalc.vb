@@ -375,6 +375,10 @@ Namespace DataAccessLayer
 			End If
 
 
+			If strSqlUpdate.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				strSqlUpdate.AppendFormat("  where  AnnexId = {0}", database.BuildParameterName("AnnexId"))
 			Else

@@ -419,6 +419,10 @@ Public Class p_AnnexDataLinkModifyDalc
             sqlQuery.AppendFormat("LinkPeriodicColId = {0}", database.BuildParameterName("LinkPeriodicColId"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  AnnexDataLinkId = {0}", database.BuildParameterName("AnnexDataLinkId"))
         Else

@@ -490,6 +490,10 @@ Public Shared Function Update(ByVal p_annexitemformula As p_AnnexItemFormula, By
 		sql.AppendFormat("LastModifiedOn = {0}", _db.BuildParameterName("LastModifiedOn"))
 	End If
 			
+	If sql.Length = 0 Then
+		Return 0
+	End If
+
 	If String.IsNullOrEmpty(criteria) Then
 		sql.AppendFormat("  where  AnnexItemFormulaId = {0}", _db.BuildParameterName("AnnexItemFormulaId"))
 	Else

@@ -313,6 +313,10 @@ Public Class p_AnnexRowFormulaDalc
 
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  AnnexRowFormulaId = {0}", db.BuildParameterName("AnnexRowFormulaId"))
         Else

@@ -369,6 +369,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If tempVar.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 tempVar.AppendFormat("  where  ApplicantAddressId = {0}", db.BuildParameterName("ApplicantAddressId"))
             Else

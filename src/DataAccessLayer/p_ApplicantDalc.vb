@@ -568,6 +568,10 @@ Public Class p_ApplicantDalc
             sql.AppendFormat("ClientId = {0}", db.BuildParameterName("ClientId"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  ApplicantId = {0}", db.BuildParameterName("ApplicantId"))
         Else

@@ -351,6 +351,10 @@ Public Class p_ApplicantInDebtedDalc
 			sqlStatement.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlStatement.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlStatement.AppendFormat("  where  ApplicantInDebtedId = {0}", db.BuildParameterName("ApplicantInDebtedId"))
 		Else

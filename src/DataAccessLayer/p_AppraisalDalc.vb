@@ -380,6 +380,10 @@ Namespace DataAccessLayer
 				updateCommand.AppendFormat("LastModifiedOn = {0}", m_Database.BuildParameterName("LastModifiedOn"))
 			End If
 							
+			If updateCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				updateCommand.AppendFormat("  where  AppraisalId = {0}", m_Database.BuildParameterName("AppraisalId"))
 			Else

@@ -381,6 +381,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("Visible = {0}", db.BuildParameterName("Visible"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  AppraisalTypeId = {0}", db.BuildParameterName("AppraisalTypeId"))
             Else

@@ -253,6 +253,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("status = {0}", db.BuildParameterName("status"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             ' Criteria is appended as raw SQL text with no parameters bound. It must therefore be
             ' a valid condition on p_BaseAnnex, and it can match many rows.
             If (String.IsNullOrEmpty(Criteria)) Then

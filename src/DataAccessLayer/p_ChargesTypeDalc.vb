@@ -269,6 +269,10 @@ Namespace DataAccessLayer
 				sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn") )
 			End If
 						
+			If sb.Length = 0 Then
+				Return 0
+			End If
+
 			' With criteria, the record's ChargesTypeId is neither used nor bound. Every matching
 			' row is updated, so the returned count can be more than one.
 			If String.IsNullOrEmpty(criteria)

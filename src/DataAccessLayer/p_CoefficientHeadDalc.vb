@@ -297,6 +297,11 @@ Public Shared Sub Insert(ByVal p_coefficienthead As p_CoefficientHead)
             If Not String.IsNullOrEmpty(query.ToString()) Then query.Append(", ")
             query.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If query.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             query.AppendFormat("  where  CoefficientHeadId = {0}", db.BuildParameterName("CoefficientHeadId"))
         Else

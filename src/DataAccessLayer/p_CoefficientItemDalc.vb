@@ -300,6 +300,10 @@ sqlCommand.Append("[CoefficientHeadId], [Code], [Name], [SeqNo], [Remarks], [Con
 			sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlCommand.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  CoefficientItemId = {0}", db.BuildParameterName("CoefficientItemId"))
 		Else

@@ -261,6 +261,10 @@ Namespace DataAccessLayer
                 End If
                 sqlCriteria.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If sqlCriteria.Length = 0 Then
+                Return 0
+            End If
+
             ' Without criteria the update targets exactly one row by ColHeadingId. With criteria,
             ' that text is appended as the WHERE clause as given, and ColHeadingId is neither used
             ' nor added as a parameter.

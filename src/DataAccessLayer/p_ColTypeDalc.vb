@@ -262,6 +262,11 @@ Namespace DataAccessLayer
 
 				sqlUpdCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+
+			If sqlUpdCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
                 sqlUpdCommand.AppendFormat("  where  ColTypeId = {0}", db.BuildParameterName("ColTypeId"))
 			Else

@@ -355,6 +355,10 @@ End Sub
 			sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  CommitteeMemberId = {0}", db.BuildParameterName("CommitteeMemberId"))
         Else

@@ -508,6 +508,10 @@ Public Class p_CommitteeMemberTypeDalc
             colBuilder.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
         End If
 
+        If colBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             colBuilder.AppendFormat("  where  CommitteeMemberTypeId = {0}", database.BuildParameterName("CommitteeMemberTypeId"))
         Else

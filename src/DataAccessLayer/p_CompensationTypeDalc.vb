@@ -331,6 +331,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             Dim StringCommand As String = ""
 
             If [String].IsNullOrEmpty(criteria) Then

@@ -310,6 +310,10 @@ Namespace DataAccessLayer
                 sqlCmd.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCmd.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCmd.AppendFormat("  where  ConstantId = {0}", db.BuildParameterName("ConstantId"))
             Else

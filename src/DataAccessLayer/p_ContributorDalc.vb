@@ -259,6 +259,10 @@ Public Class p_ContributorDalc
             updateCommandColumns.AppendFormat("ConstantId = {0}", db.BuildParameterName("ConstantId"))
         End If
 
+        If updateCommandColumns.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             updateCommandColumns.AppendFormat("  where  ContributorId = {0}", db.BuildParameterName("ContributorId"))
         Else

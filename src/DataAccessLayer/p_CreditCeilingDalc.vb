@@ -316,6 +316,10 @@ Public Class p_CreditCeilingDalc
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
         
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         ' A non-empty criteria is appended verbatim as the where text, with no parameters bound
         ' for it, so it must be a complete SQL condition, and every matching row receives the same
         ' values. Empty criteria updates the single row whose key is

@@ -288,6 +288,10 @@ Public Class p_CreditPurposeTypeDalc
 
 		End If
 
+		If sqlBuilder.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlBuilder.AppendFormat("  where  CreditPurposeTypeId = {0}", db.BuildParameterName("CreditPurposeTypeId"))
 		Else

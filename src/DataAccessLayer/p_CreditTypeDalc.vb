@@ -297,6 +297,11 @@ Namespace DataAccessLayer
                 End If
                 sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If [String].IsNullOrEmpty(criteria) Then
                 sql.AppendFormat("  where  CreditTypeId = {0}", db.BuildParameterName("CreditTypeId"))
             Else

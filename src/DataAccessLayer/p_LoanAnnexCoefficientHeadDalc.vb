@@ -278,6 +278,10 @@ Public Class p_LoanAnnexCoefficientHeadDalc
 		   sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
          End If 
         
+		If sb.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
               sb.AppendFormat("  where  LoanAnnexCoefficientHeadId = {0}", db.BuildParameterName("LoanAnnexCoefficientHeadId"))
         Else

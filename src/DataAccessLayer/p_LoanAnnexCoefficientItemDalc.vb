@@ -229,6 +229,11 @@ Public Class p_LoanAnnexCoefficientItemDalc
             End If
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCommand.AppendFormat("  where  LoanAnnexCoefficientItemId = {0}", db.BuildParameterName("LoanAnnexCoefficientItemId"))
         Else

@@ -468,6 +468,10 @@ Namespace DataAccessLayer
                 sbSql.AppendFormat("LastModifiedOn = {0}", dbase.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sbSql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sbSql.AppendFormat("  where  LoanAnnexColFormulaId = {0}", dbase.BuildParameterName("LoanAnnexColFormulaId"))
             Else

@@ -238,6 +238,11 @@ Namespace DataAccessLayer
                 End If
                 updateSql.AppendFormat("LastModifiedOn = {0}", dbase.BuildParameterName("LastModifiedOn"))
             End If
+
+            If updateSql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 updateSql.AppendFormat("  where  LoanAnnexId = {0}", dbase.BuildParameterName("LoanAnnexId"))
             Else

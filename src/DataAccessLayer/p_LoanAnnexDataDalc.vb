@@ -362,6 +362,11 @@ Namespace DataAccessLayer
 				
 				sqlCommand.AppendFormat("LoanAnnexPeriodicColId = {0}", db.BuildParameterName("LoanAnnexPeriodicColId"))
 			End If
+
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  LoanAnnexDataId = {0}", db.BuildParameterName("LoanAnnexDataId"))
 			Else

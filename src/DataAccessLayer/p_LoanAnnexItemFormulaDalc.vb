@@ -467,6 +467,10 @@ Namespace DataAccessLayer
 			End If
 
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  LoanAnnexItemFormulaId = {0}", db.BuildParameterName("LoanAnnexItemFormulaId"))
 			Else

@@ -353,6 +353,11 @@ Namespace DataAccessLayer
                 End If
                 sbUpdateFields.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sbUpdateFields.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sbUpdateFields.AppendFormat("  where  LoanAttachedDocId = {0}", db.BuildParameterName("LoanAttachedDocId"))
             Else

@@ -443,6 +443,10 @@ Public Class p_LoanCaseAppraisalStatusDalc
             sbUpdateCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sbUpdateCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sbUpdateCommand.AppendFormat("  where  LoanCaseAppraisalStatusId = {0}", db.BuildParameterName("LoanCaseAppraisalStatusId"))
         Else

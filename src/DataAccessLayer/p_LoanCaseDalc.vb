@@ -557,6 +557,10 @@ Public Class p_LoanCaseDalc
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         ' build the WHERE part of query
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  LoanCaseId = {0}", db.BuildParameterName("LoanCaseId"))

@@ -261,6 +261,11 @@ Public Class p_LoanCaseFlowDalc
             End If
             sql.AppendFormat("SeqNo = {0}", db.BuildParameterName("SeqNo"))
         End If
+
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  LoanCaseFlowId = {0}", db.BuildParameterName("LoanCaseFlowId"))
         Else

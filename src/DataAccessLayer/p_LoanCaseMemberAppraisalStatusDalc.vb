@@ -423,6 +423,10 @@ Namespace DataAccessLayer
 				cmdText.AppendFormat("EmployeeId = {0}",db.BuildParameterName("EmployeeId"))  
 			End If
 							
+			If cmdText.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 					cmdText.AppendFormat("  where  LoanCaseMemberAppraisalStatusId = {0}", db.BuildParameterName("LoanCaseMemberAppraisalStatusId"))				
 			Else

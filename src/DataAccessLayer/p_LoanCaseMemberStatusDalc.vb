@@ -438,6 +438,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("EmployeeId = {0}", db.BuildParameterName("EmployeeId"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  LoanCaseMemberStatusId = {0}", db.BuildParameterName("LoanCaseMemberStatusId"))
             Else

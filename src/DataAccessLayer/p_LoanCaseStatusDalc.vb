@@ -241,6 +241,10 @@ Public Class p_LoanCaseStatusDalc
 		End If
 
 
+		If sb.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sb.AppendFormat("  where  LoanCaseStatusId = {0}", db.BuildParameterName("LoanCaseStatusId"))
 		Else

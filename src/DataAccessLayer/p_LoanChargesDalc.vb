@@ -222,6 +222,10 @@ Public Class p_LoanChargesDalc
         End If
         
         
+        If commandBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             commandBuilder.AppendFormat("  where  LoanChargesId = {0}", db.BuildParameterName("LoanChargesId"))
         Else

@@ -326,6 +326,10 @@ Namespace DataAccessLayer
 				updateText.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If updateText.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				updateText.AppendFormat("  where  LoanCompensationId = {0}", db.BuildParameterName("LoanCompensationId"))
 			Else

@@ -299,6 +299,11 @@ Namespace DataAccessLayer
                 If Not String.IsNullOrEmpty(sql.ToString()) Then sql.Append(", ")
                 sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sql.AppendFormat("  where  LoanDocumentRateId = {0}", db.BuildParameterName("LoanDocumentRateId"))
             Else

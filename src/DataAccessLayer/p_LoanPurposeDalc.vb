@@ -360,6 +360,10 @@ Public Class p_LoanPurposeDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  LoanPurposeId = {0}", database.BuildParameterName("LoanPurposeId"))
         Else

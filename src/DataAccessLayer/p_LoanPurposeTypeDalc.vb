@@ -352,6 +352,10 @@ Public Class p_LoanPurposeTypeDalc
 			strSql.AppendFormat("LastModifiedOn = {0}", dbmanager.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If strSql.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			strSql.AppendFormat("  where  LoanPurposeTypeId = {0}", dbmanager.BuildParameterName("LoanPurposeTypeId"))
 		Else

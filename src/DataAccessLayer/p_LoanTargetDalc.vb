@@ -306,6 +306,11 @@ Public Class p_LoanTargetDalc
             End If
             sqlStringBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlStringBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlStringBuilder.AppendFormat("  where  LoanTargetId = {0}", db.BuildParameterName("LoanTargetId"))
         Else

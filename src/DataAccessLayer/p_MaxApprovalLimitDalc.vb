@@ -276,6 +276,10 @@ Public Class p_MaxApprovalLimitDalc
             End If
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         ' With criteria, the text goes in verbatim after WHERE, the record's MaxApprovalLimitId is
         ' ignored, and the same assignments hit every matching row.
         If (String.IsNullOrEmpty(criteria)) Then

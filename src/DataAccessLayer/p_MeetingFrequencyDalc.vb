@@ -204,6 +204,11 @@ Public Shared Function Update(ByVal p_meetingfrequency As p_MeetingFrequency, By
 		If Not String.IsNullOrEmpty(sql.ToString) Then sql.Append(", ")
 		sql.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 	End If
+
+	If sql.Length = 0 Then
+		Return 0
+	End If
+
 	If String.IsNullOrEmpty(criteria) Then
 		sql.AppendFormat("  where  MeetingFrequencyId = {0}", database.BuildParameterName("MeetingFrequencyId"))
 	Else

@@ -284,6 +284,10 @@ Public Class p_PeriodicColDalc
 		End If
 
 
+		If sb.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sb.AppendFormat("  where  PeriodicColId = {0}", db.BuildParameterName("PeriodicColId"))
 

@@ -377,6 +377,11 @@ Public Class p_ProjectIncomeDalc
             End If
             sqlQuery.AppendFormat("LastModifiedOn = {0}", genericDataAccess.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  ProjectIncomeId = {0}", genericDataAccess.BuildParameterName("ProjectIncomeId"))
         Else

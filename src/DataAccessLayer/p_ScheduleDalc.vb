@@ -240,6 +240,10 @@ Namespace DataAccessLayer
                 If Not String.IsNullOrEmpty(setClause.ToString) Then setClause.Append(", ")
                 setClause.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If setClause.Length = 0 Then
+                Return 0
+            End If
+
             ' begin build the where clause
             If String.IsNullOrEmpty(criteria) Then
                 whereClause.AppendFormat("  where  ScheduleId = {0}", db.BuildParameterName("ScheduleId"))

@@ -362,6 +362,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  SchemeContributorId = {0}", db.BuildParameterName("SchemeContributorId"))
             Else

@@ -305,6 +305,11 @@ Namespace DataAccessLayer
                 End If
                 commandText.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If commandText.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 commandText.AppendFormat("  where  SchemeId = {0}", db.BuildParameterName("SchemeId"))
             Else

@@ -673,6 +673,10 @@ Namespace DataAccessLayer
 
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  SchemeDetailsId = {0}", database.BuildParameterName("SchemeDetailsId"))
             Else

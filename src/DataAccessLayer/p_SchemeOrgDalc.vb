@@ -289,6 +289,10 @@ Public Class p_SchemeOrgDalc
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If	
 		
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If [String].IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  SchemeOrgId = {0}", db.BuildParameterName("SchemeOrgId"))
 		Else

@@ -381,6 +381,10 @@ Public Class p_SchemePurposeDalc
             strSql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If strSql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strSql.AppendFormat("  where  SchemePurposeId = {0}", db.BuildParameterName("SchemePurposeId"))
         Else

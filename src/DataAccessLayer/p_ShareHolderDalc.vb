@@ -283,6 +283,10 @@ Namespace DataAccessLayer
                 setClause.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
             End If
 
+            If setClause.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 setClause.AppendFormat("  where  ShareHolderId = {0}", database.BuildParameterName("ShareHolderId"))
             Else

@@ -297,6 +297,10 @@ Public Class p_SocietyMemberTypeDalc
             cols.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+		If cols.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			cols.AppendFormat("  where  SocietyMemberTypeId = {0}", db.BuildParameterName("SocietyMemberTypeId"))
 		Else

@@ -222,6 +222,11 @@ Namespace DataAccessLayer
 				End If
 				sqlUpdateClause.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+
+			If sqlUpdateClause.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlUpdateClause.AppendFormat("  where  TargetMarketId = {0}", db.BuildParameterName("TargetMarketId"))
 			Else

@@ -211,6 +211,11 @@ Namespace DataAccessLayer
 				End If
 				updateQuery.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 			End If
+
+			If updateQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				updateQuery.AppendFormat("  where  DocumentId = {0}", database.BuildParameterName("DocumentId"))
 			Else

@@ -367,6 +367,10 @@ Public Class psd_BGAppraisalConfigDalc
             sqlCommand.AppendFormat("Caption = {0}", sharedDB.BuildParameterName("Caption"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         'Append the where clause based on primary key column(s)
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  BGAppraisalConfigId = {0}", sharedDB.BuildParameterName("BGAppraisalConfigId"))

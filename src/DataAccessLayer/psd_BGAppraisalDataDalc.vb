@@ -181,6 +181,10 @@ Namespace DataAccessLayer
 				sqlCommand.AppendFormat("DataValue = {0}", db.BuildParameterName("DataValue"))
 			End If
 			
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			' Without criteria, the row is matched by BGAppraisalDataId. With criteria, that text
 			' replaces the key filter entirely and goes into the SQL as given.
 			If [String].IsNullOrEmpty(criteria) Then

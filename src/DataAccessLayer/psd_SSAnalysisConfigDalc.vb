@@ -400,6 +400,10 @@ Namespace DataAccessLayer
 				sqlQuery.AppendFormat("Caption = {0}", db.BuildParameterName("Caption"))
 			End If
 		
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  SSAnalysisConfigId = {0}", db.BuildParameterName("SSAnalysisConfigId"))
 			Else

@@ -179,6 +179,10 @@ Namespace DataAccessLayer
 				sql.AppendFormat("DataValue = {0}", db.BuildParameterName("DataValue"))
 			End If
 			
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If [String].IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  SSAnalysisDataId = {0}", db.BuildParameterName("SSAnalysisDataId"))
 			Else

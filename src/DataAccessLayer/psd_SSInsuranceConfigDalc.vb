@@ -423,6 +423,10 @@ Public Class psd_SSInsuranceConfigDalc
             sql.AppendFormat("Caption = {0}", db.BuildParameterName("Caption"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  SSInsuranceConfigId = {0}", db.BuildParameterName("SSInsuranceConfigId"))
         Else

@@ -279,6 +279,10 @@ Public Class psd_SSInsuranceDataDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCommand.AppendFormat("  where  SSInsuranceDataId = {0}", db.BuildParameterName("SSInsuranceDataId"))
         Else

@@ -285,6 +285,10 @@ Namespace DataAccessLayer
 					End If
 
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			' With empty criteria the row is matched by its key, and the key parameter is added
 			' further down. With criteria, that text is used as the whole WHERE clause and
 			' RatioFormulaAccountHeadId is ignored.

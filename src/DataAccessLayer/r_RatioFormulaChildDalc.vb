@@ -183,6 +183,10 @@ Namespace DataAccessLayer
 				sqlBuilder.AppendFormat("FormulaValue = {0}", db.BuildParameterName("FormulaValue"))
 			End If
 
+			If sqlBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlBuilder.AppendFormat("  where  RatioFormulaChildId = {0}", db.BuildParameterName("RatioFormulaChildId"))
 			Else

@@ -310,6 +310,10 @@ Public Class r_RatioFormulaDalc
             If Not String.IsNullOrEmpty(sqlCommand.ToString()) Then sqlCommand.Append(", ")
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         ''
         '' Build the where clause
         ''

@@ -262,6 +262,10 @@ Public Class rbi_Statement2Dalc
             UpdateBuilder.AppendFormat("ParamValue = {0}", db.BuildParameterName("ParamValue"))
         End If
 
+        If UpdateBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             UpdateBuilder.AppendFormat("  where  StatementId = {0}", db.BuildParameterName("StatementId"))
         Else

@@ -329,6 +329,10 @@ Public Class re_AccountDalc
 		End If
 
 
+		If sqlBuilder.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlBuilder.AppendFormat("  where  AccountId = {0}", db.BuildParameterName("AccountId"))
 

@@ -271,6 +271,10 @@ Namespace DataAccessLayer
 				sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If [String].IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  BalanceId = {0}", db.BuildParameterName("BalanceId"))
 			Else

@@ -297,6 +297,10 @@ Namespace DataAccessLayer
 				sqlCommand.AppendFormat("LastModifiedOn = {0}", genDb.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  CodeId = {0}", genDb.BuildParameterName("CodeId"))
 			Else

@@ -438,6 +438,10 @@ Public Class re_OLedgerDalc
             stringBuilder.AppendFormat("LastModifiedOn = {0}", sqlDatabase.BuildParameterName("LastModifiedOn"))
         End If
 
+        If stringBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             stringBuilder.AppendFormat("  where  OLedgerId = {0}", sqlDatabase.BuildParameterName("OLedgerId"))
         Else

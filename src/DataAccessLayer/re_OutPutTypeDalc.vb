@@ -404,6 +404,10 @@ Public Class re_OutPutTypeDalc
 
 		End If
 
+		If cmdText.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			cmdText.AppendFormat("  where  OPTypeId = {0}", db.BuildParameterName("OPTypeId"))
 		Else

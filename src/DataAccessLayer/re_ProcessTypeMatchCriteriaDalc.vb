@@ -284,6 +284,10 @@ Public Class re_ProcessTypeMatchCriteriaDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
         
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  ProcessTypeMatchCriteriaId = {0}", db.BuildParameterName("ProcessTypeMatchCriteriaId"))
         Else

@@ -314,6 +314,10 @@ Namespace DataAccessLayer
 				sql.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  TLedgerId = {0}", database.BuildParameterName("TLedgerId"))
 			Else

@@ -242,6 +242,10 @@ Namespace DataAccessLayer
                 columnValuePair.AppendFormat("IsActive = {0}", db.BuildParameterName("IsActive"))
             End If
 
+            If columnValuePair.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 columnValuePair.AppendFormat("  where  UserId = {0}", db.BuildParameterName("UserId"))
             Else

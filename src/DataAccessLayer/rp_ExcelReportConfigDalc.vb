@@ -444,6 +444,11 @@ Namespace DataAccessLayer
 				End If
 				sqlQuery.AppendFormat("isAbsolute = {0}", db.BuildParameterName("isAbsolute"))
 			End If
+
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  ExcelReportConfigId = {0}", db.BuildParameterName("ExcelReportConfigId"))
 			Else

@@ -417,6 +417,10 @@ Public Class rp_ExcelReportConfigDalc_temp
             sqlCommand.AppendFormat("isAbsolute = {0}", db.BuildParameterName("isAbsolute"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  ExcelReportConfigId = {0}", db.BuildParameterName("ExcelReportConfigId"))
         Else

@@ -206,6 +206,10 @@ Public Class rp_GroupAccountHeadMappingDalc
 			sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sql.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  GroupAccountHeadMappingId = {0}", db.BuildParameterName("GroupAccountHeadMappingId"))
 		Else

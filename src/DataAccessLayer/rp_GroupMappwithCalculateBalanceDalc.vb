@@ -222,6 +222,10 @@ Namespace DataAccessLayer
 				sql.AppendFormat("LastModifiedBy = {0}", db.BuildParameterName("LastModifiedBy"))
 			End If
 
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If [String].IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  GroupMapbalId = {0}", db.BuildParameterName("GroupMapbalId"))
 			Else

@@ -237,6 +237,10 @@ Public Shared Function Update(ByVal rp_mapratioformulatogroup As rp_MapRatioForm
     End If
 
 
+    If sqlCommand.Length = 0 Then
+        Return 0
+    End If
+
     If String.IsNullOrEmpty(criteria) Then 
         sqlCommand.Append(String.Format("  where  GroupRatioFormulaId = {0}", db.BuildParameterName("GroupRatioFormulaId")))
     Else

@@ -216,6 +216,10 @@ Public Class rp_MappedRatioFormulaToGroupDalc
             sqlCmd.AppendFormat("LastModifiedBy = {0}", db.BuildParameterName("LastModifiedBy"))
         End If
 
+        If sqlCmd.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCmd.AppendFormat("  where  GroupRatioFormulaId = {0}", db.BuildParameterName("GroupRatioFormulaId"))
         Else

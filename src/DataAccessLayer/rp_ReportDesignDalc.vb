@@ -392,6 +392,11 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("DivFactor = {0}", db.BuildParameterName("DivFactor"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  ReportId = {0}", db.BuildParameterName("ReportId"))
             Else

@@ -210,6 +210,11 @@ Public Class rp_ReportGroupMappingDalc
 			End If
 			sbSqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
+
+        If sbSqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sbSqlQuery.AppendFormat("  where  ReportGroupMappingId = {0}", db.BuildParameterName("ReportGroupMappingId"))
         Else

@@ -211,6 +211,11 @@ Public Class rp_ReportItemGroupsMappingDalc
 		End If
 		builder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 	End If
+
+    If builder.Length = 0 Then
+        Return 0
+    End If
+
     If String.IsNullOrEmpty(criteria) Then
       builder.AppendFormat("  where  ReportItemsGroupId = {0}", db.BuildParameterName("ReportItemsGroupId")) 
     Else

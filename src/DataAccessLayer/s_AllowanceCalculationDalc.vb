@@ -400,6 +400,10 @@ Namespace DataAccessLayer
 				sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			end if
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			if String.IsNullOrEmpty(criteria) then
 				sqlQuery.AppendFormat("  where  AllowanceCalculationid = {0}", db.BuildParameterName("AllowanceCalculationid"))
 			else

@@ -406,6 +406,10 @@ Namespace DataAccessLayer
 			End If
 
 
+			If sqlBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If (String.IsNullOrEmpty(criteria)) Then
 				sqlBuilder.AppendFormat("  where  AllowanceDeductionID = {0}", db.BuildParameterName("AllowanceDeductionID"))
 			Else

@@ -316,6 +316,11 @@ Public Class s_CooperativeConfigurationDalc
             End If
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  CoopertiveconfigurationID = {0}", db.BuildParameterName("CoopertiveconfigurationID"))
         Else

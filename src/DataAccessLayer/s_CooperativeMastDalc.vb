@@ -179,6 +179,10 @@ Namespace DataAccessLayer
 				sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			end if 
 			
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  CoopertiveID = {0}", db.BuildParameterName("CoopertiveID"))
 			Else

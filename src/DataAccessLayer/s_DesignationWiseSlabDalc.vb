@@ -375,6 +375,11 @@ Namespace DataAccessLayer
         End If
         sqlQuery.AppendFormat("OrgElementId = {0}", db.BuildParameterName("OrgElementId"))
       End If
+
+      If sqlQuery.Length = 0 Then
+          Return 0
+      End If
+
       If (String.IsNullOrEmpty(criteria)) Then
         sqlQuery.AppendFormat("  where  DesignationWiseSlabId = {0}", db.BuildParameterName("DesignationWiseSlabId"))
       Else

@@ -443,6 +443,10 @@ Public Class s_LoanConfigurationDalc
             sqlQuery.AppendFormat("EntryDate = {0}", db.BuildParameterName("EntryDate"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  loanconfigurationId = {0}", db.BuildParameterName("loanconfigurationId"))
         Else

@@ -299,6 +299,10 @@ Namespace DataAccessLayer
 	End If
 	
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlQuery.AppendFormat("  where  LoanID = {0}", database.BuildParameterName("LoanID"))
 			Else

@@ -400,6 +400,10 @@ Public Class s_ReliefDalc
 		End If
 
 
+		If stringBuilder.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) = True Then
 			stringBuilder.AppendFormat("  where  ReliefId = {0}", database.BuildParameterName("ReliefId"))
 		Else

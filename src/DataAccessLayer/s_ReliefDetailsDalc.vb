@@ -433,6 +433,10 @@ Namespace DataAccessLayer
 
 				sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			' When a criteria is specified it is used as the where clause,
 			' otherwise the primary key is used in the where clause.
 			If String.IsNullOrEmpty(criteria) Then

@@ -266,6 +266,10 @@ Namespace DataAccessLayer
 				sqlQuery.AppendFormat("TaxAmount = {0}", dbHelper.BuildParameterName("TaxAmount"))
 			End If
 
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			' With empty criteria the row is matched by s_salary.SalaryId. Otherwise the criteria
 			' text is appended verbatim after "where" and may match many rows; the return value is
 			' the affected row count.

@@ -383,6 +383,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
 
                 sqlCommand.AppendFormat("  where  TaxRateId = {0}", db.BuildParameterName("TaxRateId"))

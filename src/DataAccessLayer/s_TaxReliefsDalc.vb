@@ -320,6 +320,10 @@ Namespace DataAccessLayer
 				UpdateCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If UpdateCommand.Length = 0 Then
+				Return 0
+			End If
+
 			'Append where Clause.
 			If String.IsNullOrEmpty(criteria) Then
 				UpdateCommand.AppendFormat("  where  TaxReliefId = {0}", db.BuildParameterName("TaxReliefId"))

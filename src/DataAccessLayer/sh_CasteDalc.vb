@@ -159,6 +159,11 @@ Public Class sh_CasteDalc
             sb.AppendFormat("CategoryId = {0}", db.BuildParameterName("CategoryId"))
 
         End If
+
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         If IsNothing(criteria) OrElse (criteria.Length = 0) Then
             sb.AppendFormat("  where  CasteId = {0}", db.BuildParameterName("CasteId"))
         Else

@@ -216,6 +216,10 @@ Public Class sh_CompanyProfileDalc
         End If
 
 
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sb.AppendFormat("  where  CompanyProfileId = {0}", db.BuildParameterName("CompanyProfileId"))
         Else

@@ -325,6 +325,10 @@ Namespace DataAccessLayer
                 sbUpdateSQL.AppendFormat("Post = {0}", db.BuildParameterName("Post"))
             End If
 
+            If sbUpdateSQL.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 ' auto-generate the where clause
                 sbUpdateSQL.AppendFormat("  where  DividendCalculationId = {0}", db.BuildParameterName("DividendCalculationId"))

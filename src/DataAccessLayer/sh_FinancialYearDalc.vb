@@ -199,6 +199,10 @@ Public Class sh_FinancialYearDalc
             sbUpdateSql.AppendFormat("EndDate = {0}", db.BuildParameterName("EndDate"))
         End If
 
+        If sbUpdateSql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sbUpdateSql.AppendFormat("  where  FinancialYearId = {0}", db.BuildParameterName("FinancialYearId"))
         Else

@@ -380,6 +380,10 @@ Namespace DataAccessLayer
                 sbUpdateSQL.AppendFormat("Age = {0}", db.BuildParameterName("Age"))
             End If
 
+            If sbUpdateSQL.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sbUpdateSQL.AppendFormat("  where  JointId = {0}", db.BuildParameterName("JointId"))
             Else

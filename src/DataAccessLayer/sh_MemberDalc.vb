@@ -761,6 +761,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("Status = {0}", db.BuildParameterName("Status"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  MemberId = {0}", db.BuildParameterName("MemberId"))
             Else

@@ -197,6 +197,11 @@ Public Class sh_NomineeDalc
             End If
             strSQL.AppendFormat("Relation = {0}", database.BuildParameterName("Relation"))
         End If
+
+        If strSQL.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strSQL.AppendFormat("  where  NomineeId = {0}", database.BuildParameterName("NomineeId"))
         Else

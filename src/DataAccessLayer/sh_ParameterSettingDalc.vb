@@ -238,6 +238,10 @@ Namespace DataAccessLayer
 				sqlCommand.AppendFormat("Param2 = {0}", database.BuildParameterName("Param2"))
 			End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  ParameterSettingId = {0}", database.BuildParameterName("ParameterSettingId"))
 			Else

@@ -340,6 +340,10 @@ Namespace DataAccessLayer
                 sql.AppendFormat("TransactionFlag = {0}", db.BuildParameterName("TransactionFlag"))
             End If
 
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sql.AppendFormat("  where  ShareTransactionId = {0}", db.BuildParameterName("ShareTransactionId"))
             Else

@@ -206,6 +206,11 @@ Namespace DataAccessLayer
 				End If
 				sqlUpdateText.AppendFormat("Level = {0}", db.BuildParameterName("Level"))
 			End If
+
+			If sqlUpdateText.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlUpdateText.AppendFormat("  where  UserId = {0}", db.BuildParameterName("UserId"))
 			Else

@@ -291,6 +291,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If (String.IsNullOrEmpty(criteria)) Then
                 sql.AppendFormat("  where  logId = {0}", db.BuildParameterName("logId"))
             Else

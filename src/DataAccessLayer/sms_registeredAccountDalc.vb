@@ -301,6 +301,10 @@ Public Class sms_registeredAccountDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  RegisteredAccountId = {0}", database.BuildParameterName("RegisteredAccountId"))
         Else

@@ -339,6 +339,10 @@ Namespace DataAccessLayer
                 End If
                 strSQL.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If strSQL.Length = 0 Then
+                Return 0
+            End If
+
             ' With criteria, the entity's ReportId is ignored and every matching row receives the
             ' same values. Without criteria, only the row with this ReportId is targeted.
             If String.IsNullOrEmpty(criteria) Then

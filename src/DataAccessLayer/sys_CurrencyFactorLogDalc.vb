@@ -215,6 +215,10 @@ Public Class sys_CurrencyFactorLogDalc
             sqlBuilder.AppendFormat("WithdrawlFactor = {0}", db.BuildParameterName("WithdrawlFactor"))
         End If
         
+        If sqlBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlBuilder.AppendFormat("  where  CurrencyFactorLogId = {0}", db.BuildParameterName("CurrencyFactorLogId"))
         Else

@@ -294,6 +294,11 @@ Public Class t_AppraisalDataDalc
             End If
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  AppraisalDataId = {0}", db.BuildParameterName("AppraisalDataId"))
         Else

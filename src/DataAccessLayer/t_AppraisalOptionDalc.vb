@@ -260,6 +260,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  t_AppraisalOptionId = {0}", db.BuildParameterName("t_AppraisalOptionId"))
             Else

@@ -290,6 +290,11 @@ namespace DataAccessLayer
                 End If
                 commandText.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If commandText.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 commandText.AppendFormat("  where  AppraisalParameterId = {0}", db.BuildParameterName("AppraisalParameterId"))
 

@@ -454,6 +454,10 @@ Namespace DataAccessLayer
 
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  CourseAppDecisionId = {0}", db_enterpriselibrary.BuildParameterName("CourseAppDecisionId"))
             Else

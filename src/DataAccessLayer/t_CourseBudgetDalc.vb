@@ -328,6 +328,10 @@ Public Class t_CourseBudgetDalc
 				sqlUpdateString.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlUpdateString.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlUpdateString.AppendFormat("  where  CourseBudgetId = {0}", db.BuildParameterName("CourseBudgetId"))
 

@@ -299,6 +299,10 @@ Public Class t_CourseDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCommand.AppendFormat("  where  CourseId = {0}", db.BuildParameterName("CourseId"))
         Else

@@ -313,6 +313,11 @@ Namespace DataAccessLayer
                 sqlCommandBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 
             End If
+
+            If sqlCommandBuilder.Length = 0 Then
+                Return 0
+            End If
+
             If (String.IsNullOrEmpty(criteria)) Then
                 sqlCommandBuilder.AppendFormat("  where  CourseTypeId = {0}", db.BuildParameterName("CourseTypeId"))
             Else

@@ -395,6 +395,11 @@ Public Class t_InstitutionDalc
                 End If
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  InstitutionId = {0}", db.BuildParameterName("InstitutionId"))
             Else

@@ -332,6 +332,10 @@ Namespace DataAccessLayer
                 sbSqlQuery.AppendFormat("LastModifiedOn = {0}", dbHelper.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sbSqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sbSqlQuery.AppendFormat("  where  ParticipantLevelId = {0}", dbHelper.BuildParameterName("ParticipantLevelId"))
             Else

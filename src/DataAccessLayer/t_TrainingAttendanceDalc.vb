@@ -322,6 +322,10 @@ Namespace DataAccessLayer
 				CommandText_fields.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If CommandText_fields.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				CommandText_fields.AppendFormat("  where  TrainingAttendanceId = {0}", db.BuildParameterName("TrainingAttendanceId"))
 			Else

@@ -345,6 +345,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("Transport = {0}", db.BuildParameterName("Transport"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  TrainingNominationId = {0}", db.BuildParameterName("TrainingNominationId"))
             Else

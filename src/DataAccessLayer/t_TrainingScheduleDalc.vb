@@ -463,6 +463,10 @@ Public Class t_TrainingScheduleDalc
             sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         ' Add Where clause to the update statement.
         If String.IsNullOrEmpty(criteria) Then
             sql.AppendFormat("  where  TrainingScheduleId = {0}", db.BuildParameterName("TrainingScheduleId"))

@@ -305,6 +305,11 @@ Public Class x_AcClosingTemplateDalc
 			End If
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
+
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  AcClosingTemplateId = {0}", db.BuildParameterName("AcClosingTemplateId"))
 		Else

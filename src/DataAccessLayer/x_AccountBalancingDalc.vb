@@ -321,6 +321,11 @@ Public Class x_AccountBalancingDalc
 
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
 
             sqlCommand.AppendFormat("  where  AccountBalancingId = {0}", db.BuildParameterName("AccountBalancingId"))

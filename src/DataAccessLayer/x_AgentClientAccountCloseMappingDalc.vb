@@ -337,6 +337,10 @@ Public Class x_AgentClientAccountCloseMappingDalc
 			strSql.AppendFormat("PendingTrfAmount = {0}", db.BuildParameterName("PendingTrfAmount"))
 		End if
 
+        If strSql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strSql.AppendFormat("  where  AgentClientAccountCloseMappingId = {0}", db.BuildParameterName("AgentClientAccountCloseMappingId"))
         Else

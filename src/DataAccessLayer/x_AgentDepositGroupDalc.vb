@@ -437,6 +437,10 @@ Public Class x_AgentDepositGroupDalc
 				sqlCommandBuilder.AppendFormat("DrLedgerId = {0}", db.BuildParameterName("DrLedgerId"))
 			End If
 
+			If sqlCommandBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			' Without criteria, only the row whose AgentDepositGroupId matches the entity is
 			' targeted. With criteria, the text goes into the statement as given, every matching
 			' row receives the same values, and the entity's own key is ignored.

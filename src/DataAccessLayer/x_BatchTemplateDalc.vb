@@ -279,6 +279,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If str.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 str.AppendFormat("  where  BatchTemplateId = {0}", db.BuildParameterName("BatchTemplateId"))
             Else

@@ -449,6 +449,11 @@ Namespace DataAccessLayer
                 If Not String.IsNullOrEmpty(sqlCommand.ToString()) Then sqlCommand.Append(", ")
                 sqlCommand.AppendFormat("OtherReceivableId = {0}", database.BuildParameterName("OtherReceivableId"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  BatchTransactionId = {0}", database.BuildParameterName("BatchTransactionId"))
             Else

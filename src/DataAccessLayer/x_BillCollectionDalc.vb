@@ -677,6 +677,10 @@ Namespace DataAccessLayer
                 sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sql.AppendFormat("  where  BillCollectionId = {0}", db.BuildParameterName("BillCollectionId"))
             Else

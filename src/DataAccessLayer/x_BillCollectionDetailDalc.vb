@@ -220,6 +220,11 @@ Namespace DataAccessLayer
 				End If
 				sqlCommand.AppendFormat("LastModifiedOn = {0}", myDatabase.BuildParameterName("LastModifiedOn"))
 			End If
+
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  BillCollectionDetailId = {0}", myDatabase.BuildParameterName("BillCollectionDetailId"))
 			Else

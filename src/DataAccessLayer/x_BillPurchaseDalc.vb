@@ -399,6 +399,10 @@ Public Class x_BillPurchaseDalc
             sqlCommand.AppendFormat("BillPurchaseDate = {0}", db.BuildParameterName("BillPurchaseDate"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             sqlCommand.AppendFormat("  where  BillPurchaseId = {0}", db.BuildParameterName("BillPurchaseId"))
         Else

@@ -200,6 +200,10 @@ Namespace DataAccessLayer
 				sbSql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))	
 			End If
 			
+			If sbSql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sbSql.AppendFormat("  where  BookBalATSettingId = {0}", db.BuildParameterName("BookBalATSettingId"))
 			Else

@@ -347,6 +347,11 @@ Public Class x_CCBalanceHistoryDalc
             If Not String.IsNullOrEmpty(batchSqlCommand.ToString()) Then batchSqlCommand.Append(", ")  
             batchSqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If batchSqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             batchSqlCommand.AppendFormat("  where  CCBalanceHistoryId = {0}", db.BuildParameterName("CCBalanceHistoryId"))
         Else

@@ -572,6 +572,10 @@ Namespace DataAccessLayer
                 sql.AppendFormat("CalculationToDate = {0}", db.BuildParameterName("CalculationToDate"))
             End If
 
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
 
                 sql.AppendFormat("  where  CCProductId = {0}", db.BuildParameterName("CCProductId"))

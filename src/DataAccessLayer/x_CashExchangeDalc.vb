@@ -274,6 +274,10 @@ Public Class x_CashExchangeDalc
 			commandText.Append(String.Format("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn")))
 		End If
 
+		If commandText.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			commandText.Append(String.Format("  where  CashExchangeId = {0}", db.BuildParameterName("CashExchangeId")))
 		Else

@@ -409,6 +409,10 @@ Namespace DataAccessLayer
                 sql.Append(String.Format("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn")))
             End If
 
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             ' With no criteria the row is matched by CashInHandLedgerId from the object. With
             ' criteria, the text is appended unchanged after "where" and may match many rows, and
             ' the key parameter is not added.

@@ -328,6 +328,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  CashierOpeningId = {0}", genericDatabase.BuildParameterName("CashierOpeningId"))
             Else

@@ -366,6 +366,11 @@ Namespace DataAccessLayer
                 End If
                 sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sql.AppendFormat("  where  CashierScrollDetailHistoryId = {0}", db.BuildParameterName("CashierScrollDetailHistoryId"))
             Else

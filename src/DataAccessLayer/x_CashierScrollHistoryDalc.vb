@@ -327,6 +327,10 @@ Public Class x_CashierScrollHistoryDalc
             sbUpdateSQL.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sbUpdateSQL.Length = 0 Then
+            Return 0
+        End If
+
         ' With no criteria the row is chosen by the entity's CashierScrollHistoryId. With
         ' criteria, that text is placed into the SQL as given, and the entity's key is ignored.
         If String.IsNullOrEmpty(criteria) Then

@@ -385,6 +385,11 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", dbn.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  ChargeForAverageMinimumBalanceId = {0}", dbn.BuildParameterName("ChargeForAverageMinimumBalanceId"))
             Else

@@ -227,6 +227,11 @@ Public Class x_ChargeForAverageMinimumBalanceHistoryDalc
             End If
             genericSqlQuery.AppendFormat("LastModifiedOn = {0}", genericDatabase.BuildParameterName("LastModifiedOn"))
         End If
+
+        If genericSqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
             genericSqlQuery.AppendFormat("  where  ChargeForAverageMinimumBalanceHistoryId = {0}", genericDatabase.BuildParameterName("ChargeForAverageMinimumBalanceHistoryId"))
         Else

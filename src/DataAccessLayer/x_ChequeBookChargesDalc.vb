@@ -229,6 +229,11 @@ Namespace DataAccessLayer
 				End If
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  ChequeBookChargesId = {0}", db.BuildParameterName("ChequeBookChargesId"))
             Else

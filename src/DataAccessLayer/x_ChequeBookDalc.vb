@@ -324,6 +324,10 @@ Public Class x_ChequeBookDalc
             sbUpdateColPart.AppendFormat("Amount = {0}", db.BuildParameterName("Amount"))
         End If
 
+        If sbUpdateColPart.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sbUpdateColPart.AppendFormat("  where  ChequeBookId = {0}", db.BuildParameterName("ChequeBookId"))
         Else

@@ -417,6 +417,10 @@ Namespace DataAccessLayer
                 _sqlQuery.AppendFormat("TransactionId = {0}", _db.BuildParameterName("TransactionId"))
             End If
 
+            If _sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If (String.IsNullOrEmpty(criteria)) Then
                 _sqlQuery.AppendFormat("  where  ChequeStopPaymentId = {0}", _db.BuildParameterName("ChequeStopPaymentId"))
             Else

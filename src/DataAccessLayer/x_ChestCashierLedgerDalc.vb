@@ -414,6 +414,10 @@ Namespace DataAccessLayer
 			End If
 
 
+			If sql.Length = 0 Then
+				Return 0
+			End If
+
 			If string.IsNullOrEmpty(criteria) Then
 				sql.AppendFormat("  where  ChestCashierLedgerId = {0}", database.BuildParameterName("ChestCashierLedgerId"))
 			Else

@@ -338,6 +338,10 @@ Public Class x_ChestCashierLedgerDetailDalc
             sqlUpdateCommand.AppendFormat("LastModifedOn = {0}", db.BuildParameterName("LastModifedOn"))
         End If
 
+        If sqlUpdateCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlUpdateCommand.AppendFormat("  where  ChestCashierLedgerDetailId = {0}", db.BuildParameterName("ChestCashierLedgerDetailId"))
         Else

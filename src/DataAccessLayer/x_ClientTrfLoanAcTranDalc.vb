@@ -407,6 +407,10 @@ Namespace DataAccessLayer
             End If
             
           
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  ClientTrfLoanAcTranId = {0}", db.BuildParameterName("ClientTrfLoanAcTranId"))
             Else

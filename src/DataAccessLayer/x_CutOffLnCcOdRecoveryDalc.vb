@@ -259,6 +259,10 @@ Public Class x_CutOffLnCcOdRecoveryDalc
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  CutOffLnCcOdRecoveryId = {0}", db.BuildParameterName("CutOffLnCcOdRecoveryId"))
         Else

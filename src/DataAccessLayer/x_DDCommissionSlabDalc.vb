@@ -261,6 +261,10 @@ Public Class x_DDCommissionSlabDalc
             strSql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If strSql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strSql.AppendFormat("  where  DDCommissionSlabId = {0}", db.BuildParameterName("DDCommissionSlabId"))
         Else

@@ -351,6 +351,10 @@ Public Class x_DailyClientBatchTransDalc
             strUpdate.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If strUpdate.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             strUpdate.AppendFormat("  where  DailyClientBatchTransId = {0}", db.BuildParameterName("DailyClientBatchTransId"))
         Else

@@ -412,6 +412,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             ' Set the WHERE clause to choose which row(s) to update
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  DailyDepositLedgerId = {0}", db.BuildParameterName("DailyDepositLedgerId"))

@@ -496,6 +496,10 @@ Public Class x_DailyDepositProductDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  DailyDepositProductId = {0}", db.BuildParameterName("DailyDepositProductId"))
         Else

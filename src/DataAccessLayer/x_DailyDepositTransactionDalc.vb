@@ -286,6 +286,10 @@ Public Class x_DailyDepositTransactionDalc
       sqlUpdateString.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
     End If
    
+    If sqlUpdateString.Length = 0 Then
+        Return 0
+    End If
+
     If String.IsNullOrEmpty(criteria) Then
       sqlUpdateString.AppendFormat("  where  DailyDepositTransactionId = {0}", db.BuildParameterName("DailyDepositTransactionId"))
     Else

@@ -284,6 +284,11 @@ Namespace DataAccessLayer
                 If Not String.IsNullOrEmpty(sqlCommand.ToString) Then sqlCommand.Append(", ")
                 sqlCommand.AppendFormat("LastModifiedOn = {0}", genericDatabase.BuildParameterName("LastModifiedOn"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  DailyTransferClientId = {0}", genericDatabase.BuildParameterName("DailyTransferClientId"))
             Else

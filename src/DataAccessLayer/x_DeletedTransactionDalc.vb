@@ -533,6 +533,10 @@ Public Class x_DeletedTransactionDalc
             sqlCommand.AppendFormat("slipnumber = {0}", db.BuildParameterName("slipnumber"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If (String.IsNullOrEmpty(criteria)) Then
 
             sqlCommand.AppendFormat("  where  DeletedTransactionId = {0}", db.BuildParameterName("DeletedTransactionId"))

@@ -565,6 +565,10 @@ Namespace DataAccessLayer
                 updateCommand.AppendFormat("ChequeBookDetailId = {0}", db.BuildParameterName("ChequeBookDetailId"))
             End If
 
+            If updateCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 updateCommand.AppendFormat("  where  DemandDraftId = {0}", db.BuildParameterName("DemandDraftId"))
             Else

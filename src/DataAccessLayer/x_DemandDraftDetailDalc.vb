@@ -268,6 +268,10 @@ Namespace DataAccessLayer
                 End If
                 sql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
+            If sql.Length = 0 Then
+                Return 0
+            End If
+
             ' With no criteria, the row is matched on the model's DemandDraftDetailId. With
             ' criteria, the text is appended as-is after "where", replaces the key match entirely
             ' and may touch many rows. The return value is the affected row count.

@@ -468,6 +468,10 @@ Namespace DataAccessLayer
                 strSql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If strSql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 strSql.AppendFormat("  where  DemandDraftPayOrderInstrumentId = {0}", db.BuildParameterName("DemandDraftPayOrderInstrumentId"))
             Else

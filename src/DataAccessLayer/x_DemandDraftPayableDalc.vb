@@ -386,6 +386,10 @@ Namespace DataAccessLayer
                 commandText.AppendFormat("BatchTransactionId = {0}", databaseInstance.BuildParameterName("BatchTransactionId"))
             End If
 
+            If commandText.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 commandText.AppendFormat("  where  DemandDraftPayableId = {0}", databaseInstance.BuildParameterName("DemandDraftPayableId"))
             Else

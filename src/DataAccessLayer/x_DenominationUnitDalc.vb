@@ -234,6 +234,11 @@ Public Class x_DenominationUnitDalc
 
 			sql.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 		End If
+
+        If sql.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
 		    sql.AppendFormat("  where  DenominationUnitId = {0}", database.BuildParameterName("DenominationUnitId"))
         Else

@@ -439,6 +439,10 @@ Public Class x_DormantTransactionDalc
             End If
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  DormantTransactionId = {0}", db.BuildParameterName("DormantTransactionId"))
         Else

@@ -344,6 +344,10 @@ Namespace DataAccessLayer
 				sqlCommandBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlCommandBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			' A non-empty criteria string replaces the key condition and goes into the SQL text
 			' exactly as given. It can therefore update many rows, or none.
 			If String.IsNullOrEmpty(criteria) Then

@@ -407,6 +407,10 @@ Namespace DataAccessLayer
 			End If
 
 
+			If strUpdate.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				strUpdate.AppendFormat("  where  EDLLoanId = {0}", db.BuildParameterName("EDLLoanId"))
 			Else

@@ -439,6 +439,10 @@ Namespace DataAccessLayer
 				End If
 				sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+			If sqlQuery.Length = 0 Then
+				Return 0
+			End If
+
 			' With no criteria the row is matched on the record's own key. With criteria, that
 			' text is used verbatim as the where condition, the record's key is ignored, and every
 			' matching row receives the same values.

@@ -246,6 +246,11 @@ Public Class x_EDLLoanDetailDalc
 
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  EDLLoanDetailId = {0}", db.BuildParameterName("EDLLoanDetailId"))
         Else

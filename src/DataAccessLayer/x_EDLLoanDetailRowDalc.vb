@@ -396,6 +396,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             ' With empty criteria the row is matched on its own EDLLoanDetailRowId. Otherwise
             ' criteria is appended as raw SQL, may match many rows, and the key on the object is
             ' not used. Criteria must then be a complete predicate on this table's columns.

@@ -267,6 +267,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
             
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             'Add primary key to where condition
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  EDLLoanPMIId = {0}", db.BuildParameterName("EDLLoanPMIId"))

@@ -523,6 +523,10 @@ Namespace DataAccessLayer
                 sqlQuery.AppendFormat("SequenceNo = {0}", db.BuildParameterName("SequenceNo"))
             End If
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  EcsMandateId = {0}", db.BuildParameterName("EcsMandateId"))
             Else

@@ -542,6 +542,10 @@ Public Shared Function Update(ByVal x_ecsschedule As x_EcsSchedule, ByVal criter
         sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
     End If
     
+    If sqlCommand.Length = 0 Then
+        Return 0
+    End If
+
     If String.IsNullOrEmpty(criteria) Then
         sqlCommand.AppendFormat("  where  EcsScheduleId = {0}", db.BuildParameterName("EcsScheduleId"))
     Else

@@ -406,6 +406,10 @@ Public Class x_EcsTransactionDalc
         End If
 
 
+        If sqlUpdate.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlUpdate.AppendFormat("  where  EcsTransactionId = {0}", db.BuildParameterName("EcsTransactionId"))
         Else

@@ -365,6 +365,11 @@ Public Class x_ExceptionalTransactionsDalc
             End If
             sqlBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sqlBuilder.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlBuilder.AppendFormat("  where  ExceptionalTransactionsId = {0}", db.BuildParameterName("ExceptionalTransactionsId"))
         Else

@@ -454,6 +454,11 @@ Namespace DataAccessLayer
 				End If
 				strBuilder.AppendFormat("LastModifiedOn = {0}", database.BuildParameterName("LastModifiedOn"))
 			End If
+
+			If strBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If (String.IsNullOrEmpty(criteria)) Then
 				strBuilder.AppendFormat("  where  ExternalTransactionId = {0}", database.BuildParameterName("ExternalTransactionId"))
 			Else

@@ -334,6 +334,10 @@ Namespace DataAccessLayer
 				whereSql.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn")  ) 
 			End If
 
+			If whereSql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				whereSql.AppendFormat("  where  FDInterestPostingHistoryId = {0}", db.BuildParameterName("FDInterestPostingHistoryId") )
 			Else

@@ -347,6 +347,10 @@ Namespace DataAccessLayer
 				sqlUpdate.AppendFormat("InterestRate = {0}", db.BuildParameterName("InterestRate"))
 			End If			
 			
+			If sqlUpdate.Length = 0 Then
+				Return 0
+			End If
+
 			' With no criteria, the statement targets the one row whose FDTransferId matches the
 			' passed record. With criteria, the text is placed after WHERE as given, and the
 			' record's FDTransferId is ignored. Every matching row then gets the same values, and

@@ -478,6 +478,10 @@ Public Class x_FDTransferTransactionDalc
 
     End If
 
+    If sbSqlQuery.Length = 0 Then
+        Return 0
+    End If
+
     If String.IsNullOrEmpty(criteria) Then
       sbSqlQuery.AppendFormat("  where  FDTransferTransactionId = {0}", db.BuildParameterName("FDTransferTransactionId"))
     Else

@@ -418,6 +418,10 @@ namespace DataAccessLayer
 				updateCriteria.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 			
+			If updateCriteria.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				updateCriteria.AppendFormat("  where  GLActivityHistoryId = {0}", db.BuildParameterName("GLActivityHistoryId"))
 			Else

@@ -270,6 +270,10 @@ Public Class x_GLEntryDalc
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  GLEntryId = {0}", db.BuildParameterName("GLEntryId"))
 		Else

@@ -587,6 +587,11 @@ Public Class x_GlobalEcsMandateDalc
             End If
             params.AppendFormat("AccountHeadId = {0}", db.BuildParameterName("AccountHeadId"))
         End If
+
+        If params.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             params.AppendFormat("  where  GlobalEcsMandateId = {0}", db.BuildParameterName("GlobalEcsMandateId"))
         Else

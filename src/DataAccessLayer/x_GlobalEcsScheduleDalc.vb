@@ -487,6 +487,10 @@ Namespace DataAccessLayer
 				commandText.AppendFormat("LastModifiedOn = {0}",db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If commandText.Length = 0 Then
+				Return 0
+			End If
+
 			' With no criteria, the object's GlobalEcsScheduleId chooses the row, and its
 			' parameter is added below under the same test. Criteria text is appended after
 			' "where" as it stands and gets no parameter. It may match any number of rows, and the

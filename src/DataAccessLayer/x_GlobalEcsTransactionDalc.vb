@@ -404,6 +404,10 @@ Public Class x_GlobalEcsTransactionDalc
             End If
             commandText.AppendFormat("ReturnCharges = {0}", database.BuildParameterName("ReturnCharges"))
         End If
+        If commandText.Length = 0 Then
+            Return 0
+        End If
+
         ' With no criteria, the row is chosen by the entity's GlobalEcsTransactionId. With
         ' criteria, that text becomes the whole WHERE clause and the key is neither used nor
         ' bound, so one call can give many rows the same values.

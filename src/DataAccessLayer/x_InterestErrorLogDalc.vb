@@ -287,6 +287,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 'Where condition
                 sqlCommand.AppendFormat("  where  InterestErrorLogId = {0}", db.BuildParameterName("InterestErrorLogId"))

@@ -643,6 +643,10 @@ Namespace DataAccessLayer
 
       End If
 
+      If updateCommand.Length = 0 Then
+          Return 0
+      End If
+
       If String.IsNullOrEmpty(criteria) Then
 
         updateCommand.AppendFormat("  where  LedgerAgentClientId = {0}", db.BuildParameterName("LedgerAgentClientId"))

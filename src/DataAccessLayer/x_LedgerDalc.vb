@@ -714,6 +714,10 @@ Namespace DataAccessLayer
                 sbSQL.AppendFormat("ConversionFactor = {0}", dbSCF.BuildParameterName("ConversionFactor"))
             End If
 
+            If sbSQL.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sbSQL.AppendFormat("  where  LedgerId = {0}", dbSCF.BuildParameterName("LedgerId"))
             Else

@@ -493,6 +493,10 @@ Namespace DataAccessLayer
 		End If
 
 		
+		If updateSql.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			updateSql.AppendFormat("  where  LedgerOtherReceivableId = {0}", db.BuildParameterName("LedgerOtherReceivableId"))
 		Else

@@ -373,6 +373,10 @@ Public Class x_LitigationDalc
         End If
 
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  CaseSuitId = {0}", db.BuildParameterName("CaseSuitId"))
         Else

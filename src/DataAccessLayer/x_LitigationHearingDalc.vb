@@ -245,6 +245,11 @@ Namespace DataAccessLayer
                 End If
                 fieldsUpdate.AppendFormat("LastModifiedOn = {0}", dbHelper.BuildParameterName("LastModifiedOn"))
             End If
+
+            If fieldsUpdate.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 fieldsUpdate.AppendFormat("  where  LitigationHearingId = {0}", dbHelper.BuildParameterName("LitigationHearingId"))
             Else

@@ -285,6 +285,10 @@ Namespace DataAccessLayer
                 sqlCommand.AppendFormat("OdBalance = {0}", db.BuildParameterName("OdBalance"))
             End If
 
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  LoanBalHistoryId = {0}", db.BuildParameterName("LoanBalHistoryId"))
             Else

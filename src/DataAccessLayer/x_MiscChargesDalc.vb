@@ -449,6 +449,11 @@ Public Class x_MiscChargesDalc
             End If
             sSQL.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+
+        If sSQL.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sSQL.AppendFormat("  where  MiscChargesId = {0}", db.BuildParameterName("MiscChargesId"))
         Else

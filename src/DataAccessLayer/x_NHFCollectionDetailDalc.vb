@@ -257,6 +257,10 @@ Namespace DataAccessLayer
 				End If
 				sqlCommandBuilder.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+			If sqlCommandBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			' A non-empty criteria is placed into the statement as written and replaces the key
 			' condition, so it must be a complete SQL condition. The object's
 			' NHFCollectionDetailId is then ignored.

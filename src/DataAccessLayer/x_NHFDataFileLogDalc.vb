@@ -370,6 +370,10 @@ Namespace DataAccessLayer
                 builder.AppendFormat("NHFCollectionId = {0}", db.BuildParameterName("NHFCollectionId"))
             End If
 
+            If builder.Length = 0 Then
+                Return 0
+            End If
+
             ' Non-empty criteria replace the key filter entirely and are appended verbatim as SQL.
             ' They can therefore match many rows, and the record's NHFDataFileLogId is not used.
             If String.IsNullOrEmpty(criteria) Then

@@ -218,6 +218,10 @@ Namespace DataAccessLayer
 				query.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If query.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				query.AppendFormat("  where  NPACalcLockId = {0}", db.BuildParameterName("NPACalcLockId"))
 			Else

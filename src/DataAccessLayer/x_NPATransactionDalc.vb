@@ -447,6 +447,10 @@ Namespace DataAccessLayer
 				sqlBuilder.AppendFormat("UnSecuredProvision = {0}", Db.BuildParameterName("UnSecuredProvision"))
 			End If
 
+			If sqlBuilder.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlBuilder.AppendFormat("  where  NPATransactionId = {0}", Db.BuildParameterName("NPATransactionId"))
 			Else

@@ -321,6 +321,10 @@ Namespace DataAccessLayer
                 sb.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
             End If
 
+            If sb.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 ' With no criteria the row is chosen by primary key. The parameter for it is added
                 ' further down under the same test, so both tests must stay in step.

@@ -266,6 +266,10 @@ Public Class x_ODTrDescMappingDalc
 
         End If
 
+        If sb.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             ' Without criteria, the row is matched by the object's ODTrDescMappingId.
             sb.AppendFormat("  where  ODTrDescMappingId = {0}", _db.BuildParameterName("ODTrDescMappingId"))

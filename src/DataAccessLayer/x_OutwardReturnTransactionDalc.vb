@@ -312,6 +312,10 @@ Namespace DataAccessLayer
 				commandText.AppendFormat("ReturnCharges = {0}", database.BuildParameterName("ReturnCharges"))
 			End If
 
+			If commandText.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				commandText.AppendFormat("  where  OutwardReturnTransactionId = {0}", database.BuildParameterName("OutwardReturnTransactionId"))
 			Else

@@ -319,6 +319,10 @@ Namespace DataAccessLayer
 				sqlCommand.Append(String.Format("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn")))
 			End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  PLRId = {0}", db.BuildParameterName("PLRId"))
 			Else

@@ -376,6 +376,10 @@ Public Class x_PMIAffordabilityDalc
 			End If
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		'where clause	
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  PMIAffordabilityTestId = {0}", db.BuildParameterName("PMIAffordabilityTestId"))

@@ -267,6 +267,10 @@ Public Class x_PayOrderStopPaymentDalc
             sqlQuery.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
 
+        If sqlQuery.Length = 0 Then
+            Return 0
+        End If
+
         If [String].IsNullOrEmpty(criteria) Then
             sqlQuery.AppendFormat("  where  PayOrderStopPaymentId = {0}", db.BuildParameterName("PayOrderStopPaymentId"))
         Else

@@ -209,6 +209,11 @@ Public Class x_RDProvisionDalc
       If Not String.IsNullOrEmpty(sql.ToString()) Then sql.Append(", ")
       sql.AppendFormat("PostingType = {0}", db.BuildParameterName("PostingType"))
     End If
+
+    If sql.Length = 0 Then
+        Return 0
+    End If
+
     If String.IsNullOrEmpty(criteria) Then
       sql.AppendFormat("  where  RdProvisionId = {0}", db.BuildParameterName("RdProvisionId"))
     Else

@@ -354,6 +354,11 @@ Namespace DataAccessLayer
 				End if
 				sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
+
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			if String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  RdProvisionId = {0}", db.BuildParameterName("RdProvisionId"))
 			Else

@@ -315,6 +315,10 @@ Public Class x_ReconciliationTransactionDetailDalc
 			sqlQuery.AppendFormat("LastModifiedOn = {0}", Db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlQuery.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat("  where  ReconciliationTransactionDetailId = {0}", Db.BuildParameterName("ReconciliationTransactionDetailId"))
 		Else

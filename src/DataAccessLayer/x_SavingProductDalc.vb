@@ -413,6 +413,11 @@ Namespace DataAccessLayer
                 End If
                 sb_setClause.AppendFormat("remarks = {0}", db.BuildParameterName("remarks"))
             End If
+
+            If sb_setClause.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sb_setClause.AppendFormat("  where  SavingProductId = {0}", db.BuildParameterName("SavingProductId"))
             Else

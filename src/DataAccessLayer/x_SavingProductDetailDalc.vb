@@ -266,6 +266,10 @@ Namespace DataAccessLayer
 				sqlCommand.AppendFormat("intrestAmount = {0}", db.BuildParameterName("intrestAmount"))
 			End If
 
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  SavingDetailProductId = {0}", db.BuildParameterName("SavingDetailProductId"))
 			Else

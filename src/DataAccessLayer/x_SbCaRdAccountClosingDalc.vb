@@ -556,6 +556,11 @@ Namespace DataAccessLayer
                 End If
                 strSql.AppendFormat("IsInClusive = {0}", db.BuildParameterName("IsInClusive"))
             End If
+
+            If strSql.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 strSql.AppendFormat("  where  SbCaRdAccountClosingId = {0}", db.BuildParameterName("SbCaRdAccountClosingId"))
             Else

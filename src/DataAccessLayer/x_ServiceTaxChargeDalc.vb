@@ -218,6 +218,11 @@ Public Class x_ServiceTaxChargeDalc
 			End If
 			sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
+
+		If sqlCommand.Length = 0 Then
+			Return 0
+		End If
+
 		If [String].IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  ServiceTaxChargeId = {0}", db.BuildParameterName("ServiceTaxChargeId"))
 		Else

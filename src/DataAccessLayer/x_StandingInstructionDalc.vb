@@ -407,6 +407,10 @@ Public Class x_StandingInstructionDalc
             sqlCommand.AppendFormat("StopRemarks = {0}", db.BuildParameterName("StopRemarks"))
         End If
 
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         If String.IsNullOrEmpty(criteria) Then
             sqlCommand.AppendFormat("  where  StandingInstructionId = {0}", db.BuildParameterName("StandingInstructionId"))
         Else

@@ -271,6 +271,11 @@ Namespace DataAccessLayer
         End If
         commandText.AppendFormat("DoPost = {0}", db.BuildParameterName("DoPost"))
       End If
+
+      If commandText.Length = 0 Then
+          Return 0
+      End If
+
       If String.IsNullOrEmpty(criteria) Then
 
         commandText.AppendFormat("  where  StandingInstructionScheduleId = {0}", db.BuildParameterName("StandingInstructionScheduleId"))

@@ -581,6 +581,10 @@ Namespace DataAccessLayer
 				_sql.AppendFormat("Intt_Receivable_OD_Second_HY = {0}", db.BuildParameterName("Intt_Receivable_OD_Second_HY"))
 			End If
 			
+			If _sql.Length = 0 Then
+				Return 0
+			End If
+
 			If (String.IsNullOrEmpty(criteria)) Then
 				_sql.AppendFormat("  where  StatementNo9Id = {0}", db.BuildParameterName("StatementNo9Id"))
 				Else

@@ -336,6 +336,10 @@ Namespace DataAccessLayer
             End If
 
 
+            If sqlQuery.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat("  where  StockPenaltyHistoryId = {0}", db.BuildParameterName("StockPenaltyHistoryId"))
             Else

@@ -681,6 +681,10 @@ Public Class x_TransactionAnyWhereDalc
 			sqlCommand.AppendFormat("ReconsHeadId = {0}", db.BuildParameterName("ReconsHeadId"))
 		End If
 
+		If sqlCommand.Length = 0 Then
+			Return 0
+		End If
+
 		If [String].IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  TransactionAnyWhereId = {0}", db.BuildParameterName("TransactionAnyWhereId"))
 		Else

@@ -554,6 +554,11 @@ Namespace DataAccessLayer
 				End If
 				sqlCommand.AppendFormat("ConversionFactor = {0}", database.BuildParameterName("ConversionFactor"))
 			End If
+
+			If sqlCommand.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat("  where  TransactionId = {0}", database.BuildParameterName("TransactionId"))
 			Else

@@ -327,6 +327,10 @@ Public Class x_UnappliedLedgerDalc
 				updateSql.AppendFormat("OrgElementId = {0}", dbenterpriselibrarydatabase.BuildParameterName("OrgElementId"))
 			End If
 
+			If updateSql.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				updateSql.AppendFormat("  where  UnappliedLedgerId = {0}", dbenterpriselibrarydatabase.BuildParameterName("UnappliedLedgerId"))
 			Else

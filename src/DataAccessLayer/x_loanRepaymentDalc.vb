@@ -405,6 +405,11 @@ Namespace DataAccessLayer
                 End If
                 sqlCommand.AppendFormat("Remark = {0}", db.BuildParameterName("Remark"))
             End If
+
+            If sqlCommand.Length = 0 Then
+                Return 0
+            End If
+
             If String.IsNullOrEmpty(criteria) Then
                 sqlCommand.AppendFormat("  where  loanRepaymentID = {0}", db.BuildParameterName("loanRepaymentID"))
             Else

@@ -175,6 +175,10 @@ Public Class x_loanRepaymentTransactionDalc
             If Not String.IsNullOrEmpty(sqlCommand.ToString()) Then sqlCommand.Append(", ")
             sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
         End If
+        If sqlCommand.Length = 0 Then
+            Return 0
+        End If
+
         ' With criteria empty, only the row whose loanRepaymentTransactionID equals the record's
         ' key is updated. With criteria given, the text is placed after where as literal SQL, the
         ' key is ignored, and every matching row gets the same values. If no field has a value,

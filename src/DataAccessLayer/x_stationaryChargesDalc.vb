@@ -348,6 +348,10 @@ Public Class x_stationaryChargesDalc
 			sqlCommand.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 		End If
 
+		If sqlCommand.Length = 0 Then
+			Return 0
+		End If
+
 		If String.IsNullOrEmpty(criteria) Then
 			sqlCommand.AppendFormat("  where  StationaryChargesId = {0}", db.BuildParameterName("StationaryChargesId"))
 		Else

@@ -455,6 +455,10 @@ Namespace DataAccessLayer
 				sqlStr.AppendFormat("LastModifiedOn = {0}", db.BuildParameterName("LastModifiedOn"))
 			End If
 
+			If sqlStr.Length = 0 Then
+				Return 0
+			End If
+
 			If String.IsNullOrEmpty(criteria) Then
 				sqlStr.AppendFormat("  where  WeeklyHolidayId = {0}", db.BuildParameterName("WeeklyHolidayId"))
 			Else

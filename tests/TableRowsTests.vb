@@ -52,4 +52,23 @@ Public Class TableRowsTests
         Assert.Throws(Of Microsoft.Data.Sqlite.SqliteException)(Function() a_CashierLimitDalc.Delete("NoSuchColumn = 1"))
     End Sub
 
+    <Fact>
+    Public Sub RetrieveByKeyFindsADateKeyStoredWithFractionsOfASecond()
+        Dim applicable As New DateTime(2024, 3, 1, 9, 30, 15, 250)
+        b_LoginPolicyDalc.Insert(New b_LoginPolicy() With {.ApplicableDate = applicable})
+        Dim stored As b_LoginPolicy = b_LoginPolicyDalc.RetrieveByKey(applicable)
+        Assert.Equal(applicable, stored.ApplicableDate.Value)
+        b_LoginPolicyDalc.Delete(stored)
+    End Sub
+
+    <Fact>
+    Public Sub InsertGivesTheNewKeyToTheEntityWhereTheDalcSaysSo()
+        Dim budget As New t_CourseBudget()
+        t_CourseBudgetDalc.Insert(budget)
+        Assert.NotNull(t_CourseBudgetDalc.RetrieveByKey(budget.CourseBudgetId.Value))
+        Dim payment As New hd_lc_PaymentDetail()
+        hd_lc_PaymentDetailDalc.Insert(payment)
+        Assert.NotNull(hd_lc_PaymentDetailDalc.RetrieveByKey(payment.LCPaymentDetailId.Value))
+    End Sub
+
 End Class

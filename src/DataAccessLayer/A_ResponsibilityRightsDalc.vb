@@ -132,7 +132,7 @@ Public Class a_ResponsibilityRightsDalc
 				value = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-			If a_responsibilityrights.CreatedOn.HasValue Then
+			If a_responsibilityrights.CreatedOn.HasValue AndAlso a_responsibilityrights.CreatedOn.Value <> DateTime.MinValue Then
 				value = a_responsibilityrights.CreatedOn
 			Else
 				value = DBNull.Value
@@ -144,7 +144,7 @@ Public Class a_ResponsibilityRightsDalc
 				value = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, value)
-			If a_responsibilityrights.LastModifiedOn.HasValue Then
+			If a_responsibilityrights.LastModifiedOn.HasValue AndAlso a_responsibilityrights.LastModifiedOn.Value <> DateTime.MinValue Then
 				value = a_responsibilityrights.LastModifiedOn
 			Else
 				value = DBNull.Value

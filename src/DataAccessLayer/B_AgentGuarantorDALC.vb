@@ -148,7 +148,7 @@ Public Class b_AgentGuarantorDalc
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objcreatedby)
 
 		Dim objcreatedon As Object
-		If b_agentguarantor.CreatedOn IsNot Nothing Then
+		If b_agentguarantor.CreatedOn IsNot Nothing AndAlso b_agentguarantor.CreatedOn.Value <> DateTime.MinValue Then
 			objcreatedon = b_agentguarantor.CreatedOn
 		Else
 			objcreatedon = DBNull.Value
@@ -164,7 +164,7 @@ Public Class b_AgentGuarantorDalc
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objlastmodifiedby)
 
 		Dim objlastmodifiedon As Object
-		If b_agentguarantor.LastModifiedOn IsNot Nothing Then
+		If b_agentguarantor.LastModifiedOn IsNot Nothing AndAlso b_agentguarantor.LastModifiedOn.Value <> DateTime.MinValue Then
 			objlastmodifiedon = b_agentguarantor.LastModifiedOn
 		Else
 			objlastmodifiedon = DBNull.Value

@@ -138,7 +138,7 @@ Public Class b_PassBookPageSetupDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-        If b_passbookpagesetup.CreatedOn.HasValue Then
+        If b_passbookpagesetup.CreatedOn.HasValue AndAlso b_passbookpagesetup.CreatedOn.Value <> DateTime.MinValue Then
             objValue = b_passbookpagesetup.CreatedOn
         Else
             objValue = DBNull.Value
@@ -152,7 +152,7 @@ Public Class b_PassBookPageSetupDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-        If b_passbookpagesetup.LastModifiedOn.HasValue Then
+        If b_passbookpagesetup.LastModifiedOn.HasValue AndAlso b_passbookpagesetup.LastModifiedOn.Value <> DateTime.MinValue Then
             objValue = b_passbookpagesetup.LastModifiedOn
         Else
             objValue = DBNull.Value

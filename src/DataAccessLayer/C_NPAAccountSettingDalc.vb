@@ -146,14 +146,14 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("InterestOverdue"), DbType.Decimal, oPreviousValue)
 
-			If (c_npaaccountsetting.NPADefaultDate Is Nothing) Then
+			If (c_npaaccountsetting.NPADefaultDate Is Nothing OrElse c_npaaccountsetting.NPADefaultDate.Value = DateTime.MinValue) Then
 				oPreviousValue = DBNull.Value
 			Else
 				oPreviousValue = c_npaaccountsetting.NPADefaultDate
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("NPADefaultDate"), DbType.DateTime, oPreviousValue)
 
-			If (c_npaaccountsetting.OverdueDefaultdate Is Nothing) Then
+			If (c_npaaccountsetting.OverdueDefaultdate Is Nothing OrElse c_npaaccountsetting.OverdueDefaultdate.Value = DateTime.MinValue) Then
 				oPreviousValue = DBNull.Value
 			Else
 				oPreviousValue = c_npaaccountsetting.OverdueDefaultdate
@@ -167,7 +167,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, oPreviousValue)
 
-			If (c_npaaccountsetting.CreatedOn Is Nothing) Then
+			If (c_npaaccountsetting.CreatedOn Is Nothing OrElse c_npaaccountsetting.CreatedOn.Value = DateTime.MinValue) Then
 				oPreviousValue = DBNull.Value
 			Else
 				oPreviousValue = c_npaaccountsetting.CreatedOn
@@ -181,7 +181,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, oPreviousValue)
 
-			If (c_npaaccountsetting.LastModifiedOn Is Nothing) Then
+			If (c_npaaccountsetting.LastModifiedOn Is Nothing OrElse c_npaaccountsetting.LastModifiedOn.Value = DateTime.MinValue) Then
 				oPreviousValue = DBNull.Value
 			Else
 				oPreviousValue = c_npaaccountsetting.LastModifiedOn
@@ -279,7 +279,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("AccountHeadId"), DbType.Int32, oPreviousValue)
 
-			If (c_npaaccountsetting.NPACalculationDate Is Nothing) Then
+			If (c_npaaccountsetting.NPACalculationDate Is Nothing OrElse c_npaaccountsetting.NPACalculationDate.Value = DateTime.MinValue) Then
 				oPreviousValue = DBNull.Value
 			Else
 				oPreviousValue = c_npaaccountsetting.NPACalculationDate
@@ -307,7 +307,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("ActionTakenForRecovery"), DbType.String, oPreviousValue)
 
-			If (c_npaaccountsetting.NPADefaultOnDate Is Nothing) Then
+			If (c_npaaccountsetting.NPADefaultOnDate Is Nothing OrElse c_npaaccountsetting.NPADefaultOnDate.Value = DateTime.MinValue) Then
 				oPreviousValue = DBNull.Value
 			Else
 				oPreviousValue = c_npaaccountsetting.NPADefaultOnDate

@@ -172,7 +172,7 @@ Public Class c_OtherSecurityDalc
         End If
         GenericDatabase.AddInParameter(cmd, GenericDatabase.BuildParameterName("Amount"), DbType.Decimal, genericParam)
 
-        If c_othersecurity.ValidUpto IsNot Nothing Then
+        If c_othersecurity.ValidUpto IsNot Nothing AndAlso c_othersecurity.ValidUpto.Value <> DateTime.MinValue Then
             genericParam = c_othersecurity.ValidUpto
         Else
             genericParam = DBNull.Value
@@ -186,7 +186,7 @@ Public Class c_OtherSecurityDalc
         End If
         GenericDatabase.AddInParameter(cmd, GenericDatabase.BuildParameterName("CreatedBy"), DbType.Int32, genericParam)
 
-        If c_othersecurity.CreatedOn IsNot Nothing Then
+        If c_othersecurity.CreatedOn IsNot Nothing AndAlso c_othersecurity.CreatedOn.Value <> DateTime.MinValue Then
             genericParam = c_othersecurity.CreatedOn
         Else
             genericParam = DBNull.Value
@@ -200,14 +200,14 @@ Public Class c_OtherSecurityDalc
         End If
         GenericDatabase.AddInParameter(cmd, GenericDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, genericParam)
 
-        If c_othersecurity.LastModifiedOn IsNot Nothing Then
+        If c_othersecurity.LastModifiedOn IsNot Nothing AndAlso c_othersecurity.LastModifiedOn.Value <> DateTime.MinValue Then
             genericParam = c_othersecurity.LastModifiedOn
         Else
             genericParam = DBNull.Value
         End If
         GenericDatabase.AddInParameter(cmd, GenericDatabase.BuildParameterName("LastModifiedOn"), DbType.DateTime, genericParam)
 
-        If c_othersecurity.DeclarationDate IsNot Nothing Then
+        If c_othersecurity.DeclarationDate IsNot Nothing AndAlso c_othersecurity.DeclarationDate.Value <> DateTime.MinValue Then
             genericParam = c_othersecurity.DeclarationDate
         Else
             genericParam = DBNull.Value

@@ -60,7 +60,7 @@ Public Class g_EthinicGroupDalc
             obj = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-        If g_ethinicgroup.CreatedOn.HasValue = True Then
+        If g_ethinicgroup.CreatedOn.HasValue = True AndAlso g_ethinicgroup.CreatedOn.Value <> DateTime.MinValue Then
             obj = g_ethinicgroup.CreatedOn
         Else
             obj = DBNull.Value
@@ -72,7 +72,7 @@ Public Class g_EthinicGroupDalc
             obj = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
-        If g_ethinicgroup.LastModifiedOn.HasValue = True Then
+        If g_ethinicgroup.LastModifiedOn.HasValue = True AndAlso g_ethinicgroup.LastModifiedOn.Value <> DateTime.MinValue Then
             obj = g_ethinicgroup.LastModifiedOn
         Else
             obj = DBNull.Value

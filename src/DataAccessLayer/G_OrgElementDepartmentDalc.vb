@@ -176,7 +176,7 @@ Public Class g_OrgElementDepartmentDalc
         db.AddInParameter(cmd, db.BuildParameterName("Status"), DbType.Int32, p_Status)
 
         Dim p_StatusDate As Object
-        If g_orgelementdepartment.StatusDate IsNot Nothing Then
+        If g_orgelementdepartment.StatusDate IsNot Nothing AndAlso g_orgelementdepartment.StatusDate.Value <> DateTime.MinValue Then
             p_StatusDate = g_orgelementdepartment.StatusDate
         Else
             p_StatusDate = DBNull.Value
@@ -192,7 +192,7 @@ Public Class g_OrgElementDepartmentDalc
         db.AddInParameter(cmd, db.BuildParameterName("Createdby"), DbType.Int32, p_Createdby)
 
         Dim p_CreatedOn As Object
-        If g_orgelementdepartment.CreatedOn IsNot Nothing Then
+        If g_orgelementdepartment.CreatedOn IsNot Nothing AndAlso g_orgelementdepartment.CreatedOn.Value <> DateTime.MinValue Then
             p_CreatedOn = g_orgelementdepartment.CreatedOn
         Else
             p_CreatedOn = DBNull.Value
@@ -208,7 +208,7 @@ Public Class g_OrgElementDepartmentDalc
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, p_LastModifiedBy)
 
         Dim p_LastModifiedOn As Object
-        If g_orgelementdepartment.LastModifiedOn IsNot Nothing Then
+        If g_orgelementdepartment.LastModifiedOn IsNot Nothing AndAlso g_orgelementdepartment.LastModifiedOn.Value <> DateTime.MinValue Then
             p_LastModifiedOn = g_orgelementdepartment.LastModifiedOn
         Else
             p_LastModifiedOn = DBNull.Value

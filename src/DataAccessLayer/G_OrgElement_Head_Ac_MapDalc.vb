@@ -114,7 +114,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-            If g_orgelement_head_ac_map.CreatedOn IsNot Nothing Then
+            If g_orgelement_head_ac_map.CreatedOn IsNot Nothing AndAlso g_orgelement_head_ac_map.CreatedOn.Value <> DateTime.MinValue Then
                 val = g_orgelement_head_ac_map.CreatedOn
             Else
                 val = DBNull.Value
@@ -126,7 +126,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, val)
-            If g_orgelement_head_ac_map.LastModifiedOn IsNot Nothing Then
+            If g_orgelement_head_ac_map.LastModifiedOn IsNot Nothing AndAlso g_orgelement_head_ac_map.LastModifiedOn.Value <> DateTime.MinValue Then
                 val = g_orgelement_head_ac_map.LastModifiedOn
             Else
                 val = DBNull.Value

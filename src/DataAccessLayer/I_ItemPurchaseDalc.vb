@@ -206,7 +206,7 @@ Public Class i_ItemPurchaseDalc
             db.AddInParameter(dbCommand, db.BuildParameterName("OrgElementId"), DbType.Int32, paramValue)
 
 
-            If i_itempurchase.BillDate.HasValue Then
+            If i_itempurchase.BillDate.HasValue AndAlso i_itempurchase.BillDate.Value <> DateTime.MinValue Then
                 paramValue = i_itempurchase.BillDate
             Else
                 paramValue = DBNull.Value
@@ -270,7 +270,7 @@ Public Class i_ItemPurchaseDalc
             db.AddInParameter(dbCommand, db.BuildParameterName("ChequeDDNumber"), DbType.String, paramValue)
 
 
-            If i_itempurchase.PaymentDate.HasValue Then
+            If i_itempurchase.PaymentDate.HasValue AndAlso i_itempurchase.PaymentDate.Value <> DateTime.MinValue Then
                 paramValue = i_itempurchase.PaymentDate
             Else
                 paramValue = DBNull.Value
@@ -310,7 +310,7 @@ Public Class i_ItemPurchaseDalc
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
 
-            If i_itempurchase.CreatedOn.HasValue Then
+            If i_itempurchase.CreatedOn.HasValue AndAlso i_itempurchase.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = i_itempurchase.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -326,7 +326,7 @@ Public Class i_ItemPurchaseDalc
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
 
-            If i_itempurchase.LastModifiedOn.HasValue Then
+            If i_itempurchase.LastModifiedOn.HasValue AndAlso i_itempurchase.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = i_itempurchase.LastModifiedOn
             Else
                 paramValue = DBNull.Value

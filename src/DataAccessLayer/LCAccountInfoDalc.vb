@@ -87,7 +87,7 @@ Public Class LCAccountInfoDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-        If lcaccountinfo.CreatedOn.HasValue Then
+        If lcaccountinfo.CreatedOn.HasValue AndAlso lcaccountinfo.CreatedOn.Value <> DateTime.MinValue Then
             objectValue = lcaccountinfo.CreatedOn
         Else
             objectValue = DBNull.Value
@@ -99,7 +99,7 @@ Public Class LCAccountInfoDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, objectValue)
-        If lcaccountinfo.LastModifiedOn.HasValue Then
+        If lcaccountinfo.LastModifiedOn.HasValue AndAlso lcaccountinfo.LastModifiedOn.Value <> DateTime.MinValue Then
             objectValue = lcaccountinfo.LastModifiedOn
         Else
             objectValue = DBNull.Value

@@ -195,7 +195,7 @@ Public Class LCApplicationDalc
         End If
 
         dbLCApp.AddInParameter(dbCommand, dbLCApp.BuildParameterName("Quantity"), DbType.Int32, defaultValue)
-        If lcapplication.LCExpiryDate IsNot Nothing Then
+        If lcapplication.LCExpiryDate IsNot Nothing AndAlso lcapplication.LCExpiryDate.Value <> DateTime.MinValue Then
             defaultValue = lcapplication.LCExpiryDate
         Else
             defaultValue = DBNull.Value
@@ -209,7 +209,7 @@ Public Class LCApplicationDalc
         End If
 
         dbLCApp.AddInParameter(dbCommand, dbLCApp.BuildParameterName("LCPeriod"), DbType.Int32, defaultValue)
-        If lcapplication.DeliveryDate IsNot Nothing Then
+        If lcapplication.DeliveryDate IsNot Nothing AndAlso lcapplication.DeliveryDate.Value <> DateTime.MinValue Then
             defaultValue = lcapplication.DeliveryDate
         Else
             defaultValue = DBNull.Value
@@ -223,7 +223,7 @@ Public Class LCApplicationDalc
         End If
 
         dbLCApp.AddInParameter(dbCommand, dbLCApp.BuildParameterName("DispatchFor"), DbType.String, defaultValue)
-        If lcapplication.DispatchOn IsNot Nothing Then
+        If lcapplication.DispatchOn IsNot Nothing AndAlso lcapplication.DispatchOn.Value <> DateTime.MinValue Then
             defaultValue = lcapplication.DispatchOn
         Else
             defaultValue = DBNull.Value
@@ -286,14 +286,14 @@ Public Class LCApplicationDalc
         End If
 
         dbLCApp.AddInParameter(dbCommand, dbLCApp.BuildParameterName("LCClose"), DbType.Boolean, defaultValue)
-        If lcapplication.LCClosingDate IsNot Nothing Then
+        If lcapplication.LCClosingDate IsNot Nothing AndAlso lcapplication.LCClosingDate.Value <> DateTime.MinValue Then
             defaultValue = lcapplication.LCClosingDate
         Else
             defaultValue = DBNull.Value
         End If
 
         dbLCApp.AddInParameter(dbCommand, dbLCApp.BuildParameterName("LCClosingDate"), DbType.DateTime, defaultValue)
-        If lcapplication.LCDate IsNot Nothing Then
+        If lcapplication.LCDate IsNot Nothing AndAlso lcapplication.LCDate.Value <> DateTime.MinValue Then
             defaultValue = lcapplication.LCDate
         Else
             defaultValue = DBNull.Value
@@ -307,7 +307,7 @@ Public Class LCApplicationDalc
         End If
 
         dbLCApp.AddInParameter(dbCommand, dbLCApp.BuildParameterName("CreatedBy"), DbType.Int32, defaultValue)
-        If lcapplication.CreatedOn IsNot Nothing Then
+        If lcapplication.CreatedOn IsNot Nothing AndAlso lcapplication.CreatedOn.Value <> DateTime.MinValue Then
             defaultValue = lcapplication.CreatedOn
         Else
             defaultValue = DBNull.Value
@@ -321,7 +321,7 @@ Public Class LCApplicationDalc
         End If
 
         dbLCApp.AddInParameter(dbCommand, dbLCApp.BuildParameterName("LastModifyBy"), DbType.Int32, defaultValue)
-        If lcapplication.LastModifiedOn IsNot Nothing Then
+        If lcapplication.LastModifiedOn IsNot Nothing AndAlso lcapplication.LastModifiedOn.Value <> DateTime.MinValue Then
             defaultValue = lcapplication.LastModifiedOn
         Else
             defaultValue = DBNull.Value

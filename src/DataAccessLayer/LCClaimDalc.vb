@@ -121,14 +121,14 @@ Public Class LCClaimDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("DDChequeNo"), DbType.Int32, objectValue)
 
-        If lcclaim.Date Is Nothing Then
+        If lcclaim.Date Is Nothing OrElse lcclaim.Date.Value = DateTime.MinValue Then
             objectValue = DBNull.Value
         Else
             objectValue = lcclaim.Date
         End If
         db.AddInParameter(cmd, db.BuildParameterName("Date"), DbType.DateTime, objectValue)
 
-        If lcclaim.ValidUpTo Is Nothing Then
+        If lcclaim.ValidUpTo Is Nothing OrElse lcclaim.ValidUpTo.Value = DateTime.MinValue Then
             objectValue = DBNull.Value
         Else
             objectValue = lcclaim.ValidUpTo
@@ -170,7 +170,7 @@ Public Class LCClaimDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-        If lcclaim.CreatedOn Is Nothing Then
+        If lcclaim.CreatedOn Is Nothing OrElse lcclaim.CreatedOn.Value = DateTime.MinValue Then
             objectValue = DBNull.Value
         Else
             objectValue = lcclaim.CreatedOn
@@ -184,7 +184,7 @@ Public Class LCClaimDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-        If lcclaim.LastModifiedOn Is Nothing Then
+        If lcclaim.LastModifiedOn Is Nothing OrElse lcclaim.LastModifiedOn.Value = DateTime.MinValue Then
             objectValue = DBNull.Value
         Else
             objectValue = lcclaim.LastModifiedOn

@@ -96,7 +96,7 @@ Namespace DataAccessLayer
                 obj = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-            If lcclaimpaydocdetail.CreatedOn IsNot Nothing Then
+            If lcclaimpaydocdetail.CreatedOn IsNot Nothing AndAlso lcclaimpaydocdetail.CreatedOn.Value <> DateTime.MinValue Then
                 obj = lcclaimpaydocdetail.CreatedOn
             Else
                 obj = DBNull.Value
@@ -108,7 +108,7 @@ Namespace DataAccessLayer
                 obj = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
-            If lcclaimpaydocdetail.LastModifiedOn IsNot Nothing Then
+            If lcclaimpaydocdetail.LastModifiedOn IsNot Nothing AndAlso lcclaimpaydocdetail.LastModifiedOn.Value <> DateTime.MinValue Then
                 obj = lcclaimpaydocdetail.LastModifiedOn
             Else
                 obj = DBNull.Value

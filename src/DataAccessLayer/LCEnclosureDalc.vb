@@ -95,7 +95,7 @@ Public Class LCEnclosureDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-		If lcenclosure.CreatedOn IsNot Nothing Then
+		If lcenclosure.CreatedOn IsNot Nothing AndAlso lcenclosure.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = lcenclosure.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -109,7 +109,7 @@ Public Class LCEnclosureDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-		If lcenclosure.LastModifiedOn IsNot Nothing Then
+		If lcenclosure.LastModifiedOn IsNot Nothing AndAlso lcenclosure.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = lcenclosure.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

@@ -145,7 +145,7 @@ Namespace DataAccessLayer
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-        If lcpaymentdetail.CreatedOn IsNot Nothing Then
+        If lcpaymentdetail.CreatedOn IsNot Nothing AndAlso lcpaymentdetail.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = lcpaymentdetail.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -157,7 +157,7 @@ Namespace DataAccessLayer
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
-        If lcpaymentdetail.LastModifiedOn IsNot Nothing Then
+        If lcpaymentdetail.LastModifiedOn IsNot Nothing AndAlso lcpaymentdetail.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = lcpaymentdetail.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -106,7 +106,7 @@ Public Class a_UserInModuleDalc
 
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-        If (a_userinmodule.CreatedOn IsNot Nothing) Then
+        If (a_userinmodule.CreatedOn IsNot Nothing AndAlso a_userinmodule.CreatedOn.Value <> DateTime.MinValue) Then
             value = a_userinmodule.CreatedOn
         Else
             value = DBNull.Value
@@ -122,7 +122,7 @@ Public Class a_UserInModuleDalc
 
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, value)
 
-        If (a_userinmodule.LastModifiedOn IsNot Nothing) Then
+        If (a_userinmodule.LastModifiedOn IsNot Nothing AndAlso a_userinmodule.LastModifiedOn.Value <> DateTime.MinValue) Then
             value = a_userinmodule.LastModifiedOn
         Else
             value = DBNull.Value

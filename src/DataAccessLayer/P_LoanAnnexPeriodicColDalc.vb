@@ -89,7 +89,7 @@ Namespace DataAccessLayer
 				objVal = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objVal)
-			If p_loanannexperiodiccol.CreatedOn IsNot Nothing Then
+			If p_loanannexperiodiccol.CreatedOn IsNot Nothing AndAlso p_loanannexperiodiccol.CreatedOn.Value <> DateTime.MinValue Then
 				objVal = p_loanannexperiodiccol.CreatedOn
 			Else
 				objVal = DBNull.Value
@@ -101,7 +101,7 @@ Namespace DataAccessLayer
 				objVal = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objVal)
-			If p_loanannexperiodiccol.LastModifiedOn IsNot Nothing Then
+			If p_loanannexperiodiccol.LastModifiedOn IsNot Nothing AndAlso p_loanannexperiodiccol.LastModifiedOn.Value <> DateTime.MinValue Then
 				objVal = p_loanannexperiodiccol.LastModifiedOn
 			Else
 				objVal = DBNull.Value

@@ -129,7 +129,7 @@ Public Class rp_BankSavingPercentageDalc
 			obj = System.DBNull.Value
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("GroupCode"), DbType.String, obj)
-		If rp_banksavingpercentage.ApplicableDate.HasValue Then
+		If rp_banksavingpercentage.ApplicableDate.HasValue AndAlso rp_banksavingpercentage.ApplicableDate.Value <> DateTime.MinValue Then
 			obj = rp_banksavingpercentage.ApplicableDate
 		Else
 			obj = System.DBNull.Value
@@ -153,7 +153,7 @@ Public Class rp_BankSavingPercentageDalc
 			obj = System.DBNull.Value
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-		If rp_banksavingpercentage.CreatedOn.HasValue Then
+		If rp_banksavingpercentage.CreatedOn.HasValue AndAlso rp_banksavingpercentage.CreatedOn.Value <> DateTime.MinValue Then
 			obj = rp_banksavingpercentage.CreatedOn
 		Else
 			obj = System.DBNull.Value
@@ -165,7 +165,7 @@ Public Class rp_BankSavingPercentageDalc
 			obj = System.DBNull.Value
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
-		If rp_banksavingpercentage.LastModifiedOn.HasValue Then
+		If rp_banksavingpercentage.LastModifiedOn.HasValue AndAlso rp_banksavingpercentage.LastModifiedOn.Value <> DateTime.MinValue Then
 			obj = rp_banksavingpercentage.LastModifiedOn
 		Else
 			obj = System.DBNull.Value

@@ -97,7 +97,7 @@ Public Class s_EmployeeConfigurationDalc
         End If
         db.AddInParameter(dbcmd, db.BuildParameterName("EmployeeID"), DbType.Int32, paramValue)
 
-        If s_employeeconfiguration.EntryDate IsNot Nothing Then
+        If s_employeeconfiguration.EntryDate IsNot Nothing AndAlso s_employeeconfiguration.EntryDate.Value <> DateTime.MinValue Then
             paramValue = s_employeeconfiguration.EntryDate
         Else
             paramValue = DBNull.Value
@@ -118,7 +118,7 @@ Public Class s_EmployeeConfigurationDalc
         End If
         db.AddInParameter(dbcmd, db.BuildParameterName("Amount"), DbType.Decimal, paramValue)
 
-        If s_employeeconfiguration.WithEffectFrom IsNot Nothing Then
+        If s_employeeconfiguration.WithEffectFrom IsNot Nothing AndAlso s_employeeconfiguration.WithEffectFrom.Value <> DateTime.MinValue Then
             paramValue = s_employeeconfiguration.WithEffectFrom
         Else
             paramValue = DBNull.Value
@@ -132,7 +132,7 @@ Public Class s_EmployeeConfigurationDalc
         End If
         db.AddInParameter(dbcmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If s_employeeconfiguration.CreatedOn IsNot Nothing Then
+        If s_employeeconfiguration.CreatedOn IsNot Nothing AndAlso s_employeeconfiguration.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = s_employeeconfiguration.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -146,7 +146,7 @@ Public Class s_EmployeeConfigurationDalc
         End If
         db.AddInParameter(dbcmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
 
-        If s_employeeconfiguration.LastModifiedOn IsNot Nothing Then
+        If s_employeeconfiguration.LastModifiedOn IsNot Nothing AndAlso s_employeeconfiguration.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = s_employeeconfiguration.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -150,25 +150,25 @@ Namespace DataAccessLayer
                 FDInterestProvisionIdObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("TransferToAccountId"), DbType.Int32, FDInterestProvisionIdObject)
-            If x_fdinterestprovision.CalculationFromDate IsNot Nothing Then
+            If x_fdinterestprovision.CalculationFromDate IsNot Nothing AndAlso x_fdinterestprovision.CalculationFromDate.Value <> DateTime.MinValue Then
                 FDInterestProvisionIdObject = x_fdinterestprovision.CalculationFromDate
             Else
                 FDInterestProvisionIdObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CalculationFromDate"), DbType.DateTime, FDInterestProvisionIdObject)
-            If x_fdinterestprovision.CalculationToDate IsNot Nothing Then
+            If x_fdinterestprovision.CalculationToDate IsNot Nothing AndAlso x_fdinterestprovision.CalculationToDate.Value <> DateTime.MinValue Then
                 FDInterestProvisionIdObject = x_fdinterestprovision.CalculationToDate
             Else
                 FDInterestProvisionIdObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CalculationToDate"), DbType.DateTime, FDInterestProvisionIdObject)
-            If x_fdinterestprovision.FromDate IsNot Nothing Then
+            If x_fdinterestprovision.FromDate IsNot Nothing AndAlso x_fdinterestprovision.FromDate.Value <> DateTime.MinValue Then
                 FDInterestProvisionIdObject = x_fdinterestprovision.FromDate
             Else
                 FDInterestProvisionIdObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, FDInterestProvisionIdObject)
-            If x_fdinterestprovision.ToDate IsNot Nothing Then
+            If x_fdinterestprovision.ToDate IsNot Nothing AndAlso x_fdinterestprovision.ToDate.Value <> DateTime.MinValue Then
                 FDInterestProvisionIdObject = x_fdinterestprovision.ToDate
             Else
                 FDInterestProvisionIdObject = DBNull.Value
@@ -186,7 +186,7 @@ Namespace DataAccessLayer
                 FDInterestProvisionIdObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, FDInterestProvisionIdObject)
-            If x_fdinterestprovision.CreatedOn IsNot Nothing Then
+            If x_fdinterestprovision.CreatedOn IsNot Nothing AndAlso x_fdinterestprovision.CreatedOn.Value <> DateTime.MinValue Then
                 FDInterestProvisionIdObject = x_fdinterestprovision.CreatedOn
             Else
                 FDInterestProvisionIdObject = DBNull.Value
@@ -198,7 +198,7 @@ Namespace DataAccessLayer
                 FDInterestProvisionIdObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, FDInterestProvisionIdObject)
-            If x_fdinterestprovision.LastModifiedOn IsNot Nothing Then
+            If x_fdinterestprovision.LastModifiedOn IsNot Nothing AndAlso x_fdinterestprovision.LastModifiedOn.Value <> DateTime.MinValue Then
                 FDInterestProvisionIdObject = x_fdinterestprovision.LastModifiedOn
             Else
                 FDInterestProvisionIdObject = DBNull.Value

@@ -87,7 +87,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-			If x_ibtaccount.CreatedOn IsNot Nothing Then
+			If x_ibtaccount.CreatedOn IsNot Nothing AndAlso x_ibtaccount.CreatedOn.Value <> DateTime.MinValue Then
 				value = x_ibtaccount.CreatedOn
 			Else
 				value = DBNull.Value
@@ -101,7 +101,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-			If x_ibtaccount.LastModifiedOn IsNot Nothing Then
+			If x_ibtaccount.LastModifiedOn IsNot Nothing AndAlso x_ibtaccount.LastModifiedOn.Value <> DateTime.MinValue Then
 				value = x_ibtaccount.LastModifiedOn
 			Else
 				value = DBNull.Value

@@ -85,7 +85,7 @@ Public Class x_ScrollDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("ScrollNumber"), DbType.Int32, paramValue)
 
-        If x_scroll.ScrollDate IsNot Nothing Then
+        If x_scroll.ScrollDate IsNot Nothing AndAlso x_scroll.ScrollDate.Value <> DateTime.MinValue Then
             paramValue = x_scroll.ScrollDate
         Else
             paramValue = DBNull.Value
@@ -134,7 +134,7 @@ Public Class x_ScrollDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If x_scroll.CreatedOn IsNot Nothing Then
+        If x_scroll.CreatedOn IsNot Nothing AndAlso x_scroll.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = x_scroll.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -148,7 +148,7 @@ Public Class x_ScrollDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If x_scroll.LastModifiedOn IsNot Nothing Then
+        If x_scroll.LastModifiedOn IsNot Nothing AndAlso x_scroll.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = x_scroll.LastModifiedOn
         Else
             paramValue = DBNull.Value

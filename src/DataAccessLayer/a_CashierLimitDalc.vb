@@ -162,7 +162,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramCreatedBy)
 
             Dim paramCreatedOn As Object = Nothing
-            If a_cashierlimit.CreatedOn.HasValue Then
+            If a_cashierlimit.CreatedOn.HasValue AndAlso a_cashierlimit.CreatedOn.Value <> DateTime.MinValue Then
                 paramCreatedOn = a_cashierlimit.CreatedOn
             Else
                 paramCreatedOn = System.DBNull.Value
@@ -178,7 +178,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramLastModifiedBy)
 
             Dim paramLastModifiedOn As Object = Nothing
-            If a_cashierlimit.LastModifiedOn.HasValue Then
+            If a_cashierlimit.LastModifiedOn.HasValue AndAlso a_cashierlimit.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramLastModifiedOn = a_cashierlimit.LastModifiedOn
             Else
                 paramLastModifiedOn = System.DBNull.Value

@@ -174,7 +174,7 @@ Public Class a_MenusDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o_value)
 
-		If a_menus.CreatedOn.HasValue Then
+		If a_menus.CreatedOn.HasValue AndAlso a_menus.CreatedOn.Value <> DateTime.MinValue Then
 			o_value = a_menus.CreatedOn
 		Else
 			o_value = DBNull.Value
@@ -188,7 +188,7 @@ Public Class a_MenusDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, o_value)
 
-		If a_menus.LastModifiedOn.HasValue Then
+		If a_menus.LastModifiedOn.HasValue AndAlso a_menus.LastModifiedOn.Value <> DateTime.MinValue Then
 			o_value = a_menus.LastModifiedOn
 		Else
 			o_value = DBNull.Value

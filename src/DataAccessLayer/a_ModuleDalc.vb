@@ -107,7 +107,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, valueObject)
 
-            If a_module.CreatedOn IsNot Nothing Then
+            If a_module.CreatedOn IsNot Nothing AndAlso a_module.CreatedOn.Value <> DateTime.MinValue Then
                 valueObject = a_module.CreatedOn
             Else
                 valueObject = DBNull.Value
@@ -121,7 +121,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, valueObject)
 
-            If a_module.LastModifiedOn IsNot Nothing Then
+            If a_module.LastModifiedOn IsNot Nothing AndAlso a_module.LastModifiedOn.Value <> DateTime.MinValue Then
                 valueObject = a_module.LastModifiedOn
             Else
                 valueObject = DBNull.Value

@@ -111,7 +111,7 @@ Public Class a_ResponsibilityRightsHistoryDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-		If a_responsibilityrightshistory.CreatedOn.HasValue Then
+		If a_responsibilityrightshistory.CreatedOn.HasValue AndAlso a_responsibilityrightshistory.CreatedOn.Value <> DateTime.MinValue Then
 			value = a_responsibilityrightshistory.CreatedOn
 		Else
 			value = DBNull.Value
@@ -125,7 +125,7 @@ Public Class a_ResponsibilityRightsHistoryDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, value)
 
-		If a_responsibilityrightshistory.LastModifiedOn.HasValue Then
+		If a_responsibilityrightshistory.LastModifiedOn.HasValue AndAlso a_responsibilityrightshistory.LastModifiedOn.Value <> DateTime.MinValue Then
 			value = a_responsibilityrightshistory.LastModifiedOn
 		Else
 			value = DBNull.Value

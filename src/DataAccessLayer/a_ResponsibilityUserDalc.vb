@@ -125,7 +125,7 @@ Public Class a_ResponsibilityUserDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("UserId"), DbType.Decimal, vUserId)
 
         Dim vFromDate As Object
-        If a_responsibilityuser.FromDate.HasValue Then
+        If a_responsibilityuser.FromDate.HasValue AndAlso a_responsibilityuser.FromDate.Value <> DateTime.MinValue Then
             vFromDate = a_responsibilityuser.FromDate
         Else
             vFromDate = DBNull.Value
@@ -133,7 +133,7 @@ Public Class a_ResponsibilityUserDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, vFromDate)
 
         Dim vToDate As Object
-        If a_responsibilityuser.ToDate.HasValue Then
+        If a_responsibilityuser.ToDate.HasValue AndAlso a_responsibilityuser.ToDate.Value <> DateTime.MinValue Then
             vToDate = a_responsibilityuser.ToDate
         Else
             vToDate = DBNull.Value
@@ -149,7 +149,7 @@ Public Class a_ResponsibilityUserDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, vCreatedBy)
 
         Dim vCreatedOn As Object
-        If a_responsibilityuser.CreatedOn.HasValue Then
+        If a_responsibilityuser.CreatedOn.HasValue AndAlso a_responsibilityuser.CreatedOn.Value <> DateTime.MinValue Then
             vCreatedOn = a_responsibilityuser.CreatedOn
         Else
             vCreatedOn = DBNull.Value
@@ -165,7 +165,7 @@ Public Class a_ResponsibilityUserDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, vLastModifiedBy)
 
         Dim vLastModifiedOn As Object
-        If a_responsibilityuser.LastModifiedOn.HasValue Then
+        If a_responsibilityuser.LastModifiedOn.HasValue AndAlso a_responsibilityuser.LastModifiedOn.Value <> DateTime.MinValue Then
             vLastModifiedOn = a_responsibilityuser.LastModifiedOn
         Else
             vLastModifiedOn = DBNull.Value

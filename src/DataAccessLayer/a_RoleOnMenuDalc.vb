@@ -136,7 +136,7 @@ Public Class a_RoleOnMenuDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbValue)
 
-        If (a_roleonmenu.CreatedOn.HasValue) Then
+        If (a_roleonmenu.CreatedOn.HasValue AndAlso a_roleonmenu.CreatedOn.Value <> DateTime.MinValue) Then
             dbValue = a_roleonmenu.CreatedOn
         Else
             dbValue = DBNull.Value
@@ -152,7 +152,7 @@ Public Class a_RoleOnMenuDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, dbValue)
 
-        If (a_roleonmenu.LastModifiedOn.HasValue) Then
+        If (a_roleonmenu.LastModifiedOn.HasValue AndAlso a_roleonmenu.LastModifiedOn.Value <> DateTime.MinValue) Then
             dbValue = a_roleonmenu.LastModifiedOn
         Else
             dbValue = DBNull.Value

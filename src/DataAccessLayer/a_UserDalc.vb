@@ -185,7 +185,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("Level"), DbType.Int32, objValue)
 
-            If (a_user.ValidFrom.HasValue) Then
+            If (a_user.ValidFrom.HasValue AndAlso a_user.ValidFrom.Value <> DateTime.MinValue) Then
                 objValue = a_user.ValidFrom
             Else
                 objValue = DBNull.Value
@@ -193,7 +193,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("ValidFrom"), DbType.DateTime, objValue)
 
-            If (a_user.ValidTo.HasValue) Then
+            If (a_user.ValidTo.HasValue AndAlso a_user.ValidTo.Value <> DateTime.MinValue) Then
                 objValue = a_user.ValidTo
             Else
                 objValue = DBNull.Value
@@ -209,7 +209,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-            If (a_user.CreatedOn.HasValue) Then
+            If (a_user.CreatedOn.HasValue AndAlso a_user.CreatedOn.Value <> DateTime.MinValue) Then
                 objValue = a_user.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -225,7 +225,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, objValue)
 
-            If (a_user.LastModifiedOn.HasValue) Then
+            If (a_user.LastModifiedOn.HasValue AndAlso a_user.LastModifiedOn.Value <> DateTime.MinValue) Then
                 objValue = a_user.LastModifiedOn
             Else
                 objValue = DBNull.Value

@@ -103,7 +103,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objCreatedBy)
             Dim objCreatedOn As [Object]
-            If a_userrights.CreatedOn.HasValue Then
+            If a_userrights.CreatedOn.HasValue AndAlso a_userrights.CreatedOn.Value <> DateTime.MinValue Then
                 objCreatedOn = a_userrights.CreatedOn
             Else
                 objCreatedOn = DBNull.Value
@@ -117,7 +117,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, objLastModifyBy)
             Dim objLastModifiedOn As [Object]
-            If a_userrights.LastModifiedOn.HasValue Then
+            If a_userrights.LastModifiedOn.HasValue AndAlso a_userrights.LastModifiedOn.Value <> DateTime.MinValue Then
                 objLastModifiedOn = a_userrights.LastModifiedOn
             Else
                 objLastModifiedOn = DBNull.Value

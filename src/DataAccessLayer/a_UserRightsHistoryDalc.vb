@@ -148,7 +148,7 @@ Namespace DataAccessLayer
             End If
             _db.AddInParameter(_dbcmd, _db.BuildParameterName("CreatedBy"), DbType.Int32, genValueCreatedBy)
 			Dim genValueCreatedOn As Object
-            If (Not a_userrightshistory.CreatedOn Is Nothing) Then
+            If (Not a_userrightshistory.CreatedOn Is Nothing AndAlso a_userrightshistory.CreatedOn.Value <> DateTime.MinValue) Then
                 genValueCreatedOn = a_userrightshistory.CreatedOn
             Else
                 genValueCreatedOn = DBNull.Value
@@ -162,7 +162,7 @@ Namespace DataAccessLayer
             End If
             _db.AddInParameter(_dbcmd, _db.BuildParameterName("LastModifyBy"), DbType.Int32, genValueLastModifyBy)
 			Dim genValueLastModifiedOn As Object
-            If (Not a_userrightshistory.LastModifiedOn Is Nothing) Then
+            If (Not a_userrightshistory.LastModifiedOn Is Nothing AndAlso a_userrightshistory.LastModifiedOn.Value <> DateTime.MinValue) Then
                 genValueLastModifiedOn = a_userrightshistory.LastModifiedOn
             Else
                 genValueLastModifiedOn = DBNull.Value

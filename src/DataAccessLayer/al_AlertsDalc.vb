@@ -120,7 +120,7 @@ Public Class al_AlertsDalc
         End If
         db.AddInParameter(insertCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-        If al_alerts.CreatedOn.HasValue Then
+        If al_alerts.CreatedOn.HasValue AndAlso al_alerts.CreatedOn.Value <> DateTime.MinValue Then
             value = al_alerts.CreatedOn
         Else
             value = DBNull.Value
@@ -134,7 +134,7 @@ Public Class al_AlertsDalc
         End If
         db.AddInParameter(insertCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-        If al_alerts.LastModifiedOn.HasValue Then
+        If al_alerts.LastModifiedOn.HasValue AndAlso al_alerts.LastModifiedOn.Value <> DateTime.MinValue Then
             value = al_alerts.LastModifiedOn
         Else
             value = DBNull.Value

@@ -89,7 +89,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("AlertId"), DbType.Int32, paramValue)
-            If al_processedalerts.ProcessedDate IsNot Nothing Then
+            If al_processedalerts.ProcessedDate IsNot Nothing AndAlso al_processedalerts.ProcessedDate.Value <> DateTime.MinValue Then
                 paramValue = al_processedalerts.ProcessedDate
             Else
                 paramValue = DBNull.Value
@@ -107,7 +107,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("AlertMessage"), DbType.String, paramValue)
-            If al_processedalerts.DefaultDate IsNot Nothing Then
+            If al_processedalerts.DefaultDate IsNot Nothing AndAlso al_processedalerts.DefaultDate.Value <> DateTime.MinValue Then
                 paramValue = al_processedalerts.DefaultDate
             Else
                 paramValue = DBNull.Value
@@ -131,7 +131,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If al_processedalerts.CreatedOn IsNot Nothing Then
+            If al_processedalerts.CreatedOn IsNot Nothing AndAlso al_processedalerts.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = al_processedalerts.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -143,7 +143,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
-            If al_processedalerts.LastModifiedOn IsNot Nothing Then
+            If al_processedalerts.LastModifiedOn IsNot Nothing AndAlso al_processedalerts.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = al_processedalerts.LastModifiedOn
             Else
                 paramValue = DBNull.Value

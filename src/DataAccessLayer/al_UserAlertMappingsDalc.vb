@@ -93,7 +93,7 @@ Namespace DataAccessLayer
             End If
             dataBase.AddInParameter(dbCommand, dataBase.BuildParameterName("CreatedBy"), DbType.Int32, TempCreatedBy)
             Dim TempCreatedOn As Object
-            If al_useralertmappings.CreatedOn.HasValue Then
+            If al_useralertmappings.CreatedOn.HasValue AndAlso al_useralertmappings.CreatedOn.Value <> DateTime.MinValue Then
                 TempCreatedOn = al_useralertmappings.CreatedOn
             Else
                 TempCreatedOn = DBNull.Value
@@ -107,7 +107,7 @@ Namespace DataAccessLayer
             End If
             dataBase.AddInParameter(dbCommand, dataBase.BuildParameterName("LastModifyBy"), DbType.Int32, TempLastModifyBy)
             Dim TempLastModifiedOn As Object
-            If al_useralertmappings.LastModifiedOn.HasValue Then
+            If al_useralertmappings.LastModifiedOn.HasValue AndAlso al_useralertmappings.LastModifiedOn.Value <> DateTime.MinValue Then
                 TempLastModifiedOn = al_useralertmappings.LastModifiedOn
             Else
                 TempLastModifiedOn = DBNull.Value

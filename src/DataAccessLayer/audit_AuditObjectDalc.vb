@@ -106,7 +106,7 @@ Public Class audit_AuditObjectDalc
         genericDatabase.AddInParameter(genericDbCommand, genericDatabase.BuildParameterName("Changes"), DbType.[String], obj)
 
 
-        If audit_auditobject.CreatedOn.HasValue Then
+        If audit_auditobject.CreatedOn.HasValue AndAlso audit_auditobject.CreatedOn.Value <> DateTime.MinValue Then
             obj = audit_auditobject.CreatedOn
         Else
             obj = System.DBNull.Value

@@ -190,21 +190,21 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("MinSignRequired"), DbType.Int32, objValue)
 
-            If b_account.AccountOpenDate.HasValue Then
+            If b_account.AccountOpenDate.HasValue AndAlso b_account.AccountOpenDate.Value <> DateTime.MinValue Then
                 objValue = b_account.AccountOpenDate
             Else
                 objValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("AccountOpenDate"), DbType.DateTime, objValue)
 
-            If b_account.AccountCloseDate.HasValue Then
+            If b_account.AccountCloseDate.HasValue AndAlso b_account.AccountCloseDate.Value <> DateTime.MinValue Then
                 objValue = b_account.AccountCloseDate
             Else
                 objValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("AccountCloseDate"), DbType.DateTime, objValue)
 
-            If b_account.StatusChangeDate.HasValue Then
+            If b_account.StatusChangeDate.HasValue AndAlso b_account.StatusChangeDate.Value <> DateTime.MinValue Then
                 objValue = b_account.StatusChangeDate
             Else
                 objValue = DBNull.Value
@@ -288,7 +288,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-            If b_account.CreatedOn.HasValue Then
+            If b_account.CreatedOn.HasValue AndAlso b_account.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = b_account.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -302,7 +302,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-            If b_account.LastModifiedOn.HasValue Then
+            If b_account.LastModifiedOn.HasValue AndAlso b_account.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = b_account.LastModifiedOn
             Else
                 objValue = DBNull.Value
@@ -449,7 +449,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("DeviceMasterId"), DbType.Int32, objValue)
 
-            If b_account.LastTransactiondate.HasValue Then
+            If b_account.LastTransactiondate.HasValue AndAlso b_account.LastTransactiondate.Value <> DateTime.MinValue Then
                 objValue = b_account.LastTransactiondate
             Else
                 objValue = DBNull.Value

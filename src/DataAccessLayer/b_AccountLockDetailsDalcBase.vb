@@ -110,7 +110,7 @@ Else
 dataValue = DBNull.Value
 End If
 db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32,dataValue)
-If b_accountlockdetails.CreatedOn IsNot Nothing Then
+If b_accountlockdetails.CreatedOn IsNot Nothing AndAlso b_accountlockdetails.CreatedOn.Value <> DateTime.MinValue Then
 dataValue = b_accountlockdetails.CreatedOn
 Else
 dataValue = DBNull.Value
@@ -122,7 +122,7 @@ Else
 dataValue = DBNull.Value
 End If
 db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32,dataValue)
-If b_accountlockdetails.LastModifiedOn IsNot Nothing Then
+If b_accountlockdetails.LastModifiedOn IsNot Nothing AndAlso b_accountlockdetails.LastModifiedOn.Value <> DateTime.MinValue Then
 dataValue = b_accountlockdetails.LastModifiedOn
 Else
 dataValue = DBNull.Value

@@ -133,7 +133,7 @@ Public Class b_AccountNumberMappingDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, fieldValue)
 
-        If b_accountnumbermapping.CreatedOn.HasValue Then
+        If b_accountnumbermapping.CreatedOn.HasValue AndAlso b_accountnumbermapping.CreatedOn.Value <> DateTime.MinValue Then
             fieldValue = b_accountnumbermapping.CreatedOn
         Else
             fieldValue = System.DBNull.Value
@@ -147,7 +147,7 @@ Public Class b_AccountNumberMappingDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, fieldValue)
 
-        If b_accountnumbermapping.LastModifiedOn.HasValue Then
+        If b_accountnumbermapping.LastModifiedOn.HasValue AndAlso b_accountnumbermapping.LastModifiedOn.Value <> DateTime.MinValue Then
             fieldValue = b_accountnumbermapping.LastModifiedOn
         Else
             fieldValue = System.DBNull.Value

@@ -120,7 +120,7 @@ Public Class b_AccountSocietyMappingDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-        If b_accountsocietymapping.CreatedOn.HasValue Then
+        If b_accountsocietymapping.CreatedOn.HasValue AndAlso b_accountsocietymapping.CreatedOn.Value <> DateTime.MinValue Then
             o = b_accountsocietymapping.CreatedOn
         Else
             o = System.DBNull.Value
@@ -134,7 +134,7 @@ Public Class b_AccountSocietyMappingDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-        If b_accountsocietymapping.LastModifiedOn.HasValue Then
+        If b_accountsocietymapping.LastModifiedOn.HasValue AndAlso b_accountsocietymapping.LastModifiedOn.Value <> DateTime.MinValue Then
             o = b_accountsocietymapping.LastModifiedOn
         Else
             o = System.DBNull.Value

@@ -163,7 +163,7 @@ Public Class b_AddressDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If b_address.CreatedOn IsNot Nothing Then
+        If b_address.CreatedOn IsNot Nothing AndAlso b_address.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = b_address.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -177,7 +177,7 @@ Public Class b_AddressDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If b_address.LastModifiedOn IsNot Nothing Then
+        If b_address.LastModifiedOn IsNot Nothing AndAlso b_address.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = b_address.LastModifiedOn
         Else
             paramValue = DBNull.Value

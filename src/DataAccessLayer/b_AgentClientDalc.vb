@@ -141,7 +141,7 @@ Public Shared Sub Insert(ByVal b_agentclient As b_AgentClient)
 				information = DBNull.Value
 			End If
 			database.AddInParameter(sqlCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, information)
-			If b_agentclient.CreatedOn IsNot Nothing Then
+			If b_agentclient.CreatedOn IsNot Nothing AndAlso b_agentclient.CreatedOn.Value <> DateTime.MinValue Then
 				information = b_agentclient.CreatedOn
 			Else
 				information = DBNull.Value
@@ -153,7 +153,7 @@ Public Shared Sub Insert(ByVal b_agentclient As b_AgentClient)
 				information = DBNull.Value
 			End If
 			database.AddInParameter(sqlCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, information)
-			If b_agentclient.LastModifiedOn IsNot Nothing Then
+			If b_agentclient.LastModifiedOn IsNot Nothing AndAlso b_agentclient.LastModifiedOn.Value <> DateTime.MinValue Then
 				information = b_agentclient.LastModifiedOn
 			Else
 				information = DBNull.Value
@@ -165,7 +165,7 @@ Public Shared Sub Insert(ByVal b_agentclient As b_AgentClient)
 				information = DBNull.Value
 			End If
 			database.AddInParameter(sqlCommand, database.BuildParameterName("InterestRate"), DbType.Decimal, information)
-			If b_agentclient.DepositDate IsNot Nothing Then
+			If b_agentclient.DepositDate IsNot Nothing AndAlso b_agentclient.DepositDate.Value <> DateTime.MinValue Then
 				information = b_agentclient.DepositDate
 			Else
 				information = DBNull.Value
@@ -183,7 +183,7 @@ Public Shared Sub Insert(ByVal b_agentclient As b_AgentClient)
 				information = DBNull.Value
 			End If
 			database.AddInParameter(sqlCommand, database.BuildParameterName("DepositUnit"), DbType.Int32, information)
-			If b_agentclient.MaturityDate IsNot Nothing Then
+			If b_agentclient.MaturityDate IsNot Nothing AndAlso b_agentclient.MaturityDate.Value <> DateTime.MinValue Then
 				information = b_agentclient.MaturityDate
 			Else
 				information = DBNull.Value
@@ -231,7 +231,7 @@ Public Shared Sub Insert(ByVal b_agentclient As b_AgentClient)
 				information = DBNull.Value
 			End If
 			database.AddInParameter(sqlCommand, database.BuildParameterName("OccupationCode"), DbType.Int32, information)
-			If b_agentclient.LastInterestChargedOn IsNot Nothing Then
+			If b_agentclient.LastInterestChargedOn IsNot Nothing AndAlso b_agentclient.LastInterestChargedOn.Value <> DateTime.MinValue Then
 				information = b_agentclient.LastInterestChargedOn
 			Else
 				information = DBNull.Value

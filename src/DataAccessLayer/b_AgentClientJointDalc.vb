@@ -182,7 +182,7 @@ Public Class b_AgentClientJointDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If b_agentclientjoint.CreatedOn Is Nothing Then
+        If b_agentclientjoint.CreatedOn Is Nothing OrElse b_agentclientjoint.CreatedOn.Value = DateTime.MinValue Then
             paramValue = DBNull.Value
         Else
             paramValue = b_agentclientjoint.CreatedOn
@@ -196,7 +196,7 @@ Public Class b_AgentClientJointDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If b_agentclientjoint.LastModifiedOn Is Nothing Then
+        If b_agentclientjoint.LastModifiedOn Is Nothing OrElse b_agentclientjoint.LastModifiedOn.Value = DateTime.MinValue Then
             paramValue = DBNull.Value
         Else
             paramValue = b_agentclientjoint.LastModifiedOn

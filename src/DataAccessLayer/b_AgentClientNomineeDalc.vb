@@ -137,7 +137,7 @@ Namespace DataAccessLayer
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("AddressId"), DbType.Int32, paramValue)
 
-        If b_agentclientnominee.DateOfBirth.HasValue Then
+        If b_agentclientnominee.DateOfBirth.HasValue AndAlso b_agentclientnominee.DateOfBirth.Value <> DateTime.MinValue Then
             paramValue = b_agentclientnominee.DateOfBirth
         Else
             paramValue = DBNull.Value
@@ -179,7 +179,7 @@ Namespace DataAccessLayer
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If b_agentclientnominee.CreatedOn.HasValue Then
+        If b_agentclientnominee.CreatedOn.HasValue AndAlso b_agentclientnominee.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = b_agentclientnominee.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -193,7 +193,7 @@ Namespace DataAccessLayer
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If b_agentclientnominee.LastModifiedOn.HasValue Then
+        If b_agentclientnominee.LastModifiedOn.HasValue AndAlso b_agentclientnominee.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = b_agentclientnominee.LastModifiedOn
         Else
             paramValue = DBNull.Value

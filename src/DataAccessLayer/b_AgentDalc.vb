@@ -121,7 +121,7 @@ Public Shared Sub Insert(ByVal b_agent As b_Agent, ByVal transaction As DbTransa
 		End If
 
 		genericDatabase.AddInParameter(genericDbCommand, genericDatabase.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-		If b_agent.CreatedOn.HasValue Then
+		If b_agent.CreatedOn.HasValue AndAlso b_agent.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = b_agent.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -135,7 +135,7 @@ Public Shared Sub Insert(ByVal b_agent As b_Agent, ByVal transaction As DbTransa
 		End If
 
 		genericDatabase.AddInParameter(genericDbCommand, genericDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-		If b_agent.LastModifiedOn.HasValue Then
+		If b_agent.LastModifiedOn.HasValue AndAlso b_agent.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = b_agent.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

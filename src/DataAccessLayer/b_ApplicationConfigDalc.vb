@@ -114,7 +114,7 @@ Public Class b_ApplicationConfigDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-		If b_applicationconfig.CreatedOn.HasValue Then
+		If b_applicationconfig.CreatedOn.HasValue AndAlso b_applicationconfig.CreatedOn.Value <> DateTime.MinValue Then
 			value = b_applicationconfig.CreatedOn
 		Else
 			value = DBNull.Value
@@ -128,7 +128,7 @@ Public Class b_ApplicationConfigDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, value)
 
-		If b_applicationconfig.LastModifyOn.HasValue Then
+		If b_applicationconfig.LastModifyOn.HasValue AndAlso b_applicationconfig.LastModifyOn.Value <> DateTime.MinValue Then
 			value = b_applicationconfig.LastModifyOn
 		Else
 			value = DBNull.Value

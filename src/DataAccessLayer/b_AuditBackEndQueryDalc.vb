@@ -181,7 +181,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("SYSTEMUSER"), DbType.String, fieldValue)
 
 
-            If b_auditbackendquery.WorkingDate IsNot Nothing Then
+            If b_auditbackendquery.WorkingDate IsNot Nothing AndAlso b_auditbackendquery.WorkingDate.Value <> DateTime.MinValue Then
                 fieldValue = b_auditbackendquery.WorkingDate
             Else
                 fieldValue = DBNull.Value
@@ -189,7 +189,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("WorkingDate"), DbType.DateTime, fieldValue)
 
 
-            If b_auditbackendquery.SystemDate IsNot Nothing Then
+            If b_auditbackendquery.SystemDate IsNot Nothing AndAlso b_auditbackendquery.SystemDate.Value <> DateTime.MinValue Then
                 fieldValue = b_auditbackendquery.SystemDate
             Else
                 fieldValue = DBNull.Value

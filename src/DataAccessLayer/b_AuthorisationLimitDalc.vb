@@ -147,7 +147,7 @@ Namespace DataAccessLayer
 				paramValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCmd, db.BuildParameterName("Limit"), DbType.Decimal, paramValue)
-			If b_authorisationlimit.ValidUpto.HasValue Then
+			If b_authorisationlimit.ValidUpto.HasValue AndAlso b_authorisationlimit.ValidUpto.Value <> DateTime.MinValue Then
 				paramValue = b_authorisationlimit.ValidUpto
 			Else
 				paramValue = DBNull.Value
@@ -159,7 +159,7 @@ Namespace DataAccessLayer
 				paramValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-			If b_authorisationlimit.CreatedOn.HasValue Then
+			If b_authorisationlimit.CreatedOn.HasValue AndAlso b_authorisationlimit.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = b_authorisationlimit.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -171,7 +171,7 @@ Namespace DataAccessLayer
 				paramValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
-			If b_authorisationlimit.LastModifiedOn.HasValue Then
+			If b_authorisationlimit.LastModifiedOn.HasValue AndAlso b_authorisationlimit.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = b_authorisationlimit.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

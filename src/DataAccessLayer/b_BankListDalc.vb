@@ -94,7 +94,7 @@ Public Class b_BankListDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If (b_banklist.CreatedOn IsNot Nothing) Then
+        If (b_banklist.CreatedOn IsNot Nothing AndAlso b_banklist.CreatedOn.Value <> DateTime.MinValue) Then
             paramValue = b_banklist.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -108,7 +108,7 @@ Public Class b_BankListDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If (b_banklist.LastModifiedOn IsNot Nothing) Then
+        If (b_banklist.LastModifiedOn IsNot Nothing AndAlso b_banklist.LastModifiedOn.Value <> DateTime.MinValue) Then
             paramValue = b_banklist.LastModifiedOn
         Else
             paramValue = DBNull.Value

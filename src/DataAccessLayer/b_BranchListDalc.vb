@@ -181,7 +181,7 @@ Public Class b_BranchListDalc
         End If
          db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If b_branchlist.CreatedOn.HasValue Then
+        If b_branchlist.CreatedOn.HasValue AndAlso b_branchlist.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = b_branchlist.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -195,7 +195,7 @@ Public Class b_BranchListDalc
         End If
          db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If b_branchlist.LastModifiedOn.HasValue Then
+        If b_branchlist.LastModifiedOn.HasValue AndAlso b_branchlist.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = b_branchlist.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -103,7 +103,7 @@ Public Class b_BranchListWeeklyHolidayDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If b_branchlistweeklyholiday.CreatedOn IsNot Nothing Then
+        If b_branchlistweeklyholiday.CreatedOn IsNot Nothing AndAlso b_branchlistweeklyholiday.CreatedOn.Value <> DateTime.MinValue Then
             paramValue =b_branchlistweeklyholiday.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -117,7 +117,7 @@ Public Class b_BranchListWeeklyHolidayDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If b_branchlistweeklyholiday.LastModifiedOn IsNot Nothing Then
+        If b_branchlistweeklyholiday.LastModifiedOn IsNot Nothing AndAlso b_branchlistweeklyholiday.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue =b_branchlistweeklyholiday.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -114,14 +114,14 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCmd, db.BuildParameterName("AccountId"), DbType.Int32, objValue)
 
-      If b_cardinfo.IssueDate.HasValue Then
+      If b_cardinfo.IssueDate.HasValue AndAlso b_cardinfo.IssueDate.Value <> DateTime.MinValue Then
         objValue = b_cardinfo.IssueDate
       Else
         objValue = DBNull.Value
       End If
       db.AddInParameter(dbCmd, db.BuildParameterName("IssueDate"), DbType.DateTime, objValue)
 
-      If b_cardinfo.ValidUpTo.HasValue Then
+      If b_cardinfo.ValidUpTo.HasValue AndAlso b_cardinfo.ValidUpTo.Value <> DateTime.MinValue Then
         objValue = b_cardinfo.ValidUpTo
       Else
         objValue = DBNull.Value
@@ -170,7 +170,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-      If b_cardinfo.CreatedOn.HasValue Then
+      If b_cardinfo.CreatedOn.HasValue AndAlso b_cardinfo.CreatedOn.Value <> DateTime.MinValue Then
         objValue = b_cardinfo.CreatedOn
       Else
         objValue = DBNull.Value
@@ -184,7 +184,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, objValue)
 
-      If b_cardinfo.LastModifiedOn.HasValue Then
+      If b_cardinfo.LastModifiedOn.HasValue AndAlso b_cardinfo.LastModifiedOn.Value <> DateTime.MinValue Then
         objValue = b_cardinfo.LastModifiedOn
       Else
         objValue = DBNull.Value

@@ -177,13 +177,13 @@ Namespace DataAccessLayer
 				objvalue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("NationalityCode"), DbType.Int32, objvalue)
-			If (b_client.ClientOpDate.HasValue) Then 
+			If (b_client.ClientOpDate.HasValue AndAlso b_client.ClientOpDate.Value <> DateTime.MinValue) Then 
 				objvalue = b_client.ClientOpDate
 			Else
 				objvalue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("ClientOpDate"), DbType.DateTime, objvalue)
-			If (b_client.DateofBirth.HasValue) Then 
+			If (b_client.DateofBirth.HasValue AndAlso b_client.DateofBirth.Value <> DateTime.MinValue) Then 
 				objvalue = b_client.DateofBirth
 			Else
 				objvalue = DBNull.Value
@@ -273,7 +273,7 @@ Namespace DataAccessLayer
 				objvalue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objvalue)
-			If (b_client.CreatedOn.HasValue) Then 
+			If (b_client.CreatedOn.HasValue AndAlso b_client.CreatedOn.Value <> DateTime.MinValue) Then 
 				objvalue = b_client.CreatedOn
 			Else
 				objvalue = DBNull.Value
@@ -285,7 +285,7 @@ Namespace DataAccessLayer
 				objvalue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objvalue)
-			If (b_client.LastModifiedOn.HasValue) Then 
+			If (b_client.LastModifiedOn.HasValue AndAlso b_client.LastModifiedOn.Value <> DateTime.MinValue) Then 
 				objvalue = b_client.LastModifiedOn
 			Else
 				objvalue = DBNull.Value

@@ -157,21 +157,21 @@ Public Class b_ConTrfHistoryDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("ParentClientId"), DbType.Int32, paramValue)
 
-        If (b_contrfhistory.FromDate.HasValue) Then
+        If (b_contrfhistory.FromDate.HasValue AndAlso b_contrfhistory.FromDate.Value <> DateTime.MinValue) Then
             paramValue = b_contrfhistory.FromDate
         Else
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, paramValue)
 
-        If (b_contrfhistory.ToDate.HasValue) Then
+        If (b_contrfhistory.ToDate.HasValue AndAlso b_contrfhistory.ToDate.Value <> DateTime.MinValue) Then
             paramValue = b_contrfhistory.ToDate
         Else
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("ToDate"), DbType.DateTime, paramValue)
 
-        If (b_contrfhistory.RelivingDate.HasValue) Then
+        If (b_contrfhistory.RelivingDate.HasValue AndAlso b_contrfhistory.RelivingDate.Value <> DateTime.MinValue) Then
             paramValue = b_contrfhistory.RelivingDate
         Else
             paramValue = DBNull.Value
@@ -185,7 +185,7 @@ Public Class b_ConTrfHistoryDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("Remarks"), DbType.String, paramValue)
 
-        If (b_contrfhistory.JoiningDate.HasValue) Then
+        If (b_contrfhistory.JoiningDate.HasValue AndAlso b_contrfhistory.JoiningDate.Value <> DateTime.MinValue) Then
             paramValue = b_contrfhistory.JoiningDate
         Else
             paramValue = DBNull.Value
@@ -199,7 +199,7 @@ Public Class b_ConTrfHistoryDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("IsLock"), DbType.Boolean, paramValue)
 
-        If (b_contrfhistory.CreatedOn.HasValue) Then
+        If (b_contrfhistory.CreatedOn.HasValue AndAlso b_contrfhistory.CreatedOn.Value <> DateTime.MinValue) Then
             paramValue = b_contrfhistory.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -213,7 +213,7 @@ Public Class b_ConTrfHistoryDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If (b_contrfhistory.LastModifyOn.HasValue) Then
+        If (b_contrfhistory.LastModifyOn.HasValue AndAlso b_contrfhistory.LastModifyOn.Value <> DateTime.MinValue) Then
             paramValue = b_contrfhistory.LastModifyOn
         Else
             paramValue = DBNull.Value

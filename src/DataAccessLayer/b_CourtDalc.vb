@@ -126,7 +126,7 @@ Namespace DataAccessLayer
                 objectToInsert = DBNull.Value
             End If
             _db.AddInParameter(_dbcmd, _db.BuildParameterName("CreatedBy"), DbType.Int32, objectToInsert)
-            If b_court.CreatedOn.HasValue Then
+            If b_court.CreatedOn.HasValue AndAlso b_court.CreatedOn.Value <> DateTime.MinValue Then
                 objectToInsert = b_court.CreatedOn
             Else
                 objectToInsert = DBNull.Value
@@ -138,7 +138,7 @@ Namespace DataAccessLayer
                 objectToInsert = DBNull.Value
             End If
             _db.AddInParameter(_dbcmd, _db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectToInsert)
-            If b_court.LastModifiedOn.HasValue Then
+            If b_court.LastModifiedOn.HasValue AndAlso b_court.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectToInsert = b_court.LastModifiedOn
             Else
                 objectToInsert = DBNull.Value

@@ -149,7 +149,7 @@ Public Class b_DDPOPrintItemsDalc
         End If
         database.AddInParameter(sqlCommandObj, database.BuildParameterName("CreatedBy"), System.Data.DbType.Int32, paramValue)
 
-        If (b_ddpoprintitems.CreatedOn.HasValue) Then
+        If (b_ddpoprintitems.CreatedOn.HasValue AndAlso b_ddpoprintitems.CreatedOn.Value <> DateTime.MinValue) Then
             paramValue = b_ddpoprintitems.CreatedOn
         Else
             paramValue = System.DBNull.Value
@@ -163,7 +163,7 @@ Public Class b_DDPOPrintItemsDalc
         End If
         database.AddInParameter(sqlCommandObj, database.BuildParameterName("LastModifiedBy"), System.Data.DbType.Int32, paramValue)
 
-        If (b_ddpoprintitems.LastModifiedOn.HasValue) Then
+        If (b_ddpoprintitems.LastModifiedOn.HasValue AndAlso b_ddpoprintitems.LastModifiedOn.Value <> DateTime.MinValue) Then
             paramValue = b_ddpoprintitems.LastModifiedOn
         Else
             paramValue = System.DBNull.Value

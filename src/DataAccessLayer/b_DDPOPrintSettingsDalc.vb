@@ -151,7 +151,7 @@ Namespace DataAccessLayer
 				p = b_ddpoprintsettings.CreatedBy
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, p)
-			If b_ddpoprintsettings.CreatedOn Is Nothing Then
+			If b_ddpoprintsettings.CreatedOn Is Nothing OrElse b_ddpoprintsettings.CreatedOn.Value = DateTime.MinValue Then
 				p = DBNull.Value
 			Else
 				p = b_ddpoprintsettings.CreatedOn
@@ -163,7 +163,7 @@ Namespace DataAccessLayer
 				p = b_ddpoprintsettings.LastModifiedBy
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, p)
-			If b_ddpoprintsettings.LastModifiedOn Is Nothing Then
+			If b_ddpoprintsettings.LastModifiedOn Is Nothing OrElse b_ddpoprintsettings.LastModifiedOn.Value = DateTime.MinValue Then
 				p = DBNull.Value
 			Else
 				p = b_ddpoprintsettings.LastModifiedOn

@@ -118,13 +118,13 @@ Public Class b_DailyAgentClientAccountDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(dbCmd, db.BuildParameterName("Category"), DbType.Int32, paramValue)
-		If b_dailyagentclientaccount.OpenDate IsNot Nothing Then
+		If b_dailyagentclientaccount.OpenDate IsNot Nothing AndAlso b_dailyagentclientaccount.OpenDate.Value <> DateTime.MinValue Then
 			paramValue = b_dailyagentclientaccount.OpenDate
 		Else
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(dbCmd, db.BuildParameterName("OpenDate"), DbType.DateTime, paramValue)
-		If b_dailyagentclientaccount.CloseDate IsNot Nothing Then
+		If b_dailyagentclientaccount.CloseDate IsNot Nothing AndAlso b_dailyagentclientaccount.CloseDate.Value <> DateTime.MinValue Then
 			paramValue = b_dailyagentclientaccount.CloseDate
 		Else
 			paramValue = DBNull.Value
@@ -196,7 +196,7 @@ Public Class b_DailyAgentClientAccountDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-		If b_dailyagentclientaccount.CreatedOn IsNot Nothing Then
+		If b_dailyagentclientaccount.CreatedOn IsNot Nothing AndAlso b_dailyagentclientaccount.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = b_dailyagentclientaccount.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -208,7 +208,7 @@ Public Class b_DailyAgentClientAccountDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(dbCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-		If b_dailyagentclientaccount.LastModifiedOn IsNot Nothing Then
+		If b_dailyagentclientaccount.LastModifiedOn IsNot Nothing AndAlso b_dailyagentclientaccount.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = b_dailyagentclientaccount.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

@@ -82,7 +82,7 @@ Public Class b_DailyAgentDepositAccountDetailDalc
 		End If
 		db.AddInParameter(dbcmd, db.BuildParameterName("DailyAgentClientAccountid"), DbType.Int32, paraValue)
 
-		If b_dailyagentdepositaccountdetail.DepositDate IsNot Nothing Then
+		If b_dailyagentdepositaccountdetail.DepositDate IsNot Nothing AndAlso b_dailyagentdepositaccountdetail.DepositDate.Value <> DateTime.MinValue Then
 			paraValue = b_dailyagentdepositaccountdetail.DepositDate
 		Else
 			paraValue = DBNull.Value
@@ -110,7 +110,7 @@ Public Class b_DailyAgentDepositAccountDetailDalc
 		End If
 		db.AddInParameter(dbcmd, db.BuildParameterName("DepositPeriod"), DbType.Int32, paraValue)
 
-		If b_dailyagentdepositaccountdetail.MaturityDate IsNot Nothing Then
+		If b_dailyagentdepositaccountdetail.MaturityDate IsNot Nothing AndAlso b_dailyagentdepositaccountdetail.MaturityDate.Value <> DateTime.MinValue Then
 			paraValue = b_dailyagentdepositaccountdetail.MaturityDate
 		Else
 			paraValue = DBNull.Value
@@ -131,7 +131,7 @@ Public Class b_DailyAgentDepositAccountDetailDalc
 		End If
 		db.AddInParameter(dbcmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paraValue)
 
-		If b_dailyagentdepositaccountdetail.CreatedOn IsNot Nothing Then
+		If b_dailyagentdepositaccountdetail.CreatedOn IsNot Nothing AndAlso b_dailyagentdepositaccountdetail.CreatedOn.Value <> DateTime.MinValue Then
 			paraValue = b_dailyagentdepositaccountdetail.CreatedOn
 		Else
 			paraValue = DBNull.Value
@@ -145,7 +145,7 @@ Public Class b_DailyAgentDepositAccountDetailDalc
 		End If
 		db.AddInParameter(dbcmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paraValue)
 
-		If b_dailyagentdepositaccountdetail.LastModifiedOn IsNot Nothing Then
+		If b_dailyagentdepositaccountdetail.LastModifiedOn IsNot Nothing AndAlso b_dailyagentdepositaccountdetail.LastModifiedOn.Value <> DateTime.MinValue Then
 			paraValue = b_dailyagentdepositaccountdetail.LastModifiedOn
 		Else
 			paraValue = DBNull.Value

@@ -169,7 +169,7 @@ Namespace DataAccessLayer
 				objectvalue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectvalue)
-            If b_dailyagentguarantor.CreatedOn.HasValue Then
+            If b_dailyagentguarantor.CreatedOn.HasValue AndAlso b_dailyagentguarantor.CreatedOn.Value <> DateTime.MinValue Then
                 objectvalue = b_dailyagentguarantor.CreatedOn
             Else
 				objectvalue = DBNull.Value
@@ -181,7 +181,7 @@ Namespace DataAccessLayer
 				objectvalue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectvalue)
-            If b_dailyagentguarantor.LastModifiedOn.HasValue Then
+            If b_dailyagentguarantor.LastModifiedOn.HasValue AndAlso b_dailyagentguarantor.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectvalue = b_dailyagentguarantor.LastModifiedOn
             Else
 				objectvalue = DBNull.Value

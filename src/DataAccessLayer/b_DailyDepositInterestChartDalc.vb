@@ -143,21 +143,21 @@ Public Class b_DailyDepositInterestChartDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("AccountHeadId"), DbType.Int32, paramValue)
 
-		If (b_dailydepositinterestchart.EffectiveFrom.HasValue) Then
+		If (b_dailydepositinterestchart.EffectiveFrom.HasValue AndAlso b_dailydepositinterestchart.EffectiveFrom.Value <> DateTime.MinValue) Then
 			paramValue = b_dailydepositinterestchart.EffectiveFrom
 		Else
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("EffectiveFrom"), DbType.DateTime, paramValue)
 
-		If (b_dailydepositinterestchart.EffectiveTo.HasValue) Then
+		If (b_dailydepositinterestchart.EffectiveTo.HasValue AndAlso b_dailydepositinterestchart.EffectiveTo.Value <> DateTime.MinValue) Then
 			paramValue = b_dailydepositinterestchart.EffectiveTo
 		Else
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("EffectiveTo"), DbType.DateTime, paramValue)
 
-		If (b_dailydepositinterestchart.EntryDate.HasValue) Then
+		If (b_dailydepositinterestchart.EntryDate.HasValue AndAlso b_dailydepositinterestchart.EntryDate.Value <> DateTime.MinValue) Then
 			paramValue = b_dailydepositinterestchart.EntryDate
 		Else
 			paramValue = DBNull.Value
@@ -185,7 +185,7 @@ Public Class b_DailyDepositInterestChartDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-		If (b_dailydepositinterestchart.CreatedOn.HasValue) Then
+		If (b_dailydepositinterestchart.CreatedOn.HasValue AndAlso b_dailydepositinterestchart.CreatedOn.Value <> DateTime.MinValue) Then
 			paramValue = b_dailydepositinterestchart.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -199,7 +199,7 @@ Public Class b_DailyDepositInterestChartDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-		If (b_dailydepositinterestchart.LastModifiedOn.HasValue) Then
+		If (b_dailydepositinterestchart.LastModifiedOn.HasValue AndAlso b_dailydepositinterestchart.LastModifiedOn.Value <> DateTime.MinValue) Then
 			paramValue = b_dailydepositinterestchart.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

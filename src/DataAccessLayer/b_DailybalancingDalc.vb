@@ -87,14 +87,14 @@ Public Class b_DailybalancingDalc
         End If
         database.AddInParameter(cmd, database.BuildParameterName("accountId"), DbType.Int32, val)
 
-        If b_dailybalancing.FromDate.HasValue() Then
+        If b_dailybalancing.FromDate.HasValue() AndAlso b_dailybalancing.FromDate.Value <> DateTime.MinValue Then
             val = b_dailybalancing.FromDate
         Else
             val = DBNull.Value
         End If
         database.AddInParameter(cmd, database.BuildParameterName("FromDate"), DbType.DateTime, val)
 
-        If b_dailybalancing.ToDate.HasValue() Then
+        If b_dailybalancing.ToDate.HasValue() AndAlso b_dailybalancing.ToDate.Value <> DateTime.MinValue Then
             val = b_dailybalancing.ToDate
         Else
             val = DBNull.Value
@@ -115,7 +115,7 @@ Public Class b_DailybalancingDalc
         End If
         database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, val)
 
-        If b_dailybalancing.CreatedOn.HasValue() Then
+        If b_dailybalancing.CreatedOn.HasValue() AndAlso b_dailybalancing.CreatedOn.Value <> DateTime.MinValue Then
             val = b_dailybalancing.CreatedOn
         Else
             val = DBNull.Value
@@ -129,7 +129,7 @@ Public Class b_DailybalancingDalc
         End If
         database.AddInParameter(cmd, database.BuildParameterName("ModifiedBy"), DbType.Int32, val)
 
-        If b_dailybalancing.ModifiedOn.HasValue() Then
+        If b_dailybalancing.ModifiedOn.HasValue() AndAlso b_dailybalancing.ModifiedOn.Value <> DateTime.MinValue Then
             val = b_dailybalancing.ModifiedOn
         Else
             val = DBNull.Value

@@ -103,7 +103,7 @@ Namespace DataAccessLayer
                 objval = DBNull.Value
             End If
             db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, objval)
-            If b_dayendlog.CreatedOn.HasValue Then
+            If b_dayendlog.CreatedOn.HasValue AndAlso b_dayendlog.CreatedOn.Value <> DateTime.MinValue Then
                 objval = b_dayendlog.CreatedOn
             Else
                 objval = DBNull.Value
@@ -115,7 +115,7 @@ Namespace DataAccessLayer
                 objval = DBNull.Value
             End If
             db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objval)
-            If b_dayendlog.LastModifiedOn.HasValue Then
+            If b_dayendlog.LastModifiedOn.HasValue AndAlso b_dayendlog.LastModifiedOn.Value <> DateTime.MinValue Then
                 objval = b_dayendlog.LastModifiedOn
             Else
                 objval = DBNull.Value

@@ -176,7 +176,7 @@ Public Class b_DocumentInSRDalc
         _database.AddInParameter(_dbCommand, _database.BuildParameterName("CreatedBy"), DbType.Int32, _CreatedBy)
 
         Dim _CreatedOn As Object
-        If b_documentinsr.CreatedOn.HasValue Then
+        If b_documentinsr.CreatedOn.HasValue AndAlso b_documentinsr.CreatedOn.Value <> DateTime.MinValue Then
             _CreatedOn = b_documentinsr.CreatedOn
         Else
             _CreatedOn = DBNull.Value
@@ -192,7 +192,7 @@ Public Class b_DocumentInSRDalc
         _database.AddInParameter(_dbCommand, _database.BuildParameterName("LastModifiedBy"), DbType.Int32, _LastModifiedBy)
 
         Dim _LastModifiedOn As Object
-        If b_documentinsr.LastModifiedOn.HasValue Then
+        If b_documentinsr.LastModifiedOn.HasValue AndAlso b_documentinsr.LastModifiedOn.Value <> DateTime.MinValue Then
             _LastModifiedOn = b_documentinsr.LastModifiedOn
         Else
             _LastModifiedOn = DBNull.Value

@@ -74,7 +74,7 @@ Namespace DataAccessLayer
             cmd = db.GetSqlStringCommand(sqlCommand)
 
 
-            If Not b_documentlog.MovementDate Is Nothing Then
+            If Not b_documentlog.MovementDate Is Nothing AndAlso b_documentlog.MovementDate.Value <> DateTime.MinValue Then
                 objValue = b_documentlog.MovementDate
             Else
                 objValue = DBNull.Value
@@ -95,7 +95,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-            If Not b_documentlog.CreatedOn Is Nothing Then
+            If Not b_documentlog.CreatedOn Is Nothing AndAlso b_documentlog.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = b_documentlog.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -109,7 +109,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifedBy"), DbType.Int32, objValue)
 
-            If Not b_documentlog.LastModifiedOn Is Nothing Then
+            If Not b_documentlog.LastModifiedOn Is Nothing AndAlso b_documentlog.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = b_documentlog.LastModifiedOn
             Else
                 objValue = DBNull.Value

@@ -145,7 +145,7 @@ Namespace DataAccessLayer
 			End If
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempParameter)
-							if b_documentlogdetail.CreatedOn.HasValue then
+							if b_documentlogdetail.CreatedOn.HasValue AndAlso b_documentlogdetail.CreatedOn.Value <> DateTime.MinValue then
 				tempParameter = b_documentlogdetail.CreatedOn
 			Else 
 				tempParameter = DBNull.Value
@@ -159,7 +159,7 @@ Namespace DataAccessLayer
 			End If
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempParameter)
-							if b_documentlogdetail.LastModifiedOn.HasValue then
+							if b_documentlogdetail.LastModifiedOn.HasValue AndAlso b_documentlogdetail.LastModifiedOn.Value <> DateTime.MinValue then
 				tempParameter = b_documentlogdetail.LastModifiedOn
 			Else 
 				tempParameter = DBNull.Value

@@ -129,14 +129,14 @@ Namespace DataAccessLayer
             End If
             genericDatabase.AddInParameter(cmd, genericDatabase.BuildParameterName("AccountId"), DbType.Int32, objectValue)
 
-            If b_dormanthistory.DormantDate.HasValue Then
+            If b_dormanthistory.DormantDate.HasValue AndAlso b_dormanthistory.DormantDate.Value <> DateTime.MinValue Then
                 objectValue = b_dormanthistory.DormantDate
             Else
                 objectValue = DBNull.Value
             End If
             genericDatabase.AddInParameter(cmd, genericDatabase.BuildParameterName("DormantDate"), DbType.DateTime, objectValue)
 
-            If b_dormanthistory.LastTransactionDate.HasValue Then
+            If b_dormanthistory.LastTransactionDate.HasValue AndAlso b_dormanthistory.LastTransactionDate.Value <> DateTime.MinValue Then
                 objectValue = b_dormanthistory.LastTransactionDate
             Else
                 objectValue = DBNull.Value
@@ -157,7 +157,7 @@ Namespace DataAccessLayer
             End If
             genericDatabase.AddInParameter(cmd, genericDatabase.BuildParameterName("Amount"), DbType.Decimal, objectValue)
 
-            If b_dormanthistory.OpenCloseDate.HasValue Then
+            If b_dormanthistory.OpenCloseDate.HasValue AndAlso b_dormanthistory.OpenCloseDate.Value <> DateTime.MinValue Then
                 objectValue = b_dormanthistory.OpenCloseDate
             Else
                 objectValue = DBNull.Value
@@ -171,7 +171,7 @@ Namespace DataAccessLayer
             End If
             genericDatabase.AddInParameter(cmd, genericDatabase.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-            If b_dormanthistory.CreatedOn.HasValue Then
+            If b_dormanthistory.CreatedOn.HasValue AndAlso b_dormanthistory.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = b_dormanthistory.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -185,7 +185,7 @@ Namespace DataAccessLayer
             End If
             genericDatabase.AddInParameter(cmd, genericDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-            If b_dormanthistory.LastModifiedOn.HasValue Then
+            If b_dormanthistory.LastModifiedOn.HasValue AndAlso b_dormanthistory.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = b_dormanthistory.LastModifiedOn
             Else
                 objectValue = DBNull.Value

@@ -101,7 +101,7 @@ Public Class b_EcsCompanyDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
   
-        If b_ecscompany.CreatedOn.HasValue Then
+        If b_ecscompany.CreatedOn.HasValue AndAlso b_ecscompany.CreatedOn.Value <> DateTime.MinValue Then
             val = b_ecscompany.CreatedOn
         Else
             val = DBNull.Value
@@ -115,7 +115,7 @@ Public Class b_EcsCompanyDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
   
-        If b_ecscompany.LastModifiedOn.HasValue Then
+        If b_ecscompany.LastModifiedOn.HasValue AndAlso b_ecscompany.LastModifiedOn.Value <> DateTime.MinValue Then
             val = b_ecscompany.LastModifiedOn
         Else
             val = DBNull.Value

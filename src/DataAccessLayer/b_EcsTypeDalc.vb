@@ -144,7 +144,7 @@ Public Class b_EcsTypeDalc
 				oValue = System.DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, oValue)
-		If b_ecstype.CreatedOn IsNot Nothing Then
+		If b_ecstype.CreatedOn IsNot Nothing AndAlso b_ecstype.CreatedOn.Value <> DateTime.MinValue Then
 				oValue = b_ecstype.CreatedOn
 		Else
 				oValue = System.DBNull.Value
@@ -156,7 +156,7 @@ Public Class b_EcsTypeDalc
 				oValue = System.DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, oValue)
-		If b_ecstype.LastModifiedOn IsNot Nothing Then
+		If b_ecstype.LastModifiedOn IsNot Nothing AndAlso b_ecstype.LastModifiedOn.Value <> DateTime.MinValue Then
 				oValue = b_ecstype.LastModifiedOn
 		Else
 				oValue = System.DBNull.Value

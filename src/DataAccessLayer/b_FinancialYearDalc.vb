@@ -119,13 +119,13 @@ Namespace DataAccessLayer
         strSql.Append(" select scope_identity()")
         sqlCommand = db.GetSqlStringCommand(strSql.ToString())
 
-        If b_financialyear.StartDate Is Nothing Then
+        If b_financialyear.StartDate Is Nothing OrElse b_financialyear.StartDate.Value = DateTime.MinValue Then
             value = System.DBNull.Value
         Else
             value = b_financialyear.StartDate
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("StartDate"), DbType.DateTime, value)
-        If b_financialyear.EndDate Is Nothing Then
+        If b_financialyear.EndDate Is Nothing OrElse b_financialyear.EndDate.Value = DateTime.MinValue Then
             value = System.DBNull.Value
         Else
             value = b_financialyear.EndDate
@@ -137,7 +137,7 @@ Namespace DataAccessLayer
             value = b_financialyear.FinancialYearName
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("FinancialYearName"), DbType.String, value)
-        If b_financialyear.CashBookStartDate Is Nothing Then
+        If b_financialyear.CashBookStartDate Is Nothing OrElse b_financialyear.CashBookStartDate.Value = DateTime.MinValue Then
             value = System.DBNull.Value
         Else
             value = b_financialyear.CashBookStartDate
@@ -161,7 +161,7 @@ Namespace DataAccessLayer
             value = b_financialyear.CreatedBy
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-        If b_financialyear.CreatedOn Is Nothing Then
+        If b_financialyear.CreatedOn Is Nothing OrElse b_financialyear.CreatedOn.Value = DateTime.MinValue Then
             value = System.DBNull.Value
         Else
             value = b_financialyear.CreatedOn
@@ -173,13 +173,13 @@ Namespace DataAccessLayer
             value = b_financialyear.LastModifiedBy
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-        If b_financialyear.LastModifiedOn Is Nothing Then
+        If b_financialyear.LastModifiedOn Is Nothing OrElse b_financialyear.LastModifiedOn.Value = DateTime.MinValue Then
             value = System.DBNull.Value
         Else
             value = b_financialyear.LastModifiedOn
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, value)
-        If b_financialyear.YearClosingActivityDate Is Nothing Then
+        If b_financialyear.YearClosingActivityDate Is Nothing OrElse b_financialyear.YearClosingActivityDate.Value = DateTime.MinValue Then
             value = System.DBNull.Value
         Else
             value = b_financialyear.YearClosingActivityDate

@@ -102,7 +102,7 @@ Public Shared Sub Insert(ByVal b_glconfiguration As b_GLConfiguration, ByVal tra
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32,value)
 
-        If b_glconfiguration.CreatedOn.HasValue Then
+        If b_glconfiguration.CreatedOn.HasValue AndAlso b_glconfiguration.CreatedOn.Value <> DateTime.MinValue Then
             value = b_glconfiguration.CreatedOn
         Else
             value = DBNull.Value
@@ -116,7 +116,7 @@ Public Shared Sub Insert(ByVal b_glconfiguration As b_GLConfiguration, ByVal tra
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32,value)
 
-        If b_glconfiguration.LastModifiedOn.HasValue Then
+        If b_glconfiguration.LastModifiedOn.HasValue AndAlso b_glconfiguration.LastModifiedOn.Value <> DateTime.MinValue Then
             value = b_glconfiguration.LastModifiedOn
         Else
             value = DBNull.Value

@@ -106,7 +106,7 @@ Public Class b_GLContraHeadMappingDalc
         End If
 
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, prameterValue)
-        If b_glcontraheadmapping.CreatedOn IsNot Nothing Then
+        If b_glcontraheadmapping.CreatedOn IsNot Nothing AndAlso b_glcontraheadmapping.CreatedOn.Value <> DateTime.MinValue Then
             prameterValue = b_glcontraheadmapping.CreatedOn
         Else
             prameterValue = DBNull.Value
@@ -120,7 +120,7 @@ Public Class b_GLContraHeadMappingDalc
         End If
 
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, prameterValue)
-        If b_glcontraheadmapping.LastModifiedOn IsNot Nothing Then
+        If b_glcontraheadmapping.LastModifiedOn IsNot Nothing AndAlso b_glcontraheadmapping.LastModifiedOn.Value <> DateTime.MinValue Then
             prameterValue = b_glcontraheadmapping.LastModifiedOn
         Else
             prameterValue = DBNull.Value

@@ -137,7 +137,7 @@ Namespace DataAccessLayer
 
 			dbManager.AddInParameter(cmd, dbManager.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If b_glinterestmapping.CreatedOn IsNot Nothing Then
+			If b_glinterestmapping.CreatedOn IsNot Nothing AndAlso b_glinterestmapping.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = b_glinterestmapping.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -153,7 +153,7 @@ Namespace DataAccessLayer
 
 			dbManager.AddInParameter(cmd, dbManager.BuildParameterName("LastModifiedby"), DbType.Int32, paramValue)
 
-			If b_glinterestmapping.LastModifiedOn IsNot Nothing Then
+			If b_glinterestmapping.LastModifiedOn IsNot Nothing AndAlso b_glinterestmapping.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = b_glinterestmapping.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

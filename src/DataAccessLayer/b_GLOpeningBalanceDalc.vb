@@ -153,7 +153,7 @@ Public Class b_GLOpeningBalanceDalc
 
 		Dim inValue As Object
 
-		If (b_glopeningbalance.OpeningBalanceDate IsNot Nothing) Then
+		If (b_glopeningbalance.OpeningBalanceDate IsNot Nothing AndAlso b_glopeningbalance.OpeningBalanceDate.Value <> DateTime.MinValue) Then
             inValue = b_glopeningbalance.OpeningBalanceDate
         Else
             inValue = DBNull.Value
@@ -193,7 +193,7 @@ Public Class b_GLOpeningBalanceDalc
 
         dbManager.AddInParameter(command, dbManager.BuildParameterName("CreatedBy"), DbType.Int32, inValue)
 
-        If (b_glopeningbalance.CreatedOn IsNot Nothing) Then
+        If (b_glopeningbalance.CreatedOn IsNot Nothing AndAlso b_glopeningbalance.CreatedOn.Value <> DateTime.MinValue) Then
             inValue = b_glopeningbalance.CreatedOn
         Else
             inValue = DBNull.Value
@@ -209,7 +209,7 @@ Public Class b_GLOpeningBalanceDalc
 
         dbManager.AddInParameter(command, dbManager.BuildParameterName("LastModifiedBy"), DbType.Int32, inValue)
 
-        If (b_glopeningbalance.LastModifiedOn IsNot Nothing) Then
+        If (b_glopeningbalance.LastModifiedOn IsNot Nothing AndAlso b_glopeningbalance.LastModifiedOn.Value <> DateTime.MinValue) Then
             inValue = b_glopeningbalance.LastModifiedOn
         Else
             inValue = DBNull.Value

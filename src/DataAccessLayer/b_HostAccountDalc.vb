@@ -88,7 +88,7 @@ Public Class b_HostAccountDalc
             val = DBNull.Value
         End If
         db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-        If b_hostaccount.CreatedOn.HasValue Then
+        If b_hostaccount.CreatedOn.HasValue AndAlso b_hostaccount.CreatedOn.Value <> DateTime.MinValue Then
             val = b_hostaccount.CreatedOn
         Else
             val = DBNull.Value
@@ -100,7 +100,7 @@ Public Class b_HostAccountDalc
             val = DBNull.Value
         End If
         db.AddInParameter(dbCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-        If b_hostaccount.LastModifiedOn.HasValue Then
+        If b_hostaccount.LastModifiedOn.HasValue AndAlso b_hostaccount.LastModifiedOn.Value <> DateTime.MinValue Then
             val = b_hostaccount.LastModifiedOn
         Else
             val = DBNull.Value

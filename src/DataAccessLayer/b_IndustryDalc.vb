@@ -165,7 +165,7 @@ Public Class b_IndustryDalc
 		End If
 		db.AddInParameter(sqlComm, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-		If b_industry.CreatedOn.HasValue Then
+		If b_industry.CreatedOn.HasValue AndAlso b_industry.CreatedOn.Value <> DateTime.MinValue Then
 			parameterValue = b_industry.CreatedOn
 		Else
 			parameterValue = DBNull.Value
@@ -179,7 +179,7 @@ Public Class b_IndustryDalc
 		End If
 		db.AddInParameter(sqlComm, db.BuildParameterName("LastModifyBy"), DbType.Int32, parameterValue)
 
-		If b_industry.LastModifiedOn.HasValue Then
+		If b_industry.LastModifiedOn.HasValue AndAlso b_industry.LastModifiedOn.Value <> DateTime.MinValue Then
 			parameterValue = b_industry.LastModifiedOn
 		Else
 			parameterValue = DBNull.Value

@@ -139,7 +139,7 @@ Namespace DataAccessLayer
                 objVal = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("InterestReceivablePayable"), DbType.Decimal, objVal)
-            If (b_interest.ToDate.HasValue) Then
+            If (b_interest.ToDate.HasValue AndAlso b_interest.ToDate.Value <> DateTime.MinValue) Then
                 objVal = b_interest.ToDate
             Else
                 objVal = DBNull.Value
@@ -169,7 +169,7 @@ Namespace DataAccessLayer
                 objVal = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objVal)
-            If (b_interest.CreatedOn.HasValue) Then
+            If (b_interest.CreatedOn.HasValue AndAlso b_interest.CreatedOn.Value <> DateTime.MinValue) Then
                 objVal = b_interest.CreatedOn
             Else
                 objVal = DBNull.Value
@@ -181,13 +181,13 @@ Namespace DataAccessLayer
                 objVal = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objVal)
-            If (b_interest.LastModifiedOn.HasValue) Then
+            If (b_interest.LastModifiedOn.HasValue AndAlso b_interest.LastModifiedOn.Value <> DateTime.MinValue) Then
                 objVal = b_interest.LastModifiedOn
             Else
                 objVal = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, objVal)
-            If (b_interest.LastInterestChargedOn.HasValue) Then
+            If (b_interest.LastInterestChargedOn.HasValue AndAlso b_interest.LastInterestChargedOn.Value <> DateTime.MinValue) Then
                 objVal = b_interest.LastInterestChargedOn
             Else
                 objVal = DBNull.Value

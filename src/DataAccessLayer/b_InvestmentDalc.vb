@@ -230,7 +230,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If b_investment.CreatedOn.HasValue Then
+            If b_investment.CreatedOn.HasValue AndAlso b_investment.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = b_investment.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -244,7 +244,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If b_investment.LastModifiedOn.HasValue Then
+            If b_investment.LastModifiedOn.HasValue AndAlso b_investment.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = b_investment.LastModifiedOn
             Else
                 paramValue = DBNull.Value
@@ -279,14 +279,14 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("UnitValue"), DbType.Decimal, paramValue)
 
-            If b_investment.ValueDate.HasValue Then
+            If b_investment.ValueDate.HasValue AndAlso b_investment.ValueDate.Value <> DateTime.MinValue Then
                 paramValue = b_investment.ValueDate
             Else
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("ValueDate"), DbType.DateTime, paramValue)
 
-            If b_investment.DealDate.HasValue Then
+            If b_investment.DealDate.HasValue AndAlso b_investment.DealDate.Value <> DateTime.MinValue Then
                 paramValue = b_investment.DealDate
             Else
                 paramValue = DBNull.Value
@@ -328,7 +328,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("SecurityValue"), DbType.Decimal, paramValue)
 
-            If b_investment.RedemptionDate.HasValue Then
+            If b_investment.RedemptionDate.HasValue AndAlso b_investment.RedemptionDate.Value <> DateTime.MinValue Then
                 paramValue = b_investment.RedemptionDate
             Else
                 paramValue = DBNull.Value
@@ -342,7 +342,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CouponFreq"), DbType.Int32, paramValue)
 
-            If b_investment.LastIpDate.HasValue Then
+            If b_investment.LastIpDate.HasValue AndAlso b_investment.LastIpDate.Value <> DateTime.MinValue Then
                 paramValue = b_investment.LastIpDate
             Else
                 paramValue = DBNull.Value
@@ -440,7 +440,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("db_PermissionNo"), DbType.Int32, paramValue)
 
-            If b_investment.db_DepositDate.HasValue Then
+            If b_investment.db_DepositDate.HasValue AndAlso b_investment.db_DepositDate.Value <> DateTime.MinValue Then
                 paramValue = b_investment.db_DepositDate
             Else
                 paramValue = DBNull.Value
@@ -475,7 +475,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("db_IntReceivableMode"), DbType.Int32, paramValue)
 
-            If b_investment.db_MaturityDate.HasValue Then
+            If b_investment.db_MaturityDate.HasValue AndAlso b_investment.db_MaturityDate.Value <> DateTime.MinValue Then
                 paramValue = b_investment.db_MaturityDate
             Else
                 paramValue = DBNull.Value
@@ -496,7 +496,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("db_IntReceivable"), DbType.Decimal, paramValue)
 
-            If b_investment.db_IntReceivedOn.HasValue Then
+            If b_investment.db_IntReceivedOn.HasValue AndAlso b_investment.db_IntReceivedOn.Value <> DateTime.MinValue Then
                 paramValue = b_investment.db_IntReceivedOn
             Else
                 paramValue = DBNull.Value
@@ -559,7 +559,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("eq_ShareAmt"), DbType.Decimal, paramValue)
 
-            If b_investment.eq_InvestmentDate.HasValue Then
+            If b_investment.eq_InvestmentDate.HasValue AndAlso b_investment.eq_InvestmentDate.Value <> DateTime.MinValue Then
                 paramValue = b_investment.eq_InvestmentDate
             Else
                 paramValue = DBNull.Value
@@ -615,7 +615,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("YrDepcriciationAmt"), DbType.Decimal, paramValue)
 
-            If b_investment.db_PermissionDate.HasValue Then
+            If b_investment.db_PermissionDate.HasValue AndAlso b_investment.db_PermissionDate.Value <> DateTime.MinValue Then
                 paramValue = b_investment.db_PermissionDate
             Else
                 paramValue = DBNull.Value

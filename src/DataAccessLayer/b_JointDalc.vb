@@ -271,7 +271,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbValue)
 
-            If (Not b_joint.CreatedOn Is Nothing) Then
+            If (Not b_joint.CreatedOn Is Nothing AndAlso b_joint.CreatedOn.Value <> DateTime.MinValue) Then
                 dbValue = b_joint.CreatedOn
             Else
                 dbValue = DBNull.Value
@@ -287,7 +287,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbValue)
 
-            If (Not b_joint.LastModifiedOn Is Nothing) Then
+            If (Not b_joint.LastModifiedOn Is Nothing AndAlso b_joint.LastModifiedOn.Value <> DateTime.MinValue) Then
                 dbValue = b_joint.LastModifiedOn
             Else
                 dbValue = DBNull.Value

@@ -143,7 +143,7 @@ Public Class b_LoanInterestRuleDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-		If b_loaninterestrule.CreatedOn.HasValue Then
+		If b_loaninterestrule.CreatedOn.HasValue AndAlso b_loaninterestrule.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = b_loaninterestrule.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -157,7 +157,7 @@ Public Class b_LoanInterestRuleDalc
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-		If b_loaninterestrule.LastModifiedOn.HasValue Then
+		If b_loaninterestrule.LastModifiedOn.HasValue AndAlso b_loaninterestrule.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = b_loaninterestrule.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

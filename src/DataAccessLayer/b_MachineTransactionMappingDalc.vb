@@ -103,7 +103,7 @@ Namespace DataAccessLayer
                 obj = b_machinetransactionmapping.CreatedBy
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-            If b_machinetransactionmapping.CreatedOn Is Nothing Then
+            If b_machinetransactionmapping.CreatedOn Is Nothing OrElse b_machinetransactionmapping.CreatedOn.Value = DateTime.MinValue Then
                 obj = DBNull.Value
             Else
                 obj = b_machinetransactionmapping.CreatedOn
@@ -115,7 +115,7 @@ Namespace DataAccessLayer
                 obj = b_machinetransactionmapping.LastModifyBy
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, obj)
-            If b_machinetransactionmapping.LastModifiedOn Is Nothing Then
+            If b_machinetransactionmapping.LastModifiedOn Is Nothing OrElse b_machinetransactionmapping.LastModifiedOn.Value = DateTime.MinValue Then
                 obj = DBNull.Value
             Else
                 obj = b_machinetransactionmapping.LastModifiedOn

@@ -204,7 +204,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("AcceptRejectFlag"), DbType.Boolean, updatedbParmeter)
 
-			If b_modificationlog.TransactionDate IsNot Nothing Then
+			If b_modificationlog.TransactionDate IsNot Nothing AndAlso b_modificationlog.TransactionDate.Value <> DateTime.MinValue Then
 				updatedbParmeter = b_modificationlog.TransactionDate
 			Else
 				updatedbParmeter = DBNull.Value
@@ -218,7 +218,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, updatedbParmeter)
 
-			If b_modificationlog.CreatedOn IsNot Nothing Then
+			If b_modificationlog.CreatedOn IsNot Nothing AndAlso b_modificationlog.CreatedOn.Value <> DateTime.MinValue Then
 				updatedbParmeter = b_modificationlog.CreatedOn
 			Else
 				updatedbParmeter = DBNull.Value
@@ -232,7 +232,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, updatedbParmeter)
 
-			If b_modificationlog.LastModifiedOn IsNot Nothing Then
+			If b_modificationlog.LastModifiedOn IsNot Nothing AndAlso b_modificationlog.LastModifiedOn.Value <> DateTime.MinValue Then
 				updatedbParmeter = b_modificationlog.LastModifiedOn
 			Else
 				updatedbParmeter = DBNull.Value

@@ -74,7 +74,7 @@ Public Class b_NHFCollectionDataFileDalc
         db.AddInParameter(cmd, db.BuildParameterName("ClientId"), DbType.Int32, params)
         If b_nhfcollectiondatafile.OrgElementId IsNot Nothing Then params = b_nhfcollectiondatafile.OrgElementId Else params = DBNull.Value
         db.AddInParameter(cmd, db.BuildParameterName("OrgElementId"), DbType.Int32, params)
-        If b_nhfcollectiondatafile.SheetDate IsNot Nothing Then params = b_nhfcollectiondatafile.SheetDate Else params = DBNull.Value
+        If b_nhfcollectiondatafile.SheetDate IsNot Nothing AndAlso b_nhfcollectiondatafile.SheetDate.Value <> DateTime.MinValue Then params = b_nhfcollectiondatafile.SheetDate Else params = DBNull.Value
         db.AddInParameter(cmd, db.BuildParameterName("SheetDate"), DbType.DateTime, params)
         If b_nhfcollectiondatafile.SheetAmount IsNot Nothing Then params = b_nhfcollectiondatafile.SheetAmount Else params = DBNull.Value
         db.AddInParameter(cmd, db.BuildParameterName("SheetAmount"), DbType.Decimal, params)
@@ -86,11 +86,11 @@ Public Class b_NHFCollectionDataFileDalc
         db.AddInParameter(cmd, db.BuildParameterName("IsProcessed"), DbType.Boolean, params)
         If b_nhfcollectiondatafile.CreatedBy IsNot Nothing Then params = b_nhfcollectiondatafile.CreatedBy Else params = DBNull.Value
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.String, params)
-        If b_nhfcollectiondatafile.CreatedOn IsNot Nothing Then params = b_nhfcollectiondatafile.CreatedOn Else params = DBNull.Value
+        If b_nhfcollectiondatafile.CreatedOn IsNot Nothing AndAlso b_nhfcollectiondatafile.CreatedOn.Value <> DateTime.MinValue Then params = b_nhfcollectiondatafile.CreatedOn Else params = DBNull.Value
         db.AddInParameter(cmd, db.BuildParameterName("CreatedOn"), DbType.DateTime, params)
         If b_nhfcollectiondatafile.LastModifiedBy IsNot Nothing Then params = b_nhfcollectiondatafile.LastModifiedBy Else params = DBNull.Value
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, params)
-        If b_nhfcollectiondatafile.LastModifiedOn IsNot Nothing Then params = b_nhfcollectiondatafile.LastModifiedOn Else params = DBNull.Value
+        If b_nhfcollectiondatafile.LastModifiedOn IsNot Nothing AndAlso b_nhfcollectiondatafile.LastModifiedOn.Value <> DateTime.MinValue Then params = b_nhfcollectiondatafile.LastModifiedOn Else params = DBNull.Value
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, params)
         Try
             If transaction Is Nothing Then

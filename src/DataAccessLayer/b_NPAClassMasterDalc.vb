@@ -118,11 +118,11 @@ Public Class b_NPAClassMasterDalc
 		db.AddInParameter(sqlCommand, db.BuildParameterName("isActive"), DbType.Boolean, BuildInsertSqlStringResult)
 		If b_npaclassmaster.CreatedBy.HasValue Then BuildInsertSqlStringResult = b_npaclassmaster.CreatedBy Else BuildInsertSqlStringResult = DBNull.Value
 		db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, BuildInsertSqlStringResult)
-		If b_npaclassmaster.CreatedOn.HasValue Then BuildInsertSqlStringResult = b_npaclassmaster.CreatedOn Else BuildInsertSqlStringResult = DBNull.Value
+		If b_npaclassmaster.CreatedOn.HasValue AndAlso b_npaclassmaster.CreatedOn.Value <> DateTime.MinValue Then BuildInsertSqlStringResult = b_npaclassmaster.CreatedOn Else BuildInsertSqlStringResult = DBNull.Value
 		db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, BuildInsertSqlStringResult)
 		If b_npaclassmaster.LastModifiedBy.HasValue Then BuildInsertSqlStringResult = b_npaclassmaster.LastModifiedBy Else BuildInsertSqlStringResult = DBNull.Value
 		db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, BuildInsertSqlStringResult)
-		If b_npaclassmaster.LastModifiedOn.HasValue Then BuildInsertSqlStringResult = b_npaclassmaster.LastModifiedOn Else BuildInsertSqlStringResult = DBNull.Value
+		If b_npaclassmaster.LastModifiedOn.HasValue AndAlso b_npaclassmaster.LastModifiedOn.Value <> DateTime.MinValue Then BuildInsertSqlStringResult = b_npaclassmaster.LastModifiedOn Else BuildInsertSqlStringResult = DBNull.Value
 		db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, BuildInsertSqlStringResult)
 		If b_npaclassmaster.NPAClassCode IsNot Nothing Then BuildInsertSqlStringResult = b_npaclassmaster.NPAClassCode Else BuildInsertSqlStringResult = DBNull.Value
 		db.AddInParameter(sqlCommand, db.BuildParameterName("NPAClassCode"), DbType.String, BuildInsertSqlStringResult)

@@ -148,7 +148,7 @@ Public Class b_NPAMasterDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, cmdParamValue)
 
-        If b_npamaster.CreatedOn IsNot Nothing Then
+        If b_npamaster.CreatedOn IsNot Nothing AndAlso b_npamaster.CreatedOn.Value <> DateTime.MinValue Then
             cmdParamValue = b_npamaster.CreatedOn
         Else
             cmdParamValue = DBNull.Value
@@ -162,7 +162,7 @@ Public Class b_NPAMasterDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, cmdParamValue)
 
-        If b_npamaster.LastModifiedOn IsNot Nothing Then
+        If b_npamaster.LastModifiedOn IsNot Nothing AndAlso b_npamaster.LastModifiedOn.Value <> DateTime.MinValue Then
             cmdParamValue = b_npamaster.LastModifiedOn
         Else
             cmdParamValue = DBNull.Value

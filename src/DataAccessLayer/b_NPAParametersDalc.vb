@@ -104,7 +104,7 @@ Namespace DataAccessLayer
                 objectValue = DBNull.Value
             End If
             genericConsDB.AddInParameter(genericDbComm, genericConsDB.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-            If b_npaparameters.CreatedOn IsNot Nothing Then
+            If b_npaparameters.CreatedOn IsNot Nothing AndAlso b_npaparameters.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = b_npaparameters.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -116,7 +116,7 @@ Namespace DataAccessLayer
                 objectValue = DBNull.Value
             End If
             genericConsDB.AddInParameter(genericDbComm, genericConsDB.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
-            If b_npaparameters.LastModifiedOn IsNot Nothing Then
+            If b_npaparameters.LastModifiedOn IsNot Nothing AndAlso b_npaparameters.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = b_npaparameters.LastModifiedOn
             Else
                 objectValue = DBNull.Value

@@ -171,7 +171,7 @@ Namespace DataAccessLayer
             If (b_nominee.AddressId.HasValue) Then o = b_nominee.AddressId Else o = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("AddressId"), DbType.Int32, o)
 
-            If (b_nominee.DateOfBirth.HasValue) Then o = b_nominee.DateOfBirth Else o = DBNull.Value
+            If (b_nominee.DateOfBirth.HasValue AndAlso b_nominee.DateOfBirth.Value <> DateTime.MinValue) Then o = b_nominee.DateOfBirth Else o = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("DateOfBirth"), DbType.DateTime, o)
 
             If (b_nominee.Percentage.HasValue) Then o = b_nominee.Percentage Else o = DBNull.Value
@@ -189,13 +189,13 @@ Namespace DataAccessLayer
             If (b_nominee.CreatedBy.HasValue) Then o = b_nominee.CreatedBy Else o = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-            If (b_nominee.CreatedOn.HasValue) Then o = b_nominee.CreatedOn Else o = DBNull.Value
+            If (b_nominee.CreatedOn.HasValue AndAlso b_nominee.CreatedOn.Value <> DateTime.MinValue) Then o = b_nominee.CreatedOn Else o = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, o)
 
             If (b_nominee.LastModifiedBy.HasValue) Then o = b_nominee.LastModifiedBy Else o = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-            If (b_nominee.LastModifiedOn.HasValue) Then o = b_nominee.LastModifiedOn Else o = DBNull.Value
+            If (b_nominee.LastModifiedOn.HasValue AndAlso b_nominee.LastModifiedOn.Value <> DateTime.MinValue) Then o = b_nominee.LastModifiedOn Else o = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, o)
 
             Try

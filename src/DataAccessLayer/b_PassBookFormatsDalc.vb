@@ -95,7 +95,7 @@ Namespace DataAccessLayer
                 params = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, params)
-            If (b_passbookformats.CreatedOn.HasValue) Then
+            If (b_passbookformats.CreatedOn.HasValue AndAlso b_passbookformats.CreatedOn.Value <> DateTime.MinValue) Then
                 params = b_passbookformats.CreatedOn
             Else
                 params = DBNull.Value
@@ -107,7 +107,7 @@ Namespace DataAccessLayer
                 params = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, params)
-            If (b_passbookformats.LastModifiedOn.HasValue) Then
+            If (b_passbookformats.LastModifiedOn.HasValue AndAlso b_passbookformats.LastModifiedOn.Value <> DateTime.MinValue) Then
                 params = b_passbookformats.LastModifiedOn
             Else
                 params = DBNull.Value

@@ -123,7 +123,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-            If Not b_passbookprintitems.CreatedOn Is Nothing Then
+            If Not b_passbookprintitems.CreatedOn Is Nothing AndAlso b_passbookprintitems.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = b_passbookprintitems.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -137,7 +137,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-            If Not b_passbookprintitems.LastModifiedOn Is Nothing Then
+            If Not b_passbookprintitems.LastModifiedOn Is Nothing AndAlso b_passbookprintitems.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = b_passbookprintitems.LastModifiedOn
             Else
                 objectValue = DBNull.Value

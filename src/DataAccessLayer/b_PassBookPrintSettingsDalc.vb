@@ -171,7 +171,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-			If b_passbookprintsettings.CreatedOn IsNot Nothing Then
+			If b_passbookprintsettings.CreatedOn IsNot Nothing AndAlso b_passbookprintsettings.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = b_passbookprintsettings.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -185,7 +185,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-			If b_passbookprintsettings.LastModifiedOn IsNot Nothing Then
+			If b_passbookprintsettings.LastModifiedOn IsNot Nothing AndAlso b_passbookprintsettings.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = b_passbookprintsettings.LastModifiedOn
             Else
                 objectValue = DBNull.Value

@@ -101,7 +101,7 @@ Namespace DataAccessLayer
                 CreatedBy_val = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, CreatedBy_val)
-            If b_passbook.CreatedOn IsNot Nothing Then
+            If b_passbook.CreatedOn IsNot Nothing AndAlso b_passbook.CreatedOn.Value <> DateTime.MinValue Then
                 CreatedOn_val = b_passbook.CreatedOn
             Else
                 CreatedOn_val = DBNull.Value
@@ -113,7 +113,7 @@ Namespace DataAccessLayer
                 LastModifiedBy_val = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, LastModifiedBy_val)
-            If b_passbook.LastModifiedOn IsNot Nothing Then
+            If b_passbook.LastModifiedOn IsNot Nothing AndAlso b_passbook.LastModifiedOn.Value <> DateTime.MinValue Then
                 LastModifiedOn_val = b_passbook.LastModifiedOn
             Else
                 LastModifiedOn_val = DBNull.Value

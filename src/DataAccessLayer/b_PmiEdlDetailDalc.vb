@@ -95,7 +95,7 @@ Public Class b_PmiEdlDetailDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, valuecreatedby)
 
         Dim valuecreatedon As Object
-        If b_pmiedldetail.CreatedOn.HasValue Then
+        If b_pmiedldetail.CreatedOn.HasValue AndAlso b_pmiedldetail.CreatedOn.Value <> DateTime.MinValue Then
             valuecreatedon = b_pmiedldetail.CreatedOn
         Else
             valuecreatedon = DBNull.Value
@@ -111,7 +111,7 @@ Public Class b_PmiEdlDetailDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, valuelastmodifiedby)
 
         Dim valuelastmodifiedon As Object
-        If b_pmiedldetail.LastModifiedOn.HasValue Then
+        If b_pmiedldetail.LastModifiedOn.HasValue AndAlso b_pmiedldetail.LastModifiedOn.Value <> DateTime.MinValue Then
             valuelastmodifiedon = b_pmiedldetail.LastModifiedOn
         Else
             valuelastmodifiedon = DBNull.Value

@@ -107,7 +107,7 @@ Namespace DataAccessLayer
             builder.Append(" select scope_identity()")
             sqlCommand = genericDataAccess.GetSqlStringCommand(builder.ToString())
             Dim objectValue As Object
-            If b_profitlosssummation.SummationDate.HasValue Then
+            If b_profitlosssummation.SummationDate.HasValue AndAlso b_profitlosssummation.SummationDate.Value <> DateTime.MinValue Then
                 objectValue = b_profitlosssummation.SummationDate
             Else
                 objectValue = DBNull.Value
@@ -149,7 +149,7 @@ Namespace DataAccessLayer
                 objectValue = DBNull.Value
             End If
             genericDataAccess.AddInParameter(sqlCommand, genericDataAccess.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-            If b_profitlosssummation.CreatedOn.HasValue Then
+            If b_profitlosssummation.CreatedOn.HasValue AndAlso b_profitlosssummation.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = b_profitlosssummation.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -161,19 +161,19 @@ Namespace DataAccessLayer
                 objectValue = DBNull.Value
             End If
             genericDataAccess.AddInParameter(sqlCommand, genericDataAccess.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
-            If b_profitlosssummation.LastModifiedOn.HasValue Then
+            If b_profitlosssummation.LastModifiedOn.HasValue AndAlso b_profitlosssummation.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = b_profitlosssummation.LastModifiedOn
             Else
                 objectValue = DBNull.Value
             End If
             genericDataAccess.AddInParameter(sqlCommand, genericDataAccess.BuildParameterName("LastModifiedOn"), DbType.DateTime, objectValue)
-            If b_profitlosssummation.fromDate.HasValue Then
+            If b_profitlosssummation.fromDate.HasValue AndAlso b_profitlosssummation.fromDate.Value <> DateTime.MinValue Then
                 objectValue = b_profitlosssummation.fromDate
             Else
                 objectValue = DBNull.Value
             End If
             genericDataAccess.AddInParameter(sqlCommand, genericDataAccess.BuildParameterName("fromDate"), DbType.DateTime, objectValue)
-            If b_profitlosssummation.toDate.HasValue Then
+            If b_profitlosssummation.toDate.HasValue AndAlso b_profitlosssummation.toDate.Value <> DateTime.MinValue Then
                 objectValue = b_profitlosssummation.toDate
             Else
                 objectValue = DBNull.Value

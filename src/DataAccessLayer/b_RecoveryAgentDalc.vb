@@ -113,7 +113,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-            If b_recoveryagent.CreatedOn IsNot Nothing Then
+            If b_recoveryagent.CreatedOn IsNot Nothing AndAlso b_recoveryagent.CreatedOn.Value <> DateTime.MinValue Then
                 param = b_recoveryagent.CreatedOn
             Else
                 param = DBNull.Value
@@ -129,7 +129,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, param)
 
-            If b_recoveryagent.LastModifyOn IsNot Nothing Then
+            If b_recoveryagent.LastModifyOn IsNot Nothing AndAlso b_recoveryagent.LastModifyOn.Value <> DateTime.MinValue Then
                 param = b_recoveryagent.LastModifyOn
             Else
                 param = DBNull.Value

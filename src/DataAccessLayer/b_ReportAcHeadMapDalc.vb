@@ -135,7 +135,7 @@ Namespace DataAccessLayer
             End If
             database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, fieldValue)
 
-            If (b_reportacheadmap.CreatedOn.HasValue) Then
+            If (b_reportacheadmap.CreatedOn.HasValue AndAlso b_reportacheadmap.CreatedOn.Value <> DateTime.MinValue) Then
                 fieldValue = b_reportacheadmap.CreatedOn
             Else
                 fieldValue = DBNull.Value
@@ -149,7 +149,7 @@ Namespace DataAccessLayer
             End If
             database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, fieldValue)
 
-            If (b_reportacheadmap.LastModifiedOn.HasValue) Then
+            If (b_reportacheadmap.LastModifiedOn.HasValue AndAlso b_reportacheadmap.LastModifiedOn.Value <> DateTime.MinValue) Then
                 fieldValue = b_reportacheadmap.LastModifiedOn
             Else
                 fieldValue = DBNull.Value

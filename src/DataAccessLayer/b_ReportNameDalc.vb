@@ -89,13 +89,13 @@ Public Class b_ReportNameDalc
         propertyValue = If(b_reportname.CreatedBy IsNot Nothing, b_reportname.CreatedBy, DBNull.Value)
         dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("CreatedBy"), DbType.Int32, propertyValue)
 
-        propertyValue = If(b_reportname.CreatedOn IsNot Nothing, b_reportname.CreatedOn, DBNull.Value)
+        propertyValue = If(b_reportname.CreatedOn IsNot Nothing AndAlso b_reportname.CreatedOn.Value <> DateTime.MinValue, b_reportname.CreatedOn, DBNull.Value)
         dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("CreatedOn"), DbType.DateTime, propertyValue)
 
         propertyValue = If(b_reportname.LastModifiedBy IsNot Nothing, b_reportname.LastModifiedBy, DBNull.Value)
         dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("LastModifiedBy"), DbType.Int32, propertyValue)
 
-        propertyValue = If(b_reportname.LastModifiedOn IsNot Nothing, b_reportname.LastModifiedOn, DBNull.Value)
+        propertyValue = If(b_reportname.LastModifiedOn IsNot Nothing AndAlso b_reportname.LastModifiedOn.Value <> DateTime.MinValue, b_reportname.LastModifiedOn, DBNull.Value)
         dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("LastModifiedOn"), DbType.DateTime, propertyValue)
 
 

@@ -105,7 +105,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If b_reportstructure.CreatedOn.HasValue Then
+            If b_reportstructure.CreatedOn.HasValue AndAlso b_reportstructure.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = b_reportstructure.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -117,7 +117,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-            If b_reportstructure.LastModifiedOn.HasValue Then
+            If b_reportstructure.LastModifiedOn.HasValue AndAlso b_reportstructure.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = b_reportstructure.LastModifiedOn
             Else
                 paramValue = DBNull.Value

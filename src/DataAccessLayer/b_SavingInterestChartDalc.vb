@@ -107,21 +107,21 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("AccountHeadId"), DbType.Int32, params)
 
-            If b_savinginterestchart.EffectiveFrom.HasValue Then
+            If b_savinginterestchart.EffectiveFrom.HasValue AndAlso b_savinginterestchart.EffectiveFrom.Value <> DateTime.MinValue Then
                 params = b_savinginterestchart.EffectiveFrom
             Else
                 params = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("EffectiveFrom"), DbType.DateTime, params)
 
-            If b_savinginterestchart.EffectiveTo.HasValue Then
+            If b_savinginterestchart.EffectiveTo.HasValue AndAlso b_savinginterestchart.EffectiveTo.Value <> DateTime.MinValue Then
                 params = b_savinginterestchart.EffectiveTo
             Else
                 params = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("EffectiveTo"), DbType.DateTime, params)
 
-            If b_savinginterestchart.EntryDate.HasValue Then
+            If b_savinginterestchart.EntryDate.HasValue AndAlso b_savinginterestchart.EntryDate.Value <> DateTime.MinValue Then
                 params = b_savinginterestchart.EntryDate
             Else
                 params = DBNull.Value
@@ -156,7 +156,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, params)
 
-            If b_savinginterestchart.CreatedOn.HasValue Then
+            If b_savinginterestchart.CreatedOn.HasValue AndAlso b_savinginterestchart.CreatedOn.Value <> DateTime.MinValue Then
                 params = b_savinginterestchart.CreatedOn
             Else
                 params = DBNull.Value
@@ -170,7 +170,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, params)
 
-            If b_savinginterestchart.LastModifiedOn.HasValue Then
+            If b_savinginterestchart.LastModifiedOn.HasValue AndAlso b_savinginterestchart.LastModifiedOn.Value <> DateTime.MinValue Then
                 params = b_savinginterestchart.LastModifiedOn
             Else
                 params = DBNull.Value

@@ -132,7 +132,7 @@ Namespace DataAccessLayer
                 bParam = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, bParam)
-            If b_savinginterestchartdetail.CreatedOn IsNot Nothing Then
+            If b_savinginterestchartdetail.CreatedOn IsNot Nothing AndAlso b_savinginterestchartdetail.CreatedOn.Value <> DateTime.MinValue Then
                 bParam = b_savinginterestchartdetail.CreatedOn
             Else
                 bParam = DBNull.Value
@@ -144,7 +144,7 @@ Namespace DataAccessLayer
                 bParam = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, bParam)
-            If b_savinginterestchartdetail.LastModifiedOn IsNot Nothing Then
+            If b_savinginterestchartdetail.LastModifiedOn IsNot Nothing AndAlso b_savinginterestchartdetail.LastModifiedOn.Value <> DateTime.MinValue Then
                 bParam = b_savinginterestchartdetail.LastModifiedOn
             Else
                 bParam = DBNull.Value

@@ -124,7 +124,7 @@ Public Class b_SignatureDalc
             objfield = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objfield)
-        If (b_signature.CreatedOn.HasValue) Then
+        If (b_signature.CreatedOn.HasValue AndAlso b_signature.CreatedOn.Value <> DateTime.MinValue) Then
             objfield = b_signature.CreatedOn
         Else
             objfield = DBNull.Value
@@ -136,7 +136,7 @@ Public Class b_SignatureDalc
             objfield = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objfield)
-        If (b_signature.LastModifiedOn.HasValue) Then
+        If (b_signature.LastModifiedOn.HasValue AndAlso b_signature.LastModifiedOn.Value <> DateTime.MinValue) Then
             objfield = b_signature.LastModifiedOn
         Else
             objfield = DBNull.Value

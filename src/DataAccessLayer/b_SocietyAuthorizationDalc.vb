@@ -134,13 +134,13 @@ Public Class b_SocietyAuthorizationDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("ChairmanName"), DbType.String, paramValue)
-		If (b_societyauthorization.ChairmanAuthFrom IsNot Nothing) Then 
+		If (b_societyauthorization.ChairmanAuthFrom IsNot Nothing AndAlso b_societyauthorization.ChairmanAuthFrom.Value <> DateTime.MinValue) Then 
 			paramValue = b_societyauthorization.ChairmanAuthFrom
 		Else 
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("ChairmanAuthFrom"), DbType.DateTime, paramValue)
-		If (b_societyauthorization.ChairmanAuthTo IsNot Nothing) Then 
+		If (b_societyauthorization.ChairmanAuthTo IsNot Nothing AndAlso b_societyauthorization.ChairmanAuthTo.Value <> DateTime.MinValue) Then 
 			paramValue = b_societyauthorization.ChairmanAuthTo
 		Else 
 			paramValue = DBNull.Value
@@ -152,13 +152,13 @@ Public Class b_SocietyAuthorizationDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("SecretaryName"), DbType.String, paramValue)
-		If (b_societyauthorization.SecretaryAuthFrom IsNot Nothing) Then 
+		If (b_societyauthorization.SecretaryAuthFrom IsNot Nothing AndAlso b_societyauthorization.SecretaryAuthFrom.Value <> DateTime.MinValue) Then 
 			paramValue = b_societyauthorization.SecretaryAuthFrom
 		Else 
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("SecretaryAuthFrom"), DbType.DateTime, paramValue)
-		If (b_societyauthorization.SecretaryAuthTo IsNot Nothing) Then 
+		If (b_societyauthorization.SecretaryAuthTo IsNot Nothing AndAlso b_societyauthorization.SecretaryAuthTo.Value <> DateTime.MinValue) Then 
 			paramValue = b_societyauthorization.SecretaryAuthTo
 		Else 
 			paramValue = DBNull.Value
@@ -170,7 +170,7 @@ Public Class b_SocietyAuthorizationDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-		If (b_societyauthorization.CreatedOn IsNot Nothing) Then 
+		If (b_societyauthorization.CreatedOn IsNot Nothing AndAlso b_societyauthorization.CreatedOn.Value <> DateTime.MinValue) Then 
 			paramValue = b_societyauthorization.CreatedOn
 		Else 
 			paramValue = DBNull.Value
@@ -182,7 +182,7 @@ Public Class b_SocietyAuthorizationDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
-		If (b_societyauthorization.LastModifiedOn IsNot Nothing) Then 
+		If (b_societyauthorization.LastModifiedOn IsNot Nothing AndAlso b_societyauthorization.LastModifiedOn.Value <> DateTime.MinValue) Then 
 			paramValue = b_societyauthorization.LastModifiedOn
 		Else 
 			paramValue = DBNull.Value

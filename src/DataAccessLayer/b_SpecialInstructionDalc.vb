@@ -94,7 +94,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("InstructionNumber"), System.Data.DbType.Int32, SqlParamValue)
 
-			If b_specialinstruction.InstructionDate.HasValue Then
+			If b_specialinstruction.InstructionDate.HasValue AndAlso b_specialinstruction.InstructionDate.Value <> DateTime.MinValue Then
 				SqlParamValue = b_specialinstruction.InstructionDate
 			Else
 				SqlParamValue = DBNull.Value
@@ -136,7 +136,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("PassFlag"), System.Data.DbType.Boolean, SqlParamValue)
 
-			If b_specialinstruction.TransactionDate.HasValue Then
+			If b_specialinstruction.TransactionDate.HasValue AndAlso b_specialinstruction.TransactionDate.Value <> DateTime.MinValue Then
 				SqlParamValue = b_specialinstruction.TransactionDate
 			Else
 				SqlParamValue = DBNull.Value
@@ -150,7 +150,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), System.Data.DbType.Int32, SqlParamValue)
 
-			If b_specialinstruction.CreatedOn.HasValue Then
+			If b_specialinstruction.CreatedOn.HasValue AndAlso b_specialinstruction.CreatedOn.Value <> DateTime.MinValue Then
 				SqlParamValue = b_specialinstruction.CreatedOn
 			Else
 				SqlParamValue = DBNull.Value
@@ -164,14 +164,14 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), System.Data.DbType.Int32, SqlParamValue)
 
-			If b_specialinstruction.LastModifiedOn.HasValue Then
+			If b_specialinstruction.LastModifiedOn.HasValue AndAlso b_specialinstruction.LastModifiedOn.Value <> DateTime.MinValue Then
 				SqlParamValue = b_specialinstruction.LastModifiedOn
 			Else
 				SqlParamValue = DBNull.Value
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedOn"), System.Data.DbType.DateTime, SqlParamValue)
 
-			If b_specialinstruction.ValidUpto.HasValue Then
+			If b_specialinstruction.ValidUpto.HasValue AndAlso b_specialinstruction.ValidUpto.Value <> DateTime.MinValue Then
 				SqlParamValue = b_specialinstruction.ValidUpto
 			Else
 				SqlParamValue = DBNull.Value

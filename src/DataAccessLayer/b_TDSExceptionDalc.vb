@@ -127,7 +127,7 @@ Public Class b_TDSExceptionDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-        If b_tdsexception.CreatedOn IsNot Nothing Then
+        If b_tdsexception.CreatedOn IsNot Nothing AndAlso b_tdsexception.CreatedOn.Value <> DateTime.MinValue Then
             value = b_tdsexception.CreatedOn
         Else
             value = DBNull.Value
@@ -141,7 +141,7 @@ Public Class b_TDSExceptionDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-        If b_tdsexception.LastModifiedOn IsNot Nothing Then
+        If b_tdsexception.LastModifiedOn IsNot Nothing AndAlso b_tdsexception.LastModifiedOn.Value <> DateTime.MinValue Then
             value = b_tdsexception.LastModifiedOn
         Else
             value = DBNull.Value

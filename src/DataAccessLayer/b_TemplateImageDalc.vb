@@ -139,7 +139,7 @@ Public Class b_TemplateImageDalc
 		End If
 		dbManager.AddInParameter(command, dbManager.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-		If b_templateimage.CreatedOn IsNot Nothing Then
+		If b_templateimage.CreatedOn IsNot Nothing AndAlso b_templateimage.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = b_templateimage.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -153,7 +153,7 @@ Public Class b_TemplateImageDalc
 		End If
 		dbManager.AddInParameter(command, dbManager.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-		If b_templateimage.LastModifiedOn IsNot Nothing Then
+		If b_templateimage.LastModifiedOn IsNot Nothing AndAlso b_templateimage.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = b_templateimage.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

@@ -94,7 +94,7 @@ Public Class b_TempletColumnsDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-        If b_templetcolumns.CreatedOn.HasValue Then
+        If b_templetcolumns.CreatedOn.HasValue AndAlso b_templetcolumns.CreatedOn.Value <> DateTime.MinValue Then
             o = b_templetcolumns.CreatedOn
         Else
             o = DBNull.Value
@@ -108,7 +108,7 @@ Public Class b_TempletColumnsDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-        If b_templetcolumns.LastModifiedOn.HasValue Then
+        If b_templetcolumns.LastModifiedOn.HasValue AndAlso b_templetcolumns.LastModifiedOn.Value <> DateTime.MinValue Then
             o = b_templetcolumns.LastModifiedOn
         Else
             o = DBNull.Value

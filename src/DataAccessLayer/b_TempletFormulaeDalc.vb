@@ -125,7 +125,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-            If Not b_templetformulae.CreatedOn Is Nothing Then
+            If Not b_templetformulae.CreatedOn Is Nothing AndAlso b_templetformulae.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = b_templetformulae.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -139,7 +139,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-            If Not b_templetformulae.LastModifiedOn Is Nothing Then
+            If Not b_templetformulae.LastModifiedOn Is Nothing AndAlso b_templetformulae.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = b_templetformulae.LastModifiedOn
             Else
                 objectValue = DBNull.Value

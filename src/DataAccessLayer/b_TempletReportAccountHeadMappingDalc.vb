@@ -163,7 +163,7 @@ Public Class b_TempletReportAccountHeadMappingDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-        If b_templetreportaccountheadmapping.CreatedOn Is Nothing Then
+        If b_templetreportaccountheadmapping.CreatedOn Is Nothing OrElse b_templetreportaccountheadmapping.CreatedOn.Value = DateTime.MinValue Then
             value = DBNull.Value
         Else
             value = b_templetreportaccountheadmapping.CreatedOn
@@ -177,7 +177,7 @@ Public Class b_TempletReportAccountHeadMappingDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-        If b_templetreportaccountheadmapping.LastModifiedOn Is Nothing Then
+        If b_templetreportaccountheadmapping.LastModifiedOn Is Nothing OrElse b_templetreportaccountheadmapping.LastModifiedOn.Value = DateTime.MinValue Then
             value = DBNull.Value
         Else
             value = b_templetreportaccountheadmapping.LastModifiedOn

@@ -108,7 +108,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, DbParamter)
 			
-			If b_templetreportcolumns.CreatedOn.HasValue Then
+			If b_templetreportcolumns.CreatedOn.HasValue AndAlso b_templetreportcolumns.CreatedOn.Value <> DateTime.MinValue Then
 				DbParamter = b_templetreportcolumns.CreatedOn
 			Else
 				DbParamter = DBNull.Value
@@ -122,7 +122,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, DbParamter)
 			
-			If b_templetreportcolumns.LastModifiedOn.HasValue Then
+			If b_templetreportcolumns.LastModifiedOn.HasValue AndAlso b_templetreportcolumns.LastModifiedOn.Value <> DateTime.MinValue Then
 				DbParamter = b_templetreportcolumns.LastModifiedOn
 			Else
 				DbParamter = DBNull.Value

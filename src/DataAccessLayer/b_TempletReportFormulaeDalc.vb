@@ -106,7 +106,7 @@ Public Class b_TempletReportFormulaeDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If b_templetreportformulae.CreatedOn IsNot Nothing Then
+        If b_templetreportformulae.CreatedOn IsNot Nothing AndAlso b_templetreportformulae.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = b_templetreportformulae.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -120,7 +120,7 @@ Public Class b_TempletReportFormulaeDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If b_templetreportformulae.LastModifiedOn IsNot Nothing Then
+        If b_templetreportformulae.LastModifiedOn IsNot Nothing AndAlso b_templetreportformulae.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = b_templetreportformulae.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -100,7 +100,7 @@ Public Class b_TempletReportHeaderDalc
             parameterValue = DBNull.Value
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-        If (b_templetreportheader.CreatedOn.HasValue) Then
+        If (b_templetreportheader.CreatedOn.HasValue AndAlso b_templetreportheader.CreatedOn.Value <> DateTime.MinValue) Then
             parameterValue = b_templetreportheader.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -112,7 +112,7 @@ Public Class b_TempletReportHeaderDalc
             parameterValue = DBNull.Value
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
-        If (b_templetreportheader.LastModifiedOn.HasValue) Then
+        If (b_templetreportheader.LastModifiedOn.HasValue AndAlso b_templetreportheader.LastModifiedOn.Value <> DateTime.MinValue) Then
             parameterValue = b_templetreportheader.LastModifiedOn
         Else
             parameterValue = DBNull.Value

@@ -126,7 +126,7 @@ Public Class b_TempletReportRowsDalc
 
         dbSmartPortal.AddInParameter(dbCommand, dbSmartPortal.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-        If b_templetreportrows.CreatedOn IsNot Nothing Then
+        If b_templetreportrows.CreatedOn IsNot Nothing AndAlso b_templetreportrows.CreatedOn.Value <> DateTime.MinValue Then
             o = b_templetreportrows.CreatedOn
         Else
             o = DBNull.Value
@@ -142,7 +142,7 @@ Public Class b_TempletReportRowsDalc
 
         dbSmartPortal.AddInParameter(dbCommand, dbSmartPortal.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-        If b_templetreportrows.LastModifiedOn IsNot Nothing Then
+        If b_templetreportrows.LastModifiedOn IsNot Nothing AndAlso b_templetreportrows.LastModifiedOn.Value <> DateTime.MinValue Then
             o = b_templetreportrows.LastModifiedOn
         Else
             o = DBNull.Value

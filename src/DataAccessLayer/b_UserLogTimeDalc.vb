@@ -96,14 +96,14 @@ Public Class b_UserLogTimeDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("SessionId"), DbType.String, userlogtimeIdObject)
         '-------------------------------------------------------
-        If b_userlogtime.LoginTime.HasValue Then
+        If b_userlogtime.LoginTime.HasValue AndAlso b_userlogtime.LoginTime.Value <> DateTime.MinValue Then
             userlogtimeIdObject = b_userlogtime.LoginTime
         Else
             userlogtimeIdObject = System.DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LoginTime"), DbType.DateTime, userlogtimeIdObject)
         '-------------------------------------------------------
-        If b_userlogtime.LogoutTime.HasValue Then
+        If b_userlogtime.LogoutTime.HasValue AndAlso b_userlogtime.LogoutTime.Value <> DateTime.MinValue Then
             userlogtimeIdObject = b_userlogtime.LogoutTime
         Else
             userlogtimeIdObject = System.DBNull.Value
@@ -131,7 +131,7 @@ Public Class b_UserLogTimeDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, userlogtimeIdObject)
         '-------------------------------------------------------
-        If b_userlogtime.CreatedOn.HasValue Then
+        If b_userlogtime.CreatedOn.HasValue AndAlso b_userlogtime.CreatedOn.Value <> DateTime.MinValue Then
             userlogtimeIdObject = b_userlogtime.CreatedOn
         Else
             userlogtimeIdObject = System.DBNull.Value
@@ -145,7 +145,7 @@ Public Class b_UserLogTimeDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, userlogtimeIdObject)
         '-------------------------------------------------------
-        If b_userlogtime.LastModifiedOn.HasValue Then
+        If b_userlogtime.LastModifiedOn.HasValue AndAlso b_userlogtime.LastModifiedOn.Value <> DateTime.MinValue Then
             userlogtimeIdObject = b_userlogtime.LastModifiedOn
         Else
             userlogtimeIdObject = System.DBNull.Value

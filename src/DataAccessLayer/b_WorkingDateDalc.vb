@@ -115,7 +115,7 @@ Namespace DataAccessLayer
 			dbCommand = db.GetSqlStringCommand(sqlCommand)
 
 
-			If (b_workingdate.WorkingDate.HasValue) Then
+			If (b_workingdate.WorkingDate.HasValue AndAlso b_workingdate.WorkingDate.Value <> DateTime.MinValue) Then
 				objValue = b_workingdate.WorkingDate
 			Else
 				objValue = DBNull.Value
@@ -195,7 +195,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
 
-			If (b_workingdate.CreatedOn.HasValue) Then
+			If (b_workingdate.CreatedOn.HasValue AndAlso b_workingdate.CreatedOn.Value <> DateTime.MinValue) Then
 				objValue = b_workingdate.CreatedOn
 			Else
 				objValue = DBNull.Value
@@ -211,7 +211,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
 
-			If (b_workingdate.LastModifiedOn.HasValue) Then
+			If (b_workingdate.LastModifiedOn.HasValue AndAlso b_workingdate.LastModifiedOn.Value <> DateTime.MinValue) Then
 				objValue = b_workingdate.LastModifiedOn
 			Else
 				objValue = DBNull.Value
@@ -219,7 +219,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, objValue)
 
 
-			If (b_workingdate.Session3ClosedAt.HasValue) Then
+			If (b_workingdate.Session3ClosedAt.HasValue AndAlso b_workingdate.Session3ClosedAt.Value <> DateTime.MinValue) Then
 				objValue = b_workingdate.Session3ClosedAt
 			Else
 				objValue = DBNull.Value
@@ -227,7 +227,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("Session3ClosedAt"), DbType.DateTime, objValue)
 
 
-			If (b_workingdate.session1closedat.HasValue) Then
+			If (b_workingdate.session1closedat.HasValue AndAlso b_workingdate.session1closedat.Value <> DateTime.MinValue) Then
 				objValue = b_workingdate.session1closedat
 			Else
 				objValue = DBNull.Value
@@ -235,7 +235,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("session1closedat"), DbType.DateTime, objValue)
 
 
-			If (b_workingdate.session2closedat.HasValue) Then
+			If (b_workingdate.session2closedat.HasValue AndAlso b_workingdate.session2closedat.Value <> DateTime.MinValue) Then
 				objValue = b_workingdate.session2closedat
 			Else
 				objValue = DBNull.Value

@@ -109,7 +109,7 @@ Namespace DataAccessLayer
             End If
             dbHelper.AddInParameter(cmd, dbHelper.BuildParameterName("AccountId"), DbType.Int32, o)
 
-            If (b_documentrelease.ReleaseDate.HasValue) Then
+            If (b_documentrelease.ReleaseDate.HasValue AndAlso b_documentrelease.ReleaseDate.Value <> DateTime.MinValue) Then
                 o = b_documentrelease.ReleaseDate
             Else
                 o = DBNull.Value
@@ -130,7 +130,7 @@ Namespace DataAccessLayer
             End If
             dbHelper.AddInParameter(cmd, dbHelper.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-            If (b_documentrelease.CreatedOn.HasValue) Then
+            If (b_documentrelease.CreatedOn.HasValue AndAlso b_documentrelease.CreatedOn.Value <> DateTime.MinValue) Then
                 o = b_documentrelease.CreatedOn
             Else
                 o = DBNull.Value
@@ -144,7 +144,7 @@ Namespace DataAccessLayer
             End If
             dbHelper.AddInParameter(cmd, dbHelper.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-            If (b_documentrelease.LastModifiedOn.HasValue) Then
+            If (b_documentrelease.LastModifiedOn.HasValue AndAlso b_documentrelease.LastModifiedOn.Value <> DateTime.MinValue) Then
                 o = b_documentrelease.LastModifiedOn
             Else
                 o = DBNull.Value

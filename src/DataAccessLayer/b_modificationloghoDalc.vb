@@ -171,7 +171,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("AcceptRejectFlag"), DbType.Boolean, tmpObj)
 
-			if b_modificationlogho.TransactionDate.HasValue Then
+			if b_modificationlogho.TransactionDate.HasValue AndAlso b_modificationlogho.TransactionDate.Value <> DateTime.MinValue Then
 				tmpObj = b_modificationlogho.TransactionDate
 			Else
 				tmpObj = DBNull.Value
@@ -185,7 +185,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpObj)
 
-			if b_modificationlogho.CreatedOn.HasValue Then
+			if b_modificationlogho.CreatedOn.HasValue AndAlso b_modificationlogho.CreatedOn.Value <> DateTime.MinValue Then
 				tmpObj = b_modificationlogho.CreatedOn
 			Else
 				tmpObj = DBNull.Value
@@ -199,7 +199,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpObj)
 
-			if b_modificationlogho.LastModifiedOn.HasValue Then
+			if b_modificationlogho.LastModifiedOn.HasValue AndAlso b_modificationlogho.LastModifiedOn.Value <> DateTime.MinValue Then
 				tmpObj = b_modificationlogho.LastModifiedOn
 			Else
 				tmpObj = DBNull.Value

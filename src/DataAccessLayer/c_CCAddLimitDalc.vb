@@ -89,7 +89,7 @@ Public Class c_CCAddLimitDalc
             value = DBNull.Value
         End If
         database.AddInParameter(sqlCommand, database.BuildParameterName("AddExtentionLimitFlag"), DbType.String, value)
-         If c_ccaddlimit.FromDate.HasValue Then
+         If c_ccaddlimit.FromDate.HasValue AndAlso c_ccaddlimit.FromDate.Value <> DateTime.MinValue Then
             value = c_ccaddlimit.FromDate
         Else 
             value = DBNull.Value
@@ -101,7 +101,7 @@ Public Class c_CCAddLimitDalc
             value = DBNull.Value
         End If
         database.AddInParameter(sqlCommand, database.BuildParameterName("AddLimitSanctionAmount"), DbType.Decimal, value)
-         If c_ccaddlimit.SanctionedDate.HasValue Then
+         If c_ccaddlimit.SanctionedDate.HasValue AndAlso c_ccaddlimit.SanctionedDate.Value <> DateTime.MinValue Then
             value = c_ccaddlimit.SanctionedDate
         Else 
             value = DBNull.Value
@@ -119,7 +119,7 @@ Public Class c_CCAddLimitDalc
             value = DBNull.Value
         End If
         database.AddInParameter(sqlCommand, database.BuildParameterName("PeriodUnitId"), DbType.Int32, value)
-         If c_ccaddlimit.AddLimitExpiryDate.HasValue Then
+         If c_ccaddlimit.AddLimitExpiryDate.HasValue AndAlso c_ccaddlimit.AddLimitExpiryDate.Value <> DateTime.MinValue Then
             value = c_ccaddlimit.AddLimitExpiryDate
         Else 
             value = DBNull.Value
@@ -143,7 +143,7 @@ Public Class c_CCAddLimitDalc
             value = DBNull.Value
         End If
         database.AddInParameter(sqlCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, value)
-         If c_ccaddlimit.CreatedOn.HasValue Then
+         If c_ccaddlimit.CreatedOn.HasValue AndAlso c_ccaddlimit.CreatedOn.Value <> DateTime.MinValue Then
             value = c_ccaddlimit.CreatedOn
         Else 
             value = DBNull.Value
@@ -155,7 +155,7 @@ Public Class c_CCAddLimitDalc
             value = DBNull.Value
         End If
         database.AddInParameter(sqlCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-         If c_ccaddlimit.LastModifiedOn.HasValue Then
+         If c_ccaddlimit.LastModifiedOn.HasValue AndAlso c_ccaddlimit.LastModifiedOn.Value <> DateTime.MinValue Then
             value = c_ccaddlimit.LastModifiedOn
         Else 
             value = DBNull.Value

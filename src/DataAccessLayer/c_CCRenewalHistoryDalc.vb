@@ -86,7 +86,7 @@ Public Shared Sub Insert(ByVal c_ccrenewalhistory As c_CCRenewalHistory)
 				parameterValue = DBNull.Value
 			End If
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("SanctionedAmount"), DbType.Decimal, parameterValue)
-			If c_ccrenewalhistory.SanctionedDate.HasValue Then
+			If c_ccrenewalhistory.SanctionedDate.HasValue AndAlso c_ccrenewalhistory.SanctionedDate.Value <> DateTime.MinValue Then
 				parameterValue = c_ccrenewalhistory.SanctionedDate
 			Else
 				parameterValue = DBNull.Value
@@ -98,7 +98,7 @@ Public Shared Sub Insert(ByVal c_ccrenewalhistory As c_CCRenewalHistory)
 				parameterValue = DBNull.Value
 			End If
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("Period"), DbType.Int32, parameterValue)
-			If c_ccrenewalhistory.ExpiryDate.HasValue Then
+			If c_ccrenewalhistory.ExpiryDate.HasValue AndAlso c_ccrenewalhistory.ExpiryDate.Value <> DateTime.MinValue Then
 				parameterValue = c_ccrenewalhistory.ExpiryDate
 			Else
 				parameterValue = DBNull.Value
@@ -116,7 +116,7 @@ Public Shared Sub Insert(ByVal c_ccrenewalhistory As c_CCRenewalHistory)
 				parameterValue = DBNull.Value
 			End If
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("PenalInterestRate"), DbType.Decimal, parameterValue)
-			If c_ccrenewalhistory.RenewalDate.HasValue Then
+			If c_ccrenewalhistory.RenewalDate.HasValue AndAlso c_ccrenewalhistory.RenewalDate.Value <> DateTime.MinValue Then
 				parameterValue = c_ccrenewalhistory.RenewalDate
 			Else
 				parameterValue = DBNull.Value
@@ -128,7 +128,7 @@ Public Shared Sub Insert(ByVal c_ccrenewalhistory As c_CCRenewalHistory)
 				parameterValue = DBNull.Value
 			End If
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-			If c_ccrenewalhistory.CreatedOn.HasValue Then
+			If c_ccrenewalhistory.CreatedOn.HasValue AndAlso c_ccrenewalhistory.CreatedOn.Value <> DateTime.MinValue Then
 				parameterValue = c_ccrenewalhistory.CreatedOn
 			Else
 				parameterValue = DBNull.Value
@@ -140,7 +140,7 @@ Public Shared Sub Insert(ByVal c_ccrenewalhistory As c_CCRenewalHistory)
 				parameterValue = DBNull.Value
 			End If
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
-			If c_ccrenewalhistory.LastModifiedOn.HasValue Then
+			If c_ccrenewalhistory.LastModifiedOn.HasValue AndAlso c_ccrenewalhistory.LastModifiedOn.Value <> DateTime.MinValue Then
 				parameterValue = c_ccrenewalhistory.LastModifiedOn
 			Else
 				parameterValue = DBNull.Value

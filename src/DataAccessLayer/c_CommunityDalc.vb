@@ -151,7 +151,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(tmpDbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpDbParamValue)
 
-            If (c_community.CreatedOn.HasValue) Then
+            If (c_community.CreatedOn.HasValue AndAlso c_community.CreatedOn.Value <> DateTime.MinValue) Then
                 tmpDbParamValue = c_community.CreatedOn
             Else
                 tmpDbParamValue = DBNull.Value
@@ -165,7 +165,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(tmpDbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpDbParamValue)
 
-            If (c_community.LastModifiedOn.HasValue) Then
+            If (c_community.LastModifiedOn.HasValue AndAlso c_community.LastModifiedOn.Value <> DateTime.MinValue) Then
                 tmpDbParamValue = c_community.LastModifiedOn
             Else
                 tmpDbParamValue = DBNull.Value

@@ -86,14 +86,14 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("DisbursementType"), DbType.Boolean, paramValue)
 
-			If c_disbursementschedule.FromDate IsNot Nothing Then
+			If c_disbursementschedule.FromDate IsNot Nothing AndAlso c_disbursementschedule.FromDate.Value <> DateTime.MinValue Then
 				paramValue = c_disbursementschedule.FromDate
 			Else
 				paramValue = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("FromDate"), DbType.DateTime, paramValue)
 
-			If c_disbursementschedule.ToDate IsNot Nothing Then
+			If c_disbursementschedule.ToDate IsNot Nothing AndAlso c_disbursementschedule.ToDate.Value <> DateTime.MinValue Then
 				paramValue = c_disbursementschedule.ToDate
 			Else
 				paramValue = DBNull.Value
@@ -128,7 +128,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If c_disbursementschedule.CreatedOn IsNot Nothing Then
+			If c_disbursementschedule.CreatedOn IsNot Nothing AndAlso c_disbursementschedule.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = c_disbursementschedule.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -142,7 +142,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If c_disbursementschedule.LastModifiedOn IsNot Nothing Then
+			If c_disbursementschedule.LastModifiedOn IsNot Nothing AndAlso c_disbursementschedule.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = c_disbursementschedule.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -117,7 +117,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("DepositAccountId"), DbType.Int32, param)
 
-            If (c_fdlieninfo.FromDate.HasValue) Then
+            If (c_fdlieninfo.FromDate.HasValue AndAlso c_fdlieninfo.FromDate.Value <> DateTime.MinValue) Then
                 param = c_fdlieninfo.FromDate
             Else
                 param = System.DBNull.Value
@@ -145,7 +145,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("PassedBy"), DbType.Int32, param)
 
-            If (c_fdlieninfo.TransactionDate.HasValue) Then
+            If (c_fdlieninfo.TransactionDate.HasValue AndAlso c_fdlieninfo.TransactionDate.Value <> DateTime.MinValue) Then
                 param = c_fdlieninfo.TransactionDate
             Else
                 param = System.DBNull.Value
@@ -173,7 +173,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-            If (c_fdlieninfo.CreatedOn.HasValue) Then
+            If (c_fdlieninfo.CreatedOn.HasValue AndAlso c_fdlieninfo.CreatedOn.Value <> DateTime.MinValue) Then
                 param = c_fdlieninfo.CreatedOn
             Else
                 param = System.DBNull.Value
@@ -187,7 +187,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-            If (c_fdlieninfo.LastModifiedOn.HasValue) Then
+            If (c_fdlieninfo.LastModifiedOn.HasValue AndAlso c_fdlieninfo.LastModifiedOn.Value <> DateTime.MinValue) Then
                 param = c_fdlieninfo.LastModifiedOn
             Else
                 param = System.DBNull.Value

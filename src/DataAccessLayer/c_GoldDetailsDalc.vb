@@ -163,7 +163,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-			If c_golddetails.CreatedOn IsNot Nothing Then
+			If c_golddetails.CreatedOn IsNot Nothing AndAlso c_golddetails.CreatedOn.Value <> DateTime.MinValue Then
 				parameterValue = c_golddetails.CreatedOn
 			Else
 				parameterValue = DBNull.Value
@@ -177,7 +177,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-			If c_golddetails.LastModifiedOn IsNot Nothing Then
+			If c_golddetails.LastModifiedOn IsNot Nothing AndAlso c_golddetails.LastModifiedOn.Value <> DateTime.MinValue Then
 				parameterValue = c_golddetails.LastModifiedOn
 			Else
 				parameterValue = DBNull.Value

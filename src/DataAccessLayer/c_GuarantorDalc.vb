@@ -151,7 +151,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramvalue)
 
-            If c_guarantor.CreatedOn IsNot Nothing Then
+            If c_guarantor.CreatedOn IsNot Nothing AndAlso c_guarantor.CreatedOn.Value <> DateTime.MinValue Then
                 paramvalue = c_guarantor.CreatedOn
             Else
                 paramvalue = DBNull.Value
@@ -167,7 +167,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramvalue)
 
-            If c_guarantor.LastModifiedOn IsNot Nothing Then
+            If c_guarantor.LastModifiedOn IsNot Nothing AndAlso c_guarantor.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramvalue = c_guarantor.LastModifiedOn
             Else
                 paramvalue = DBNull.Value

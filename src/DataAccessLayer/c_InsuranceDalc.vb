@@ -143,14 +143,14 @@ Public Class c_InsuranceDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("PolicyNumber"), DbType.String, param)
 
-        If (c_insurance.PolicyStartDate Is Nothing) Then
+        If (c_insurance.PolicyStartDate Is Nothing OrElse c_insurance.PolicyStartDate.Value = DateTime.MinValue) Then
             param = DBNull.Value
         Else
             param = c_insurance.PolicyStartDate
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("PolicyStartDate"), DbType.DateTime, param)
 
-        If (c_insurance.PolicyEndDate Is Nothing) Then
+        If (c_insurance.PolicyEndDate Is Nothing OrElse c_insurance.PolicyEndDate.Value = DateTime.MinValue) Then
             param = DBNull.Value
         Else
             param = c_insurance.PolicyEndDate
@@ -178,7 +178,7 @@ Public Class c_InsuranceDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-        If (c_insurance.CreatedOn Is Nothing) Then
+        If (c_insurance.CreatedOn Is Nothing OrElse c_insurance.CreatedOn.Value = DateTime.MinValue) Then
             param = DBNull.Value
         Else
             param = c_insurance.CreatedOn
@@ -192,7 +192,7 @@ Public Class c_InsuranceDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-        If (c_insurance.LastModifiedOn Is Nothing) Then
+        If (c_insurance.LastModifiedOn Is Nothing OrElse c_insurance.LastModifiedOn.Value = DateTime.MinValue) Then
             param = DBNull.Value
         Else
             param = c_insurance.LastModifiedOn
@@ -220,7 +220,7 @@ Public Class c_InsuranceDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("SurrenderValue"), DbType.Decimal, param)
 
-        If (c_insurance.SurrenderDate Is Nothing) Then
+        If (c_insurance.SurrenderDate Is Nothing OrElse c_insurance.SurrenderDate.Value = DateTime.MinValue) Then
             param = DBNull.Value
         Else
             param = c_insurance.SurrenderDate

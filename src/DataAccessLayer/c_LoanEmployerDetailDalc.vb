@@ -141,7 +141,7 @@ Namespace DataAccessLayer
                 dbParam = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbParam)
-            If c_loanemployerdetail.CreatedOn.HasValue Then
+            If c_loanemployerdetail.CreatedOn.HasValue AndAlso c_loanemployerdetail.CreatedOn.Value <> DateTime.MinValue Then
                 dbParam = c_loanemployerdetail.CreatedOn
             Else
                 dbParam = DBNull.Value
@@ -153,7 +153,7 @@ Namespace DataAccessLayer
                 dbParam = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbParam)
-            If c_loanemployerdetail.LastModifiedOn.HasValue Then
+            If c_loanemployerdetail.LastModifiedOn.HasValue AndAlso c_loanemployerdetail.LastModifiedOn.Value <> DateTime.MinValue Then
                 dbParam = c_loanemployerdetail.LastModifiedOn
             Else
                 dbParam = DBNull.Value

@@ -165,7 +165,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("AccountId"), DbType.Int32, objValue)
 
             '*** To Add The Parameter.
-            If c_loaninteresthistory.FromDate.HasValue Then
+            If c_loaninteresthistory.FromDate.HasValue AndAlso c_loaninteresthistory.FromDate.Value <> DateTime.MinValue Then
                 objValue = c_loaninteresthistory.FromDate
             Else
                 objValue = DBNull.Value
@@ -189,7 +189,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("PenalRate"), DbType.Decimal, objValue)
 
             '*** To Add The Parameter.
-            If c_loaninteresthistory.ToDate.HasValue Then
+            If c_loaninteresthistory.ToDate.HasValue AndAlso c_loaninteresthistory.ToDate.Value <> DateTime.MinValue Then
                 objValue = c_loaninteresthistory.ToDate
             Else
                 objValue = DBNull.Value
@@ -197,7 +197,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("ToDate"), DbType.DateTime, objValue)
 
             '*** To Add The Parameter.
-            If c_loaninteresthistory.ModificationDate.HasValue Then
+            If c_loaninteresthistory.ModificationDate.HasValue AndAlso c_loaninteresthistory.ModificationDate.Value <> DateTime.MinValue Then
                 objValue = c_loaninteresthistory.ModificationDate
             Else
                 objValue = DBNull.Value
@@ -237,7 +237,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
             '*** To Add The Parameter.
-            If c_loaninteresthistory.CreatedOn.HasValue Then
+            If c_loaninteresthistory.CreatedOn.HasValue AndAlso c_loaninteresthistory.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = c_loaninteresthistory.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -253,7 +253,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
             '*** To Add The Parameter.
-            If c_loaninteresthistory.LastModifiedOn.HasValue Then
+            If c_loaninteresthistory.LastModifiedOn.HasValue AndAlso c_loaninteresthistory.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = c_loaninteresthistory.LastModifiedOn
             Else
                 objValue = DBNull.Value

@@ -117,13 +117,13 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("PenalInterestAmount"), DbType.Decimal, value)
-            If c_loanproduct.FromDate IsNot Nothing Then
+            If c_loanproduct.FromDate IsNot Nothing AndAlso c_loanproduct.FromDate.Value <> DateTime.MinValue Then
                 value = c_loanproduct.FromDate
             Else
                 value = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("FromDate"), DbType.DateTime, value)
-            If c_loanproduct.ToDate IsNot Nothing Then
+            If c_loanproduct.ToDate IsNot Nothing AndAlso c_loanproduct.ToDate.Value <> DateTime.MinValue Then
                 value = c_loanproduct.ToDate
             Else
                 value = DBNull.Value
@@ -171,7 +171,7 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-            If c_loanproduct.CreatedOn IsNot Nothing Then
+            If c_loanproduct.CreatedOn IsNot Nothing AndAlso c_loanproduct.CreatedOn.Value <> DateTime.MinValue Then
                 value = c_loanproduct.CreatedOn
             Else
                 value = DBNull.Value
@@ -183,7 +183,7 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-            If c_loanproduct.LastModifiedOn IsNot Nothing Then
+            If c_loanproduct.LastModifiedOn IsNot Nothing AndAlso c_loanproduct.LastModifiedOn.Value <> DateTime.MinValue Then
                 value = c_loanproduct.LastModifiedOn
             Else
                 value = DBNull.Value
@@ -219,13 +219,13 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("AfterExpiryInterestAmount"), DbType.Decimal, value)
-            If c_loanproduct.CalculationFromDate IsNot Nothing Then
+            If c_loanproduct.CalculationFromDate IsNot Nothing AndAlso c_loanproduct.CalculationFromDate.Value <> DateTime.MinValue Then
                 value = c_loanproduct.CalculationFromDate
             Else
                 value = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CalculationFromDate"), DbType.DateTime, value)
-            If c_loanproduct.CalculationToDate IsNot Nothing Then
+            If c_loanproduct.CalculationToDate IsNot Nothing AndAlso c_loanproduct.CalculationToDate.Value <> DateTime.MinValue Then
                 value = c_loanproduct.CalculationToDate
             Else
                 value = DBNull.Value

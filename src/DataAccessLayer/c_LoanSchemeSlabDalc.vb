@@ -128,14 +128,14 @@ Public Shared Sub Insert(c_loanschemeslab As c_LoanSchemeSlab, transaction As Db
             End If
             db.AddInParameter(cmd, db.BuildParameterName("PenalInterestRate"), DbType.[Decimal], objparam)
 
-            If c_loanschemeslab.EffectiveFrom.HasValue Then
+            If c_loanschemeslab.EffectiveFrom.HasValue AndAlso c_loanschemeslab.EffectiveFrom.Value <> DateTime.MinValue Then
                 objparam = c_loanschemeslab.EffectiveFrom
             Else
                 objparam = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("EffectiveFrom"), DbType.DateTime, objparam)
 
-            If c_loanschemeslab.EffectiveTo.HasValue Then
+            If c_loanschemeslab.EffectiveTo.HasValue AndAlso c_loanschemeslab.EffectiveTo.Value <> DateTime.MinValue Then
                 objparam = c_loanschemeslab.EffectiveTo
             Else
                 objparam = DBNull.Value
@@ -149,7 +149,7 @@ Public Shared Sub Insert(c_loanschemeslab As c_LoanSchemeSlab, transaction As Db
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objparam)
 
-            If c_loanschemeslab.CreatedOn.HasValue Then
+            If c_loanschemeslab.CreatedOn.HasValue AndAlso c_loanschemeslab.CreatedOn.Value <> DateTime.MinValue Then
                 objparam = c_loanschemeslab.CreatedOn
             Else
                 objparam = DBNull.Value
@@ -163,7 +163,7 @@ Public Shared Sub Insert(c_loanschemeslab As c_LoanSchemeSlab, transaction As Db
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objparam)
 
-            If c_loanschemeslab.LastModifiedOn.HasValue Then
+            If c_loanschemeslab.LastModifiedOn.HasValue AndAlso c_loanschemeslab.LastModifiedOn.Value <> DateTime.MinValue Then
                 objparam = c_loanschemeslab.LastModifiedOn
             Else
                 objparam = DBNull.Value

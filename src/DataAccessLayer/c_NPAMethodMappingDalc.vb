@@ -102,7 +102,7 @@ Public Class c_NPAMethodMappingDalc
 					tmpobject = DBNull.Value
 				End If
 				db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpobject)
-				If c_npamethodmapping.CreatedOn.HasValue Then
+				If c_npamethodmapping.CreatedOn.HasValue AndAlso c_npamethodmapping.CreatedOn.Value <> DateTime.MinValue Then
 					tmpobject = c_npamethodmapping.CreatedOn
 				Else
 					tmpobject = DBNull.Value
@@ -114,7 +114,7 @@ Public Class c_NPAMethodMappingDalc
 					tmpobject = DBNull.Value
 				End If
 				db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpobject)
-				If c_npamethodmapping.LastModifiedOn.HasValue Then
+				If c_npamethodmapping.LastModifiedOn.HasValue AndAlso c_npamethodmapping.LastModifiedOn.Value <> DateTime.MinValue Then
 					tmpobject = c_npamethodmapping.LastModifiedOn
 				Else
 					tmpobject = DBNull.Value

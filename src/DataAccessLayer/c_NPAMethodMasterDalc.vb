@@ -150,7 +150,7 @@ Public Class c_NPAMethodMasterDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-        If Not c_npamethodmaster.CreatedOn Is Nothing Then
+        If Not c_npamethodmaster.CreatedOn Is Nothing AndAlso c_npamethodmaster.CreatedOn.Value <> DateTime.MinValue Then
             parameterValue = c_npamethodmaster.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -164,7 +164,7 @@ Public Class c_NPAMethodMasterDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-        If Not c_npamethodmaster.LastModifiedOn Is Nothing Then
+        If Not c_npamethodmaster.LastModifiedOn Is Nothing AndAlso c_npamethodmaster.LastModifiedOn.Value <> DateTime.MinValue Then
             parameterValue = c_npamethodmaster.LastModifiedOn
         Else
             parameterValue = DBNull.Value

@@ -115,7 +115,7 @@ Public Class c_OtherReceivableDalc
 			End If
 			 context.AddInParameter(sqlCommand, context.BuildParameterName("CreatedBy"), DbType.Int32, value)
         
-			If  c_otherreceivable.CreatedOn.HasValue Then 
+			If  c_otherreceivable.CreatedOn.HasValue AndAlso c_otherreceivable.CreatedOn.Value <> DateTime.MinValue Then 
 				value = c_otherreceivable.CreatedOn
 			Else
 				value = DBNull.Value
@@ -129,7 +129,7 @@ Public Class c_OtherReceivableDalc
 			End If
 			 context.AddInParameter(sqlCommand, context.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
         
-			If  c_otherreceivable.LastModifiedOn.HasValue Then 
+			If  c_otherreceivable.LastModifiedOn.HasValue AndAlso c_otherreceivable.LastModifiedOn.Value <> DateTime.MinValue Then 
 				value = c_otherreceivable.LastModifiedOn
 			Else
 				value = DBNull.Value

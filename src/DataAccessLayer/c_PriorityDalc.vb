@@ -92,7 +92,7 @@ Public Class c_PriorityDalc
             objParam = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objParam)
-        If c_priority.CreatedOn.HasValue Then
+        If c_priority.CreatedOn.HasValue AndAlso c_priority.CreatedOn.Value <> DateTime.MinValue Then
             objParam = c_priority.CreatedOn
         Else
             objParam = DBNull.Value
@@ -104,7 +104,7 @@ Public Class c_PriorityDalc
             objParam = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objParam)
-        If c_priority.LastModifiedOn.HasValue Then
+        If c_priority.LastModifiedOn.HasValue AndAlso c_priority.LastModifiedOn.Value <> DateTime.MinValue Then
             objParam = c_priority.LastModifiedOn
         Else
             objParam = DBNull.Value

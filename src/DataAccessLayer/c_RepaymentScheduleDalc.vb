@@ -110,7 +110,7 @@ Public Class c_RepaymentScheduleDalc
 
         _db.AddInParameter(sql_cmd, _db.BuildParameterName("AccountId"), DbType.Int32, dbValue)
 
-        If c_repaymentschedule.ExpectedDate.HasValue = True Then
+        If c_repaymentschedule.ExpectedDate.HasValue = True AndAlso c_repaymentschedule.ExpectedDate.Value <> DateTime.MinValue Then
             dbValue = c_repaymentschedule.ExpectedDate
         Else
             dbValue = DBNull.Value
@@ -174,7 +174,7 @@ Public Class c_RepaymentScheduleDalc
 
         _db.AddInParameter(sql_cmd, _db.BuildParameterName("CreatedBy"), DbType.Int32, dbValue)
 
-        If c_repaymentschedule.CreatedOn.HasValue = True Then
+        If c_repaymentschedule.CreatedOn.HasValue = True AndAlso c_repaymentschedule.CreatedOn.Value <> DateTime.MinValue Then
             dbValue = c_repaymentschedule.CreatedOn
         Else
             dbValue = DBNull.Value
@@ -190,7 +190,7 @@ Public Class c_RepaymentScheduleDalc
 
         _db.AddInParameter(sql_cmd, _db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbValue)
 
-        If c_repaymentschedule.LastModifiedOn.HasValue = True Then
+        If c_repaymentschedule.LastModifiedOn.HasValue = True AndAlso c_repaymentschedule.LastModifiedOn.Value <> DateTime.MinValue Then
             dbValue = c_repaymentschedule.LastModifiedOn
         Else
             dbValue = DBNull.Value

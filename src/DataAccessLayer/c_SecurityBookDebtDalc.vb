@@ -100,7 +100,7 @@ Public Shared Sub Insert (ByVal c_securitybookdebt As c_SecurityBookDebt,ByVal t
     End If
     db.AddInParameter(command, db.BuildParameterName("AccountId"), DbType.Int32,sqlParam)
 
-    If c_securitybookdebt.AsOnDate.HasValue Then
+    If c_securitybookdebt.AsOnDate.HasValue AndAlso c_securitybookdebt.AsOnDate.Value <> DateTime.MinValue Then
         sqlParam = c_securitybookdebt.AsOnDate
     Else
         sqlParam = DBNull.Value
@@ -135,7 +135,7 @@ Public Shared Sub Insert (ByVal c_securitybookdebt As c_SecurityBookDebt,ByVal t
     End If
     db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32,sqlParam)
 
-    If c_securitybookdebt.CreatedOn.HasValue Then
+    If c_securitybookdebt.CreatedOn.HasValue AndAlso c_securitybookdebt.CreatedOn.Value <> DateTime.MinValue Then
         sqlParam = c_securitybookdebt.CreatedOn
     Else
         sqlParam = DBNull.Value
@@ -149,7 +149,7 @@ Public Shared Sub Insert (ByVal c_securitybookdebt As c_SecurityBookDebt,ByVal t
     End If
     db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32,sqlParam)
 
-    If c_securitybookdebt.LastModifiedOn.HasValue Then
+    If c_securitybookdebt.LastModifiedOn.HasValue AndAlso c_securitybookdebt.LastModifiedOn.Value <> DateTime.MinValue Then
         sqlParam = c_securitybookdebt.LastModifiedOn
     Else
         sqlParam = DBNull.Value

@@ -107,7 +107,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o_CreatedBy)
 			Dim o_CreatedOn As Object
-			If c_securitybyaccount.CreatedOn.HasValue Then
+			If c_securitybyaccount.CreatedOn.HasValue AndAlso c_securitybyaccount.CreatedOn.Value <> DateTime.MinValue Then
 				o_CreatedOn = c_securitybyaccount.CreatedOn
 			Else
 				o_CreatedOn = DBNull.Value
@@ -123,7 +123,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o_LastModifiedBy)
 			Dim o_LastModifiedOn As Object
-			If c_securitybyaccount.LastModifiedOn.HasValue Then
+			If c_securitybyaccount.LastModifiedOn.HasValue AndAlso c_securitybyaccount.LastModifiedOn.Value <> DateTime.MinValue Then
 				o_LastModifiedOn = c_securitybyaccount.LastModifiedOn
 			Else
 				o_LastModifiedOn = DBNull.Value

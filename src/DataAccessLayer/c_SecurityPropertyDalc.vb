@@ -135,7 +135,7 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-            If c_securityproperty.CreatedOn.HasValue Then
+            If c_securityproperty.CreatedOn.HasValue AndAlso c_securityproperty.CreatedOn.Value <> DateTime.MinValue Then
                 value = c_securityproperty.CreatedOn
             Else
                 value = DBNull.Value
@@ -147,7 +147,7 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-            If c_securityproperty.LastModifiedOn.HasValue Then
+            If c_securityproperty.LastModifiedOn.HasValue AndAlso c_securityproperty.LastModifiedOn.Value <> DateTime.MinValue Then
                 value = c_securityproperty.LastModifiedOn
             Else
                 value = DBNull.Value

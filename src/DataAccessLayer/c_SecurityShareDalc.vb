@@ -127,7 +127,7 @@ Public Class c_SecurityShareDalc
             paramValue = DBNull.Value
         End If
         dbManager.AddInParameter(dbCommand, dbManager.BuildParameterName("Rate"), DbType.Decimal, paramValue)
-        If c_securityshare.AsOnDate.HasValue Then
+        If c_securityshare.AsOnDate.HasValue AndAlso c_securityshare.AsOnDate.Value <> DateTime.MinValue Then
             paramValue = c_securityshare.AsOnDate
         Else
             paramValue = DBNull.Value
@@ -151,7 +151,7 @@ Public Class c_SecurityShareDalc
             paramValue = DBNull.Value
         End If
         dbManager.AddInParameter(dbCommand, dbManager.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-        If c_securityshare.CreatedOn.HasValue Then
+        If c_securityshare.CreatedOn.HasValue AndAlso c_securityshare.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = c_securityshare.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -163,7 +163,7 @@ Public Class c_SecurityShareDalc
             paramValue = DBNull.Value
         End If
         dbManager.AddInParameter(dbCommand, dbManager.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-        If c_securityshare.LastModifiedOn.HasValue Then
+        If c_securityshare.LastModifiedOn.HasValue AndAlso c_securityshare.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = c_securityshare.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -143,7 +143,7 @@ Namespace DataAccessLayer
 
             database.AddInParameter(sqlCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, objInsert)
 
-            If (c_securitysuritysalary.CreatedOn.HasValue) Then
+            If (c_securitysuritysalary.CreatedOn.HasValue AndAlso c_securitysuritysalary.CreatedOn.Value <> DateTime.MinValue) Then
 
                 objInsert = c_securitysuritysalary.CreatedOn
 
@@ -167,7 +167,7 @@ Namespace DataAccessLayer
 
             database.AddInParameter(sqlCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, objInsert)
 
-            If (c_securitysuritysalary.LastModifiedOn.HasValue) Then
+            If (c_securitysuritysalary.LastModifiedOn.HasValue AndAlso c_securitysuritysalary.LastModifiedOn.Value <> DateTime.MinValue) Then
 
                 objInsert = c_securitysuritysalary.LastModifiedOn
 

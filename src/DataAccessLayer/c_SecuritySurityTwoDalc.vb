@@ -113,7 +113,7 @@ Public Class c_SecuritySurityTwoDalc
         End If
         db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-        If (c_securitysuritytwo.CreatedOn.HasValue) Then
+        If (c_securitysuritytwo.CreatedOn.HasValue AndAlso c_securitysuritytwo.CreatedOn.Value <> DateTime.MinValue) Then
             parameterValue = c_securitysuritytwo.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -127,7 +127,7 @@ Public Class c_SecuritySurityTwoDalc
         End If
         db.AddInParameter(dbCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-        If (c_securitysuritytwo.LastModifiedOn.HasValue) Then
+        If (c_securitysuritytwo.LastModifiedOn.HasValue AndAlso c_securitysuritytwo.LastModifiedOn.Value <> DateTime.MinValue) Then
             parameterValue = c_securitysuritytwo.LastModifiedOn
         Else
             parameterValue = DBNull.Value

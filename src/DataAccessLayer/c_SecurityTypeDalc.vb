@@ -94,7 +94,7 @@ Public Class c_SecurityTypeDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
 
-        If Not (c_securitytype.CreatedOn Is Nothing) Then
+        If Not (c_securitytype.CreatedOn Is Nothing) AndAlso c_securitytype.CreatedOn.Value <> DateTime.MinValue Then
             obj = c_securitytype.CreatedOn
         Else
             obj = DBNull.Value
@@ -108,7 +108,7 @@ Public Class c_SecurityTypeDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
 
-        If Not (c_securitytype.LastModifiedOn Is Nothing) Then
+        If Not (c_securitytype.LastModifiedOn Is Nothing) AndAlso c_securitytype.LastModifiedOn.Value <> DateTime.MinValue Then
             obj = c_securitytype.LastModifiedOn
         Else
             obj = DBNull.Value

@@ -93,7 +93,7 @@ Public Class c_StockDetailsDalc
 		db.AddInParameter(cmd, db.BuildParameterName("AccountId"), DbType.Int32, objAccountId)
 
 		Dim objStockStatementDate As Object
-		If c_stockdetails.StockStatementDate.HasValue Then
+		If c_stockdetails.StockStatementDate.HasValue AndAlso c_stockdetails.StockStatementDate.Value <> DateTime.MinValue Then
 			objStockStatementDate = c_stockdetails.StockStatementDate
 		Else
 			objStockStatementDate = DBNull.Value
@@ -173,7 +173,7 @@ Public Class c_StockDetailsDalc
 		db.AddInParameter(cmd, db.BuildParameterName("OtherDrawingPower"), DbType.Decimal, objOtherDrawingPower)
 
 		Dim objStockExpiryDate As Object
-		If c_stockdetails.StockExpiryDate.HasValue Then
+		If c_stockdetails.StockExpiryDate.HasValue AndAlso c_stockdetails.StockExpiryDate.Value <> DateTime.MinValue Then
 			objStockExpiryDate = c_stockdetails.StockExpiryDate
 		Else
 			objStockExpiryDate = DBNull.Value
@@ -189,7 +189,7 @@ Public Class c_StockDetailsDalc
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objCreatedBy)
 
 		Dim objCreatedOn As Object
-		If c_stockdetails.CreatedOn.HasValue Then
+		If c_stockdetails.CreatedOn.HasValue AndAlso c_stockdetails.CreatedOn.Value <> DateTime.MinValue Then
 			objCreatedOn = c_stockdetails.CreatedOn
 		Else
 			objCreatedOn = DBNull.Value
@@ -205,7 +205,7 @@ Public Class c_StockDetailsDalc
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objLastModifiedBy)
 
 		Dim objLastModifiedOn As Object
-		If c_stockdetails.LastModifiedOn.HasValue Then
+		If c_stockdetails.LastModifiedOn.HasValue AndAlso c_stockdetails.LastModifiedOn.Value <> DateTime.MinValue Then
 			objLastModifiedOn = c_stockdetails.LastModifiedOn
 		Else
 			objLastModifiedOn = DBNull.Value

@@ -125,7 +125,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("SanctionAmount"), DbType.Decimal, param)
 
-			If c_subaccount.SanctionDate.HasValue Then
+			If c_subaccount.SanctionDate.HasValue AndAlso c_subaccount.SanctionDate.Value <> DateTime.MinValue Then
 				param = c_subaccount.SanctionDate
 			Else
 				param = DBNull.Value
@@ -139,7 +139,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("Period"), DbType.Int32, param)
 
-			If c_subaccount.ExpiryDate.HasValue Then
+			If c_subaccount.ExpiryDate.HasValue AndAlso c_subaccount.ExpiryDate.Value <> DateTime.MinValue Then
 				param = c_subaccount.ExpiryDate
 			Else
 				param = DBNull.Value
@@ -160,7 +160,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-			If c_subaccount.CreatedOn.HasValue Then
+			If c_subaccount.CreatedOn.HasValue AndAlso c_subaccount.CreatedOn.Value <> DateTime.MinValue Then
 				param = c_subaccount.CreatedOn
 			Else
 				param = DBNull.Value
@@ -174,7 +174,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-			If c_subaccount.LastModifiedOn.HasValue Then
+			If c_subaccount.LastModifiedOn.HasValue AndAlso c_subaccount.LastModifiedOn.Value <> DateTime.MinValue Then
 				param = c_subaccount.LastModifiedOn
 			Else
 				param = DBNull.Value

@@ -156,7 +156,7 @@ Public Class c_SubAccountRepaymentScheduleDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("SubAccountId"), DbType.Int32, dbParameterValue)
 
-        If c_subaccountrepaymentschedule.ExpectedDate.HasValue Then
+        If c_subaccountrepaymentschedule.ExpectedDate.HasValue AndAlso c_subaccountrepaymentschedule.ExpectedDate.Value <> DateTime.MinValue Then
             dbParameterValue = c_subaccountrepaymentschedule.ExpectedDate
         Else
             dbParameterValue = DBNull.Value
@@ -219,7 +219,7 @@ Public Class c_SubAccountRepaymentScheduleDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, dbParameterValue)
 
-        If c_subaccountrepaymentschedule.CreatedOn.HasValue Then
+        If c_subaccountrepaymentschedule.CreatedOn.HasValue AndAlso c_subaccountrepaymentschedule.CreatedOn.Value <> DateTime.MinValue Then
             dbParameterValue = c_subaccountrepaymentschedule.CreatedOn
         Else
             dbParameterValue = DBNull.Value
@@ -233,7 +233,7 @@ Public Class c_SubAccountRepaymentScheduleDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbParameterValue)
 
-        If c_subaccountrepaymentschedule.LastModifiedOn.HasValue Then
+        If c_subaccountrepaymentschedule.LastModifiedOn.HasValue AndAlso c_subaccountrepaymentschedule.LastModifiedOn.Value <> DateTime.MinValue Then
             dbParameterValue = c_subaccountrepaymentschedule.LastModifiedOn
         Else
             dbParameterValue = DBNull.Value

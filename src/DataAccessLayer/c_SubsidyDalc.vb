@@ -139,7 +139,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, params)
 
-            If c_subsidy.SubsidyDate.HasValue Then
+            If c_subsidy.SubsidyDate.HasValue AndAlso c_subsidy.SubsidyDate.Value <> DateTime.MinValue Then
                 params = c_subsidy.SubsidyDate
             Else
                 params = DBNull.Value
@@ -167,14 +167,14 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("IsGranted"), DbType.Boolean, params)
 
-            If c_subsidy.GrantedDate.HasValue Then
+            If c_subsidy.GrantedDate.HasValue AndAlso c_subsidy.GrantedDate.Value <> DateTime.MinValue Then
                 params = c_subsidy.GrantedDate
             Else
                 params = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("GrantedDate"), DbType.DateTime, params)
 
-            If c_subsidy.CreatedOn.HasValue Then
+            If c_subsidy.CreatedOn.HasValue AndAlso c_subsidy.CreatedOn.Value <> DateTime.MinValue Then
                 params = c_subsidy.CreatedOn
             Else
                 params = DBNull.Value
@@ -188,7 +188,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, params)
 
-            If c_subsidy.LastModifiedOn.HasValue Then
+            If c_subsidy.LastModifiedOn.HasValue AndAlso c_subsidy.LastModifiedOn.Value <> DateTime.MinValue Then
                 params = c_subsidy.LastModifiedOn
             Else
                 params = DBNull.Value

@@ -69,7 +69,7 @@ Namespace DataAccessLayer
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-        if c_weakersection.CreatedOn.HasValue Then
+        if c_weakersection.CreatedOn.HasValue AndAlso c_weakersection.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = c_weakersection.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -81,7 +81,7 @@ Namespace DataAccessLayer
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-        if c_weakersection.LastModifiedOn.HasValue Then
+        if c_weakersection.LastModifiedOn.HasValue AndAlso c_weakersection.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = c_weakersection.LastModifiedOn
         Else
             paramValue = DBNull.Value

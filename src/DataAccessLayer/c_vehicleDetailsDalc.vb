@@ -104,7 +104,7 @@ Public Class c_vehicleDetailsDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("ChasisNo"), DbType.[String], paramValue)
-        If c_vehicledetails.RCBookReturnedDate IsNot Nothing Then
+        If c_vehicledetails.RCBookReturnedDate IsNot Nothing AndAlso c_vehicledetails.RCBookReturnedDate.Value <> DateTime.MinValue Then
             paramValue = c_vehicledetails.RCBookReturnedDate
         Else
             paramValue = DBNull.Value
@@ -122,7 +122,7 @@ Public Class c_vehicleDetailsDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-        If c_vehicledetails.CreatedOn IsNot Nothing Then
+        If c_vehicledetails.CreatedOn IsNot Nothing AndAlso c_vehicledetails.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = c_vehicledetails.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -134,7 +134,7 @@ Public Class c_vehicleDetailsDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-        If c_vehicledetails.LastModifiedOn IsNot Nothing Then
+        If c_vehicledetails.LastModifiedOn IsNot Nothing AndAlso c_vehicledetails.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = c_vehicledetails.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -86,7 +86,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-            If cl_ccpcmapping.CreatedOn.HasValue Then
+            If cl_ccpcmapping.CreatedOn.HasValue AndAlso cl_ccpcmapping.CreatedOn.Value <> DateTime.MinValue Then
                 parameterValue = (cl_ccpcmapping.CreatedOn)
             Else
                 parameterValue = DBNull.Value
@@ -100,7 +100,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-            If cl_ccpcmapping.LastModifiedOn.HasValue Then
+            If cl_ccpcmapping.LastModifiedOn.HasValue AndAlso cl_ccpcmapping.LastModifiedOn.Value <> DateTime.MinValue Then
                 parameterValue = (cl_ccpcmapping.LastModifiedOn)
             Else
                 parameterValue = DBNull.Value

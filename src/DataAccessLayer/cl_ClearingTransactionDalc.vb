@@ -190,7 +190,7 @@ Namespace DataAccessLayer
 		value = DBNull.Value
             End If			
 			db.AddInParameter(cmd, db.BuildParameterName("InstrumentNumber"), DbType.String, value)
-    If cl_clearingtransaction.InstrumentDate.HasValue Then
+    If cl_clearingtransaction.InstrumentDate.HasValue AndAlso cl_clearingtransaction.InstrumentDate.Value <> DateTime.MinValue Then
 	value = cl_clearingtransaction.InstrumentDate
         Else
 	value = DBNull.Value
@@ -244,7 +244,7 @@ Namespace DataAccessLayer
 	value = DBNull.Value
             End If	
 			 db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-    If cl_clearingtransaction.CreatedOn.HasValue Then
+    If cl_clearingtransaction.CreatedOn.HasValue AndAlso cl_clearingtransaction.CreatedOn.Value <> DateTime.MinValue Then
 	value = cl_clearingtransaction.CreatedOn
         Else
 	value = DBNull.Value
@@ -256,7 +256,7 @@ Namespace DataAccessLayer
 	value = DBNull.Value
             End If	
 			 db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-    If cl_clearingtransaction.LastModifiedOn.HasValue Then
+    If cl_clearingtransaction.LastModifiedOn.HasValue AndAlso cl_clearingtransaction.LastModifiedOn.Value <> DateTime.MinValue Then
 	value = cl_clearingtransaction.LastModifiedOn
         Else
 	value = DBNull.Value

@@ -137,7 +137,7 @@ Public Class d_DepositClassificationHeadSettingDalc
             ParamValue = DBNull.Value
         End If
         _db.AddInParameter(dbCommand, _db.BuildParameterName("CreatedBy"), DbType.Int32, ParamValue)
-        If d_depositclassificationheadsetting.CreatedOn.HasValue Then
+        If d_depositclassificationheadsetting.CreatedOn.HasValue AndAlso d_depositclassificationheadsetting.CreatedOn.Value <> DateTime.MinValue Then
             ParamValue = d_depositclassificationheadsetting.CreatedOn
         Else
             ParamValue = DBNull.Value
@@ -149,7 +149,7 @@ Public Class d_DepositClassificationHeadSettingDalc
             ParamValue = DBNull.Value
         End If
         _db.AddInParameter(dbCommand, _db.BuildParameterName("LastModifiedBy"), DbType.Int32, ParamValue)
-        If d_depositclassificationheadsetting.LastModifiedOn.HasValue Then
+        If d_depositclassificationheadsetting.LastModifiedOn.HasValue AndAlso d_depositclassificationheadsetting.LastModifiedOn.Value <> DateTime.MinValue Then
             ParamValue = d_depositclassificationheadsetting.LastModifiedOn
         Else
             ParamValue = DBNull.Value

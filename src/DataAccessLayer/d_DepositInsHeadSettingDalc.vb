@@ -118,7 +118,7 @@ Public Class d_DepositInsHeadSettingDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objParam)
 
-        If d_depositinsheadsetting.CreatedOn.HasValue = True Then
+        If d_depositinsheadsetting.CreatedOn.HasValue = True AndAlso d_depositinsheadsetting.CreatedOn.Value <> DateTime.MinValue Then
             objParam = d_depositinsheadsetting.CreatedOn
         Else
             objParam = DBNull.Value
@@ -134,7 +134,7 @@ Public Class d_DepositInsHeadSettingDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objParam)
 
-        If d_depositinsheadsetting.LastModifiedOn.HasValue = True Then
+        If d_depositinsheadsetting.LastModifiedOn.HasValue = True AndAlso d_depositinsheadsetting.LastModifiedOn.Value <> DateTime.MinValue Then
             objParam = d_depositinsheadsetting.LastModifiedOn
         Else
             objParam = DBNull.Value

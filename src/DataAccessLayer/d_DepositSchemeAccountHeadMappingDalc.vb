@@ -169,7 +169,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-            If d_depositschemeaccountheadmapping.CreatedOn Is Nothing Then
+            If d_depositschemeaccountheadmapping.CreatedOn Is Nothing OrElse d_depositschemeaccountheadmapping.CreatedOn.Value = DateTime.MinValue Then
                 value = DBNull.Value
             Else
                 value = d_depositschemeaccountheadmapping.CreatedOn
@@ -183,7 +183,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-            If d_depositschemeaccountheadmapping.LastModifiedOn Is Nothing Then
+            If d_depositschemeaccountheadmapping.LastModifiedOn Is Nothing OrElse d_depositschemeaccountheadmapping.LastModifiedOn.Value = DateTime.MinValue Then
                 value = DBNull.Value
             Else
                 value = d_depositschemeaccountheadmapping.LastModifiedOn

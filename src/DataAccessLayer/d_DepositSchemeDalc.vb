@@ -218,7 +218,7 @@ Public Class d_DepositSchemeDalc
         DatabaseInstance.AddInParameter(dbCmd, DatabaseInstance.BuildParameterName("CreatedBy"), DbType.Int32, CreatedByValue)
 
         Dim CreatedOnValue As Object
-        If d_depositscheme.CreatedOn.HasValue Then
+        If d_depositscheme.CreatedOn.HasValue AndAlso d_depositscheme.CreatedOn.Value <> DateTime.MinValue Then
             CreatedOnValue = d_depositscheme.CreatedOn
         Else
             CreatedOnValue = DBNull.Value
@@ -234,7 +234,7 @@ Public Class d_DepositSchemeDalc
         DatabaseInstance.AddInParameter(dbCmd, DatabaseInstance.BuildParameterName("LastModifiedBy"), DbType.Int32, LastModifiedByValue)
 
         Dim LastModifiedOnValue As Object
-        If d_depositscheme.LastModifiedOn.HasValue Then
+        If d_depositscheme.LastModifiedOn.HasValue AndAlso d_depositscheme.LastModifiedOn.Value <> DateTime.MinValue Then
             LastModifiedOnValue = d_depositscheme.LastModifiedOn
         Else
             LastModifiedOnValue = DBNull.Value
@@ -242,7 +242,7 @@ Public Class d_DepositSchemeDalc
         DatabaseInstance.AddInParameter(dbCmd, DatabaseInstance.BuildParameterName("LastModifiedOn"), DbType.DateTime, LastModifiedOnValue)
 
         Dim EffectiveFromValue As Object
-        If d_depositscheme.EffectiveFrom.HasValue Then
+        If d_depositscheme.EffectiveFrom.HasValue AndAlso d_depositscheme.EffectiveFrom.Value <> DateTime.MinValue Then
             EffectiveFromValue = d_depositscheme.EffectiveFrom
         Else
             EffectiveFromValue = DBNull.Value
@@ -250,7 +250,7 @@ Public Class d_DepositSchemeDalc
         DatabaseInstance.AddInParameter(dbCmd, DatabaseInstance.BuildParameterName("EffectiveFrom"), DbType.DateTime, EffectiveFromValue)
 
         Dim EffectiveToValue As Object
-        If d_depositscheme.EffectiveTo.HasValue Then
+        If d_depositscheme.EffectiveTo.HasValue AndAlso d_depositscheme.EffectiveTo.Value <> DateTime.MinValue Then
             EffectiveToValue = d_depositscheme.EffectiveTo
         Else
             EffectiveToValue = DBNull.Value

@@ -178,14 +178,14 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCmd, db.BuildParameterName("PrematureInterestRate"), DbType.Decimal, paramValue)
 
-			If d_depositschemeslab.ApplicableFromDate.HasValue() Then
+			If d_depositschemeslab.ApplicableFromDate.HasValue() AndAlso d_depositschemeslab.ApplicableFromDate.Value <> DateTime.MinValue Then
 				paramValue = d_depositschemeslab.ApplicableFromDate
 			Else
 				paramValue = DBNull.Value
 			End If
 			db.AddInParameter(sqlCmd, db.BuildParameterName("ApplicableFromDate"), DbType.DateTime, paramValue)
 
-			If d_depositschemeslab.ApplicableToDate.HasValue() Then
+			If d_depositschemeslab.ApplicableToDate.HasValue() AndAlso d_depositschemeslab.ApplicableToDate.Value <> DateTime.MinValue Then
 				paramValue = d_depositschemeslab.ApplicableToDate
 			Else
 				paramValue = DBNull.Value
@@ -199,7 +199,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If d_depositschemeslab.CreatedOn.HasValue() Then
+			If d_depositschemeslab.CreatedOn.HasValue() AndAlso d_depositschemeslab.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = d_depositschemeslab.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -213,7 +213,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If d_depositschemeslab.LastModifiedOn.HasValue() Then
+			If d_depositschemeslab.LastModifiedOn.HasValue() AndAlso d_depositschemeslab.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = d_depositschemeslab.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -160,13 +160,13 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("DepositPeriod"), DbType.Int32, param)
-            If d_fd.DepositDate IsNot Nothing Then
+            If d_fd.DepositDate IsNot Nothing AndAlso d_fd.DepositDate.Value <> DateTime.MinValue Then
                 param = d_fd.DepositDate
             Else
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("DepositDate"), DbType.DateTime, param)
-            If d_fd.MaturityDate IsNot Nothing Then
+            If d_fd.MaturityDate IsNot Nothing AndAlso d_fd.MaturityDate.Value <> DateTime.MinValue Then
                 param = d_fd.MaturityDate
             Else
                 param = DBNull.Value
@@ -238,7 +238,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
-            If d_fd.CreatedOn IsNot Nothing Then
+            If d_fd.CreatedOn IsNot Nothing AndAlso d_fd.CreatedOn.Value <> DateTime.MinValue Then
                 param = d_fd.CreatedOn
             Else
                 param = DBNull.Value
@@ -250,7 +250,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedby"), DbType.Int32, param)
-            If d_fd.LastModifiedOn IsNot Nothing Then
+            If d_fd.LastModifiedOn IsNot Nothing AndAlso d_fd.LastModifiedOn.Value <> DateTime.MinValue Then
                 param = d_fd.LastModifiedOn
             Else
                 param = DBNull.Value
@@ -268,7 +268,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CalculationMethod"), DbType.Int32, param)
-            If d_fd.GraceDate IsNot Nothing Then
+            If d_fd.GraceDate IsNot Nothing AndAlso d_fd.GraceDate.Value <> DateTime.MinValue Then
                 param = d_fd.GraceDate
             Else
                 param = DBNull.Value

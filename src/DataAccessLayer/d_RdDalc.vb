@@ -163,14 +163,14 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(command, db.BuildParameterName("InstallmentFreeqency"), DbType.Int32, value)
 
-            If d_rd.LastInstallmentPaidDate.HasValue Then
+            If d_rd.LastInstallmentPaidDate.HasValue AndAlso d_rd.LastInstallmentPaidDate.Value <> DateTime.MinValue Then
                 value = d_rd.LastInstallmentPaidDate
             Else
                 value = DBNull.Value
             End If
             db.AddInParameter(command, db.BuildParameterName("LastInstallmentPaidDate"), DbType.DateTime, value)
 
-            If d_rd.MaturityDate.HasValue Then
+            If d_rd.MaturityDate.HasValue AndAlso d_rd.MaturityDate.Value <> DateTime.MinValue Then
                 value = d_rd.MaturityDate
             Else
                 value = DBNull.Value
@@ -219,7 +219,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-            If d_rd.CreatedOn.HasValue Then
+            If d_rd.CreatedOn.HasValue AndAlso d_rd.CreatedOn.Value <> DateTime.MinValue Then
                 value = d_rd.CreatedOn
             Else
                 value = DBNull.Value
@@ -233,7 +233,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-            If d_rd.LastModifiedOn.HasValue Then
+            If d_rd.LastModifiedOn.HasValue AndAlso d_rd.LastModifiedOn.Value <> DateTime.MinValue Then
                 value = d_rd.LastModifiedOn
             Else
                 value = DBNull.Value

@@ -141,7 +141,7 @@ Public Class d_TDSCategoryWiseSettingDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, valueAsObject)
 
-        If d_tdscategorywisesetting.CreatedOn.HasValue Then
+        If d_tdscategorywisesetting.CreatedOn.HasValue AndAlso d_tdscategorywisesetting.CreatedOn.Value <> DateTime.MinValue Then
             valueAsObject = d_tdscategorywisesetting.CreatedOn
         Else
             valueAsObject = DBNull.Value
@@ -157,7 +157,7 @@ Public Class d_TDSCategoryWiseSettingDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, valueAsObject)
 
-        If d_tdscategorywisesetting.LastModifiedOn.HasValue Then
+        If d_tdscategorywisesetting.LastModifiedOn.HasValue AndAlso d_tdscategorywisesetting.LastModifiedOn.Value <> DateTime.MinValue Then
             valueAsObject = d_tdscategorywisesetting.LastModifiedOn
         Else
             valueAsObject = DBNull.Value

@@ -128,7 +128,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, paramValue)
 
 			
-            If d_tds.FromDate IsNot Nothing Then
+            If d_tds.FromDate IsNot Nothing AndAlso d_tds.FromDate.Value <> DateTime.MinValue Then
                 paramValue = d_tds.FromDate
             Else
                 paramValue = System.DBNull.Value
@@ -136,7 +136,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, paramValue)
 
 			
-            If d_tds.ToDate IsNot Nothing Then
+            If d_tds.ToDate IsNot Nothing AndAlso d_tds.ToDate.Value <> DateTime.MinValue Then
                 paramValue = d_tds.ToDate
             Else
                 paramValue = System.DBNull.Value

@@ -103,7 +103,7 @@ Public Class de_AgentClientOpAmtDalc
         dbase.AddInParameter(dbcmd, dbase.BuildParameterName("AgentClientId"), DbType.Int32, paramAgentClientId)
 
         Dim paramTransactionDate As Object
-        If de_agentclientopamt.TransactionDate.HasValue Then
+        If de_agentclientopamt.TransactionDate.HasValue AndAlso de_agentclientopamt.TransactionDate.Value <> DateTime.MinValue Then
             paramTransactionDate = de_agentclientopamt.TransactionDate
         Else
             paramTransactionDate = DBNull.Value
@@ -151,7 +151,7 @@ Public Class de_AgentClientOpAmtDalc
         dbase.AddInParameter(dbcmd, dbase.BuildParameterName("CreatedBy"), DbType.Int32, paramCreatedBy)
 
         Dim paramCreatedOn As Object
-        If de_agentclientopamt.CreatedOn.HasValue Then
+        If de_agentclientopamt.CreatedOn.HasValue AndAlso de_agentclientopamt.CreatedOn.Value <> DateTime.MinValue Then
             paramCreatedOn = de_agentclientopamt.CreatedOn
         Else
             paramCreatedOn = DBNull.Value
@@ -167,7 +167,7 @@ Public Class de_AgentClientOpAmtDalc
         dbase.AddInParameter(dbcmd, dbase.BuildParameterName("LastModifiedBy"), DbType.Int32, paramLastModifiedBy)
 
         Dim paramLastModifiedOn As Object
-        If de_agentclientopamt.LastModifiedOn.HasValue Then
+        If de_agentclientopamt.LastModifiedOn.HasValue AndAlso de_agentclientopamt.LastModifiedOn.Value <> DateTime.MinValue Then
             paramLastModifiedOn = de_agentclientopamt.LastModifiedOn
         Else
             paramLastModifiedOn = DBNull.Value

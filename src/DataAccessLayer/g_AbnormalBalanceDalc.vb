@@ -94,7 +94,7 @@ Public Class g_AbnormalBalanceDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("AccountHeadId"), DbType.Int32, tmpObject)
 
 
-		If g_abnormalbalance.AsOnDate IsNot Nothing Then
+		If g_abnormalbalance.AsOnDate IsNot Nothing AndAlso g_abnormalbalance.AsOnDate.Value <> DateTime.MinValue Then
 			tmpObject = g_abnormalbalance.AsOnDate
 		Else
 			tmpObject = DBNull.Value
@@ -117,7 +117,7 @@ Public Class g_AbnormalBalanceDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpObject)
 
 
-		If g_abnormalbalance.CreatedOn IsNot Nothing Then
+		If g_abnormalbalance.CreatedOn IsNot Nothing AndAlso g_abnormalbalance.CreatedOn.Value <> DateTime.MinValue Then
 			tmpObject = g_abnormalbalance.CreatedOn
 		Else
 			tmpObject = DBNull.Value
@@ -133,7 +133,7 @@ Public Class g_AbnormalBalanceDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, tmpObject)
 
 
-		If g_abnormalbalance.LastModifiedOn IsNot Nothing Then
+		If g_abnormalbalance.LastModifiedOn IsNot Nothing AndAlso g_abnormalbalance.LastModifiedOn.Value <> DateTime.MinValue Then
 			tmpObject = g_abnormalbalance.LastModifiedOn
 		Else
 			tmpObject = DBNull.Value

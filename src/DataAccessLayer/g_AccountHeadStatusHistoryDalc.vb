@@ -129,7 +129,7 @@ Namespace DataAccessLayer
 				paramValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("IsActive"), DbType.Boolean, paramValue)
-			If g_accountheadstatushistory.StatusChangeDate.HasValue Then
+			If g_accountheadstatushistory.StatusChangeDate.HasValue AndAlso g_accountheadstatushistory.StatusChangeDate.Value <> DateTime.MinValue Then
 				paramValue = g_accountheadstatushistory.StatusChangeDate
 			Else
 				paramValue = DBNull.Value

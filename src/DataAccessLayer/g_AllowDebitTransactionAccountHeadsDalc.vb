@@ -117,7 +117,7 @@ Namespace DataAccessLayer
             End If
             database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, objParam)
 
-            If g_allowdebittransactionaccountheads.CreatedOn.HasValue Then
+            If g_allowdebittransactionaccountheads.CreatedOn.HasValue AndAlso g_allowdebittransactionaccountheads.CreatedOn.Value <> DateTime.MinValue Then
                 objParam = (g_allowdebittransactionaccountheads.CreatedOn)
             Else
                 objParam = DBNull.Value
@@ -131,7 +131,7 @@ Namespace DataAccessLayer
             End If
             database.AddInParameter(dbCommand, database.BuildParameterName("LastModifyBy"), DbType.Int32, objParam)
 
-            If g_allowdebittransactionaccountheads.LastModifiedOn.HasValue Then
+            If g_allowdebittransactionaccountheads.LastModifiedOn.HasValue AndAlso g_allowdebittransactionaccountheads.LastModifiedOn.Value <> DateTime.MinValue Then
                 objParam = (g_allowdebittransactionaccountheads.LastModifiedOn)
             Else
                 objParam = DBNull.Value

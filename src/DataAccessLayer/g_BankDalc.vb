@@ -106,7 +106,7 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-            If (g_bank.CreatedOn.HasValue) Then
+            If (g_bank.CreatedOn.HasValue AndAlso g_bank.CreatedOn.Value <> DateTime.MinValue) Then
                 value = g_bank.CreatedOn
             Else
                 value = DBNull.Value
@@ -118,7 +118,7 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-            If (g_bank.LastModifiedOn.HasValue) Then
+            If (g_bank.LastModifiedOn.HasValue AndAlso g_bank.LastModifiedOn.Value <> DateTime.MinValue) Then
                 value = g_bank.LastModifiedOn
             Else
                 value = DBNull.Value

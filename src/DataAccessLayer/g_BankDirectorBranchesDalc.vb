@@ -101,7 +101,7 @@ Public Class g_BankDirectorBranchesDalc
             objvalue = DBNull.Value
         End If
         db.AddInParameter(insertCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objvalue)
-        If g_bankdirectorbranches.CreatedOn.HasValue Then
+        If g_bankdirectorbranches.CreatedOn.HasValue AndAlso g_bankdirectorbranches.CreatedOn.Value <> DateTime.MinValue Then
             objvalue = g_bankdirectorbranches.CreatedOn
         Else
             objvalue = DBNull.Value
@@ -113,7 +113,7 @@ Public Class g_BankDirectorBranchesDalc
             objvalue = DBNull.Value
         End If
         db.AddInParameter(insertCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objvalue)
-        If g_bankdirectorbranches.LastModifiedOn.HasValue Then
+        If g_bankdirectorbranches.LastModifiedOn.HasValue AndAlso g_bankdirectorbranches.LastModifiedOn.Value <> DateTime.MinValue Then
             objvalue = g_bankdirectorbranches.LastModifiedOn
         Else
             objvalue = DBNull.Value

@@ -121,7 +121,7 @@ Public Class g_BankDirectorsDalc
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, createdby)
 		Dim createdon As Object
 
-		If Not (g_bankdirectors.CreatedOn Is Nothing) Then
+		If Not (g_bankdirectors.CreatedOn Is Nothing) AndAlso g_bankdirectors.CreatedOn.Value <> DateTime.MinValue Then
 			createdon = g_bankdirectors.CreatedOn
 		Else
 			createdon = DBNull.Value
@@ -137,7 +137,7 @@ Public Class g_BankDirectorsDalc
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, lastmodifiedby)
 		Dim lastmodifiedon As Object
 
-		If Not (g_bankdirectors.LastModifiedOn Is Nothing) Then
+		If Not (g_bankdirectors.LastModifiedOn Is Nothing) AndAlso g_bankdirectors.LastModifiedOn.Value <> DateTime.MinValue Then
 			lastmodifiedon = g_bankdirectors.LastModifiedOn
 		Else
 			lastmodifiedon = DBNull.Value
@@ -145,7 +145,7 @@ Public Class g_BankDirectorsDalc
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, lastmodifiedon)
 		Dim workperiodstartdate As Object
 
-		If Not (g_bankdirectors.WorkPeriodStartDate Is Nothing) Then
+		If Not (g_bankdirectors.WorkPeriodStartDate Is Nothing) AndAlso g_bankdirectors.WorkPeriodStartDate.Value <> DateTime.MinValue Then
 			workperiodstartdate = g_bankdirectors.WorkPeriodStartDate
 		Else
 			workperiodstartdate = DBNull.Value
@@ -153,7 +153,7 @@ Public Class g_BankDirectorsDalc
 		db.AddInParameter(cmd, db.BuildParameterName("WorkPeriodStartDate"), DbType.DateTime, workperiodstartdate)
 		Dim workperiodenddate As Object
 
-		If Not (g_bankdirectors.WorkPeriodEndDate Is Nothing) Then
+		If Not (g_bankdirectors.WorkPeriodEndDate Is Nothing) AndAlso g_bankdirectors.WorkPeriodEndDate.Value <> DateTime.MinValue Then
 			workperiodenddate = g_bankdirectors.WorkPeriodEndDate
 		Else
 			workperiodenddate = DBNull.Value

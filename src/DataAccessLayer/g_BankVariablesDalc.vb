@@ -164,7 +164,7 @@ Public Class g_BankVariablesDalc
         End If
 
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-        If g_bankvariables.CreatedOn.HasValue Then
+        If g_bankvariables.CreatedOn.HasValue AndAlso g_bankvariables.CreatedOn.Value <> DateTime.MinValue Then
             objectValue = g_bankvariables.CreatedOn
         Else
             objectValue = DBNull.Value
@@ -178,7 +178,7 @@ Public Class g_BankVariablesDalc
         End If
 
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
-        If g_bankvariables.LastModifiedOn.HasValue Then
+        If g_bankvariables.LastModifiedOn.HasValue AndAlso g_bankvariables.LastModifiedOn.Value <> DateTime.MinValue Then
             objectValue = g_bankvariables.LastModifiedOn
         Else
             objectValue = DBNull.Value

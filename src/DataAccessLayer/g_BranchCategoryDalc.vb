@@ -76,7 +76,7 @@ Namespace DataAccessLayer
 				paramValue = DBNull.Value
 			End If
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-			If g_branchcategory.CreatedOn.HasValue = True Then
+			If g_branchcategory.CreatedOn.HasValue = True AndAlso g_branchcategory.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = g_branchcategory.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -88,7 +88,7 @@ Namespace DataAccessLayer
 				paramValue = DBNull.Value
 			End If
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-			If g_branchcategory.LastModifiedOn.HasValue = True Then
+			If g_branchcategory.LastModifiedOn.HasValue = True AndAlso g_branchcategory.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = g_branchcategory.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -129,7 +129,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"),DbType.Int32, objectValue)
 
-			If g_branchvariables.CreatedOn IsNot Nothing Then
+			If g_branchvariables.CreatedOn IsNot Nothing AndAlso g_branchvariables.CreatedOn.Value <> DateTime.MinValue Then
 			objectValue = g_branchvariables.CreatedOn
 			Else
 				objectValue = DBNull.Value
@@ -145,7 +145,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastmodifiedBy"),DbType.Int32, objectValue)
 
-			If g_branchvariables.LastModifiedOn IsNot Nothing Then
+			If g_branchvariables.LastModifiedOn IsNot Nothing AndAlso g_branchvariables.LastModifiedOn.Value <> DateTime.MinValue Then
 			objectValue = g_branchvariables.LastModifiedOn
 			Else
 				objectValue = DBNull.Value

@@ -106,7 +106,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-            If g_budgetcategory.CreatedOn.HasValue Then
+            If g_budgetcategory.CreatedOn.HasValue AndAlso g_budgetcategory.CreatedOn.Value <> DateTime.MinValue Then
                 value = g_budgetcategory.CreatedOn
             Else
                 value = DBNull.Value
@@ -120,7 +120,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-            If g_budgetcategory.LastModifiedOn.HasValue Then
+            If g_budgetcategory.LastModifiedOn.HasValue AndAlso g_budgetcategory.LastModifiedOn.Value <> DateTime.MinValue Then
                 value = g_budgetcategory.LastModifiedOn
             Else
                 value = DBNull.Value

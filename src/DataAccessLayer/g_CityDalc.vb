@@ -165,7 +165,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If g_city.CreatedOn IsNot Nothing Then
+            If g_city.CreatedOn IsNot Nothing AndAlso g_city.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = g_city.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -179,7 +179,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
 
-            If g_city.LastModifiedOn IsNot Nothing Then
+            If g_city.LastModifiedOn IsNot Nothing AndAlso g_city.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = g_city.LastModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -186,7 +186,7 @@ Public Class g_ClientDocMapDalc
             o_ClientDocMapId = DBNull.Value
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, o_ClientDocMapId)
-        If g_clientdocmap.CreatedOn IsNot Nothing Then
+        If g_clientdocmap.CreatedOn IsNot Nothing AndAlso g_clientdocmap.CreatedOn.Value <> DateTime.MinValue Then
             o_ClientDocMapId = g_clientdocmap.CreatedOn
         Else
             o_ClientDocMapId = DBNull.Value
@@ -198,19 +198,19 @@ Public Class g_ClientDocMapDalc
             o_ClientDocMapId = DBNull.Value
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, o_ClientDocMapId)
-        If g_clientdocmap.LastModifiedOn IsNot Nothing Then
+        If g_clientdocmap.LastModifiedOn IsNot Nothing AndAlso g_clientdocmap.LastModifiedOn.Value <> DateTime.MinValue Then
             o_ClientDocMapId = g_clientdocmap.LastModifiedOn
         Else
             o_ClientDocMapId = DBNull.Value
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedOn"), DbType.DateTime, o_ClientDocMapId)
-        If g_clientdocmap.ExpiryDate IsNot Nothing Then
+        If g_clientdocmap.ExpiryDate IsNot Nothing AndAlso g_clientdocmap.ExpiryDate.Value <> DateTime.MinValue Then
             o_ClientDocMapId = g_clientdocmap.ExpiryDate
         Else
             o_ClientDocMapId = DBNull.Value
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("ExpiryDate"), DbType.DateTime, o_ClientDocMapId)
-        If g_clientdocmap.IssueDate IsNot Nothing Then
+        If g_clientdocmap.IssueDate IsNot Nothing AndAlso g_clientdocmap.IssueDate.Value <> DateTime.MinValue Then
             o_ClientDocMapId = g_clientdocmap.IssueDate
         Else
             o_ClientDocMapId = DBNull.Value

@@ -134,7 +134,7 @@ Public Class g_DeductMinBalHeadMapDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If g_deductminbalheadmap.CreatedOn.HasValue Then
+        If g_deductminbalheadmap.CreatedOn.HasValue AndAlso g_deductminbalheadmap.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = g_deductminbalheadmap.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -150,7 +150,7 @@ Public Class g_DeductMinBalHeadMapDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If g_deductminbalheadmap.LastModifiedOn.HasValue Then
+        If g_deductminbalheadmap.LastModifiedOn.HasValue AndAlso g_deductminbalheadmap.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = g_deductminbalheadmap.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -113,7 +113,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(command, db.BuildParameterName("Status"), DbType.String, paramValue)
 
-            If g_designation.StatusDate IsNot Nothing Then
+            If g_designation.StatusDate IsNot Nothing AndAlso g_designation.StatusDate.Value <> DateTime.MinValue Then
                 paramValue = g_designation.StatusDate
             Else
                 paramValue = DBNull.Value
@@ -129,7 +129,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If g_designation.CreatedOn IsNot Nothing Then
+            If g_designation.CreatedOn IsNot Nothing AndAlso g_designation.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = g_designation.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -145,7 +145,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If g_designation.LastModifiedOn IsNot Nothing Then
+            If g_designation.LastModifiedOn IsNot Nothing AndAlso g_designation.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = g_designation.LastModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -133,7 +133,7 @@ Public Class g_EventLogDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("ModuleId"), DbType.Int32, objValue)
 
 
-        If g_eventlog.TimeStamp.HasValue Then
+        If g_eventlog.TimeStamp.HasValue AndAlso g_eventlog.TimeStamp.Value <> DateTime.MinValue Then
             objValue = g_eventlog.TimeStamp
         Else
             objValue = DBNull.Value
@@ -156,7 +156,7 @@ Public Class g_EventLogDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
 
-        If g_eventlog.CreatedOn.HasValue Then
+        If g_eventlog.CreatedOn.HasValue AndAlso g_eventlog.CreatedOn.Value <> DateTime.MinValue Then
             objValue = g_eventlog.CreatedOn
         Else
             objValue = DBNull.Value
@@ -172,7 +172,7 @@ Public Class g_EventLogDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("ModifiedBy"), DbType.Int32, objValue)
 
 
-        If g_eventlog.ModifiedOn.HasValue Then
+        If g_eventlog.ModifiedOn.HasValue AndAlso g_eventlog.ModifiedOn.Value <> DateTime.MinValue Then
             objValue = g_eventlog.ModifiedOn
         Else
             objValue = DBNull.Value

@@ -124,11 +124,11 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("Tag"), DbType.String, objTag)
 			Dim objCreatedBy As Object = If((g_formaccountheadmapping.CreatedBy IsNot Nothing), CObj(g_formaccountheadmapping.CreatedBy), DBNull.Value)
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objCreatedBy)
-			Dim objCreatedOn As Object = If((g_formaccountheadmapping.CreatedOn IsNot Nothing), CObj(g_formaccountheadmapping.CreatedOn), DBNull.Value)
+			Dim objCreatedOn As Object = If((g_formaccountheadmapping.CreatedOn IsNot Nothing AndAlso g_formaccountheadmapping.CreatedOn.Value <> DateTime.MinValue), CObj(g_formaccountheadmapping.CreatedOn), DBNull.Value)
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, objCreatedOn)
 			Dim objLastModifyBy As Object = If((g_formaccountheadmapping.LastModifyBy IsNot Nothing), CObj(g_formaccountheadmapping.LastModifyBy), DBNull.Value)
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, objLastModifyBy)
-			Dim objLastModifiedOn As Object = If((g_formaccountheadmapping.LastModifiedOn IsNot Nothing), CObj(g_formaccountheadmapping.LastModifiedOn), DBNull.Value)
+			Dim objLastModifiedOn As Object = If((g_formaccountheadmapping.LastModifiedOn IsNot Nothing AndAlso g_formaccountheadmapping.LastModifiedOn.Value <> DateTime.MinValue), CObj(g_formaccountheadmapping.LastModifiedOn), DBNull.Value)
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, objLastModifiedOn)
 			Try
 				If transaction Is Nothing Then

@@ -149,7 +149,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("ExtCounterId"), DbType.Int32, deterExtCounterId)
             Dim deterTransactionDate As Object
-            If g_glentryextcounter.TransactionDate IsNot Nothing Then
+            If g_glentryextcounter.TransactionDate IsNot Nothing AndAlso g_glentryextcounter.TransactionDate.Value <> DateTime.MinValue Then
                 deterTransactionDate = g_glentryextcounter.TransactionDate
             Else
                 deterTransactionDate = DBNull.Value
@@ -198,7 +198,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, deterCreatedBy)
             Dim deterCreatedOn As Object
-            If g_glentryextcounter.CreatedOn IsNot Nothing Then
+            If g_glentryextcounter.CreatedOn IsNot Nothing AndAlso g_glentryextcounter.CreatedOn.Value <> DateTime.MinValue Then
                 deterCreatedOn = g_glentryextcounter.CreatedOn
             Else
                 deterCreatedOn = DBNull.Value
@@ -212,7 +212,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, deterLastModifiedBy)
             Dim deterLastModifiedOn As Object
-            If g_glentryextcounter.LastModifiedOn IsNot Nothing Then
+            If g_glentryextcounter.LastModifiedOn IsNot Nothing AndAlso g_glentryextcounter.LastModifiedOn.Value <> DateTime.MinValue Then
                 deterLastModifiedOn = g_glentryextcounter.LastModifiedOn
             Else
                 deterLastModifiedOn = DBNull.Value

@@ -87,7 +87,7 @@ Namespace DataAccessLayer
           End If
           database.AddInParameter(cmd, database.BuildParameterName("ExtCounterId"), DbType.Int32, paramValue)
 
-          If g_glopbalextcounter.OpeningBalanceDate IsNot Nothing Then
+          If g_glopbalextcounter.OpeningBalanceDate IsNot Nothing AndAlso g_glopbalextcounter.OpeningBalanceDate.Value <> DateTime.MinValue Then
                paramValue = g_glopbalextcounter.OpeningBalanceDate
           Else
                paramValue = DBNull.Value
@@ -129,7 +129,7 @@ Namespace DataAccessLayer
           End If
           database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-          If g_glopbalextcounter.CreatedOn IsNot Nothing Then
+          If g_glopbalextcounter.CreatedOn IsNot Nothing AndAlso g_glopbalextcounter.CreatedOn.Value <> DateTime.MinValue Then
                paramValue = g_glopbalextcounter.CreatedOn
           Else
                paramValue = DBNull.Value
@@ -143,7 +143,7 @@ Namespace DataAccessLayer
           End If
           database.AddInParameter(cmd, database.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-          If g_glopbalextcounter.LastModifiedOn IsNot Nothing Then
+          If g_glopbalextcounter.LastModifiedOn IsNot Nothing AndAlso g_glopbalextcounter.LastModifiedOn.Value <> DateTime.MinValue Then
                paramValue = g_glopbalextcounter.LastModifiedOn
           Else
                paramValue = DBNull.Value

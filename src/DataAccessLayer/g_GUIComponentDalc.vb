@@ -136,7 +136,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpObj)
 
-            If g_guicomponent.CreatedOn IsNot Nothing Then
+            If g_guicomponent.CreatedOn IsNot Nothing AndAlso g_guicomponent.CreatedOn.Value <> DateTime.MinValue Then
                 tmpObj = g_guicomponent.CreatedOn
             Else
                 tmpObj = DBNull.Value
@@ -150,7 +150,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpObj)
 
-            If g_guicomponent.LastModifiedOn IsNot Nothing Then
+            If g_guicomponent.LastModifiedOn IsNot Nothing AndAlso g_guicomponent.LastModifiedOn.Value <> DateTime.MinValue Then
                 tmpObj = g_guicomponent.LastModifiedOn
             Else
                 tmpObj = DBNull.Value

@@ -194,7 +194,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("NationalityCode"), DbType.Int32, value)
 
-            If g_globalclient.ClientOpDate.HasValue Then
+            If g_globalclient.ClientOpDate.HasValue AndAlso g_globalclient.ClientOpDate.Value <> DateTime.MinValue Then
                 value = g_globalclient.ClientOpDate
             Else
                 value = DBNull.Value
@@ -202,7 +202,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("ClientOpDate"), DbType.DateTime, value)
 
-            If g_globalclient.DateOfBirth.HasValue Then
+            If g_globalclient.DateOfBirth.HasValue AndAlso g_globalclient.DateOfBirth.Value <> DateTime.MinValue Then
                 value = g_globalclient.DateOfBirth
             Else
                 value = DBNull.Value
@@ -402,7 +402,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-            If g_globalclient.CreatedOn.HasValue Then
+            If g_globalclient.CreatedOn.HasValue AndAlso g_globalclient.CreatedOn.Value <> DateTime.MinValue Then
                 value = g_globalclient.CreatedOn
             Else
                 value = DBNull.Value
@@ -418,7 +418,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-            If g_globalclient.LastModifiedOn.HasValue Then
+            If g_globalclient.LastModifiedOn.HasValue AndAlso g_globalclient.LastModifiedOn.Value <> DateTime.MinValue Then
                 value = g_globalclient.LastModifiedOn
             Else
                 value = DBNull.Value
@@ -506,7 +506,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("IsPanCardCopyAttached"), DbType.Boolean, value)
 
-            If g_globalclient.RegDate.HasValue Then
+            If g_globalclient.RegDate.HasValue AndAlso g_globalclient.RegDate.Value <> DateTime.MinValue Then
                 value = g_globalclient.RegDate
             Else
                 value = DBNull.Value

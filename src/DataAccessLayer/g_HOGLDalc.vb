@@ -87,7 +87,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("AccountHeadId"), DbType.Int32, insertParameterValue)
 
-			If g_hogl.AsOnDate.HasValue Then
+			If g_hogl.AsOnDate.HasValue AndAlso g_hogl.AsOnDate.Value <> DateTime.MinValue Then
 				insertParameterValue = g_hogl.AsOnDate
 			Else
 				insertParameterValue = DBNull.Value
@@ -108,7 +108,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, insertParameterValue)
 
-			If g_hogl.CreatedOn.HasValue Then
+			If g_hogl.CreatedOn.HasValue AndAlso g_hogl.CreatedOn.Value <> DateTime.MinValue Then
 				insertParameterValue = g_hogl.CreatedOn
 			Else
 				insertParameterValue = DBNull.Value
@@ -122,7 +122,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, insertParameterValue)
 
-			If g_hogl.LastModifiedOn.HasValue Then
+			If g_hogl.LastModifiedOn.HasValue AndAlso g_hogl.LastModifiedOn.Value <> DateTime.MinValue Then
 				insertParameterValue = g_hogl.LastModifiedOn
 			Else
 				insertParameterValue = DBNull.Value

@@ -179,7 +179,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-            If g_inventorycategory.CreatedOn IsNot Nothing Then
+            If g_inventorycategory.CreatedOn IsNot Nothing AndAlso g_inventorycategory.CreatedOn.Value <> DateTime.MinValue Then
                 o = g_inventorycategory.CreatedOn
             Else
                 o = DBNull.Value
@@ -193,7 +193,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-            If g_inventorycategory.LastModifiedOn IsNot Nothing Then
+            If g_inventorycategory.LastModifiedOn IsNot Nothing AndAlso g_inventorycategory.LastModifiedOn.Value <> DateTime.MinValue Then
                 o = g_inventorycategory.LastModifiedOn
             Else
                 o = DBNull.Value

@@ -136,7 +136,7 @@ Public Class g_LGADalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, fieldValue)
 
 
-		fieldValue = If(g_lga.CreatedOn IsNot Nothing, g_lga.CreatedOn, DBNull.Value)
+		fieldValue = If(g_lga.CreatedOn IsNot Nothing AndAlso g_lga.CreatedOn.Value <> DateTime.MinValue, g_lga.CreatedOn, DBNull.Value)
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, fieldValue)
 
 
@@ -144,7 +144,7 @@ Public Class g_LGADalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, fieldValue)
 
 
-		fieldValue = If(g_lga.LastModifiedOn IsNot Nothing, g_lga.LastModifiedOn, DBNull.Value)
+		fieldValue = If(g_lga.LastModifiedOn IsNot Nothing AndAlso g_lga.LastModifiedOn.Value <> DateTime.MinValue, g_lga.LastModifiedOn, DBNull.Value)
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, fieldValue)
 
 		Try

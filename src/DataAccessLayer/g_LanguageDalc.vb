@@ -109,7 +109,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
             ' Add parameter to command object
-            If g_language.CreatedOn.HasValue Then
+            If g_language.CreatedOn.HasValue AndAlso g_language.CreatedOn.Value <> DateTime.MinValue Then
                 o = g_language.CreatedOn
             Else
                 o = DBNull.Value
@@ -125,7 +125,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
             ' Add parameter to command object
-            If g_language.LastModifiedOn.HasValue Then
+            If g_language.LastModifiedOn.HasValue AndAlso g_language.LastModifiedOn.Value <> DateTime.MinValue Then
                 o = g_language.LastModifiedOn
             Else
                 o = DBNull.Value

@@ -157,7 +157,7 @@ Public Class g_NonIndiClientDocMapDalc
 			val = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-		If (g_nonindiclientdocmap.CreatedOn IsNot Nothing) Then
+		If (g_nonindiclientdocmap.CreatedOn IsNot Nothing AndAlso g_nonindiclientdocmap.CreatedOn.Value <> DateTime.MinValue) Then
 			val = g_nonindiclientdocmap.CreatedOn
 		Else
 			val = DBNull.Value
@@ -169,7 +169,7 @@ Public Class g_NonIndiClientDocMapDalc
 			val = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-		If (g_nonindiclientdocmap.LastModifiedOn IsNot Nothing) Then
+		If (g_nonindiclientdocmap.LastModifiedOn IsNot Nothing AndAlso g_nonindiclientdocmap.LastModifiedOn.Value <> DateTime.MinValue) Then
 			val = g_nonindiclientdocmap.LastModifiedOn
 		Else
 			val = DBNull.Value

@@ -133,7 +133,7 @@ Public Class g_NonIndiClientTypeDalc
             value = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-        If (g_nonindiclienttype.CreatedOn.HasValue) Then
+        If (g_nonindiclienttype.CreatedOn.HasValue AndAlso g_nonindiclienttype.CreatedOn.Value <> DateTime.MinValue) Then
             value = g_nonindiclienttype.CreatedOn
         Else
             value = DBNull.Value
@@ -145,7 +145,7 @@ Public Class g_NonIndiClientTypeDalc
             value = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-        If (g_nonindiclienttype.LastModifiedOn.HasValue) Then
+        If (g_nonindiclienttype.LastModifiedOn.HasValue AndAlso g_nonindiclienttype.LastModifiedOn.Value <> DateTime.MinValue) Then
             value = g_nonindiclienttype.LastModifiedOn
         Else
             value = DBNull.Value

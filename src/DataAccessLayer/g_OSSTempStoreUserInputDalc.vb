@@ -121,7 +121,7 @@ Public Class g_OSSTempStoreUserInputDalc
         End If
         db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
         
-        If g_osstempstoreuserinput.CreatedOn Is Nothing Then
+        If g_osstempstoreuserinput.CreatedOn Is Nothing OrElse g_osstempstoreuserinput.CreatedOn.Value = DateTime.MinValue Then
             paramValue = DBNull.Value
         Else
             paramValue = g_osstempstoreuserinput.CreatedOn
@@ -135,7 +135,7 @@ Public Class g_OSSTempStoreUserInputDalc
         End If
         db.AddInParameter(dbCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
         
-        If g_osstempstoreuserinput.LastModifiedOn Is Nothing Then
+        If g_osstempstoreuserinput.LastModifiedOn Is Nothing OrElse g_osstempstoreuserinput.LastModifiedOn.Value = DateTime.MinValue Then
             paramValue = DBNull.Value
         Else
             paramValue = g_osstempstoreuserinput.LastModifiedOn

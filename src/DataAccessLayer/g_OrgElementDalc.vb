@@ -156,7 +156,7 @@ Public Class g_OrgElementDalc
         End If
 
         db.AddInParameter(cmd, db.BuildParameterName("Name"), DbType.String, objparam)
-        If g_orgelement.OpeningDate.HasValue = True Then
+        If g_orgelement.OpeningDate.HasValue = True AndAlso g_orgelement.OpeningDate.Value <> DateTime.MinValue Then
             objparam = g_orgelement.OpeningDate
         Else
             objparam = DBNull.Value
@@ -170,7 +170,7 @@ Public Class g_OrgElementDalc
         End If
 
         db.AddInParameter(cmd, db.BuildParameterName("Status"), DbType.Int32, objparam)
-        If g_orgelement.StatusDate.HasValue = True Then
+        If g_orgelement.StatusDate.HasValue = True AndAlso g_orgelement.StatusDate.Value <> DateTime.MinValue Then
             objparam = g_orgelement.StatusDate
         Else
             objparam = DBNull.Value
@@ -191,7 +191,7 @@ Public Class g_OrgElementDalc
         End If
 
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objparam)
-        If g_orgelement.CreatedOn.HasValue = True Then
+        If g_orgelement.CreatedOn.HasValue = True AndAlso g_orgelement.CreatedOn.Value <> DateTime.MinValue Then
             objparam = g_orgelement.CreatedOn
         Else
             objparam = DBNull.Value
@@ -205,7 +205,7 @@ Public Class g_OrgElementDalc
         End If
 
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objparam)
-        If g_orgelement.LastModifiedOn.HasValue = True Then
+        If g_orgelement.LastModifiedOn.HasValue = True AndAlso g_orgelement.LastModifiedOn.Value <> DateTime.MinValue Then
             objparam = g_orgelement.LastModifiedOn
         Else
             objparam = DBNull.Value

@@ -137,7 +137,7 @@ Public Class g_OrgElementTypeDalc
 
 
 	'CreatedOn
-	paramValue = If(g_orgelementtype.CreatedOn IsNot Nothing, g_orgelementtype.CreatedOn, Convert.DBNull)
+	paramValue = If(g_orgelementtype.CreatedOn IsNot Nothing AndAlso g_orgelementtype.CreatedOn.Value <> DateTime.MinValue, g_orgelementtype.CreatedOn, Convert.DBNull)
 	db.AddInParameter(cmd, db.BuildParameterName("CreatedOn"), DbType.DateTime, paramValue)
 
 
@@ -147,7 +147,7 @@ Public Class g_OrgElementTypeDalc
 
 
 	'LastModifiedOn
-	paramValue = If(g_orgelementtype.LastModifiedOn IsNot Nothing, g_orgelementtype.LastModifiedOn, Convert.DBNull)
+	paramValue = If(g_orgelementtype.LastModifiedOn IsNot Nothing AndAlso g_orgelementtype.LastModifiedOn.Value <> DateTime.MinValue, g_orgelementtype.LastModifiedOn, Convert.DBNull)
 	db.AddInParameter(cmd, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, paramValue)
 
 	 Try

@@ -112,7 +112,7 @@ Namespace DataAccessLayer
             cmd = db.GetSqlStringCommand(strSQL.ToString())
             
             Dim objFromDate As Object 
-            If g_plr.FromDate.HasValue Then
+            If g_plr.FromDate.HasValue AndAlso g_plr.FromDate.Value <> DateTime.MinValue Then
                 objFromDate = g_plr.FromDate
             Else
                 objFromDate = DBNull.Value
@@ -120,7 +120,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("FromDate"), DbType.DateTime, objFromDate)
 
             Dim objToDate As Object 
-            If g_plr.ToDate.HasValue Then
+            If g_plr.ToDate.HasValue AndAlso g_plr.ToDate.Value <> DateTime.MinValue Then
                 objToDate = g_plr.ToDate
             Else
                 objToDate = DBNull.Value
@@ -144,7 +144,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objCreatedBy)
 
             Dim objCreatedOn As Object 
-            If g_plr.CreatedOn.HasValue Then
+            If g_plr.CreatedOn.HasValue AndAlso g_plr.CreatedOn.Value <> DateTime.MinValue Then
                 objCreatedOn = g_plr.CreatedOn
             Else
                 objCreatedOn = DBNull.Value
@@ -160,7 +160,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objLastModifiedBy)
 
             Dim objLastModifiedOn As Object 
-            If g_plr.LastModifiedOn.HasValue Then
+            If g_plr.LastModifiedOn.HasValue AndAlso g_plr.LastModifiedOn.Value <> DateTime.MinValue Then
                 objLastModifiedOn = g_plr.LastModifiedOn
             Else
                 objLastModifiedOn = DBNull.Value

@@ -84,7 +84,7 @@ Public Class g_RelationDalc
         db.AddInParameter(insertCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempValue)
 
 
-        If g_relation.CreatedOn.HasValue Then
+        If g_relation.CreatedOn.HasValue AndAlso g_relation.CreatedOn.Value <> DateTime.MinValue Then
             tempValue = g_relation.CreatedOn
         Else
             tempValue = DBNull.Value
@@ -100,7 +100,7 @@ Public Class g_RelationDalc
         db.AddInParameter(insertCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempValue)
 
 
-        If g_relation.LastModifiedOn.HasValue Then
+        If g_relation.LastModifiedOn.HasValue AndAlso g_relation.LastModifiedOn.Value <> DateTime.MinValue Then
             tempValue = g_relation.LastModifiedOn
         Else
             tempValue = DBNull.Value

@@ -167,7 +167,7 @@ Public Class g_ReportSettingsDalc
 
 
 	            db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-	        If g_reportsettings.CreatedOn.HasValue Then 
+	        If g_reportsettings.CreatedOn.HasValue AndAlso g_reportsettings.CreatedOn.Value <> DateTime.MinValue Then 
 	            paramValue = g_reportsettings.CreatedOn
 	        Else 
 	            paramValue = DBNull.Value
@@ -183,7 +183,7 @@ Public Class g_ReportSettingsDalc
 
 
 	            db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-	        If g_reportsettings.LastModifiedOn.HasValue Then 
+	        If g_reportsettings.LastModifiedOn.HasValue AndAlso g_reportsettings.LastModifiedOn.Value <> DateTime.MinValue Then 
 	            paramValue = g_reportsettings.LastModifiedOn
 	        Else 
 	            paramValue = DBNull.Value

@@ -161,7 +161,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, valueToInsert)
 			
-			If g_servicestatus.CreatedOn.HasValue Then
+			If g_servicestatus.CreatedOn.HasValue AndAlso g_servicestatus.CreatedOn.Value <> DateTime.MinValue Then
 				valueToInsert = g_servicestatus.CreatedOn
 			Else
 				valueToInsert = System.DBNull.Value
@@ -175,7 +175,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, valueToInsert)
 			
-			If g_servicestatus.LastModifiedOn.HasValue Then
+			If g_servicestatus.LastModifiedOn.HasValue AndAlso g_servicestatus.LastModifiedOn.Value <> DateTime.MinValue Then
 				valueToInsert = g_servicestatus.LastModifiedOn
 			Else
 				valueToInsert = System.DBNull.Value

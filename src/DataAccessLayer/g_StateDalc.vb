@@ -127,7 +127,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If g_state.CreatedOn.HasValue Then
+            If g_state.CreatedOn.HasValue AndAlso g_state.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = g_state.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -139,7 +139,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-            If g_state.LastModifiedOn.HasValue Then
+            If g_state.LastModifiedOn.HasValue AndAlso g_state.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = g_state.LastModifiedOn
             Else
                 paramValue = DBNull.Value

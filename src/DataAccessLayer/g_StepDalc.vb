@@ -120,7 +120,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-            If g_step.CreatedOn.HasValue Then
+            If g_step.CreatedOn.HasValue AndAlso g_step.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = g_step.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -134,7 +134,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-            If g_step.LastModifiedOn.HasValue Then
+            If g_step.LastModifiedOn.HasValue AndAlso g_step.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = g_step.LastModifiedOn
             Else
                 objectValue = DBNull.Value

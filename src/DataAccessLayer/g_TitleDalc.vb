@@ -156,7 +156,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, queryValue)
 
-			If Not g_title.CreatedOn Is Nothing Then
+			If Not g_title.CreatedOn Is Nothing AndAlso g_title.CreatedOn.Value <> DateTime.MinValue Then
 				queryValue = g_title.CreatedOn
 			Else
 				queryValue = DBNull.Value
@@ -170,7 +170,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, queryValue)
 
-			If Not g_title.LastModifiedOn Is Nothing Then
+			If Not g_title.LastModifiedOn Is Nothing AndAlso g_title.LastModifiedOn.Value <> DateTime.MinValue Then
 				queryValue = g_title.LastModifiedOn
 			Else
 				queryValue = DBNull.Value

@@ -96,7 +96,7 @@ Public Class g_YearEndLogDalc
             objValue = DBNull.Value
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
-        If Not g_yearendlog.CreatedOn Is Nothing Then
+        If Not g_yearendlog.CreatedOn Is Nothing AndAlso g_yearendlog.CreatedOn.Value <> DateTime.MinValue Then
             objValue = g_yearendlog.CreatedOn
         Else
             objValue = DBNull.Value

@@ -124,7 +124,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-            If (g_yearendlogdetail.CreatedOn.HasValue) Then
+            If (g_yearendlogdetail.CreatedOn.HasValue AndAlso g_yearendlogdetail.CreatedOn.Value <> DateTime.MinValue) Then
                 objectValue = g_yearendlogdetail.CreatedOn
             Else
                 objectValue = DBNull.Value

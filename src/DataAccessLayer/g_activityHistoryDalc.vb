@@ -172,7 +172,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-            If g_activityhistory.CreatedOn.HasValue() Then
+            If g_activityhistory.CreatedOn.HasValue() AndAlso g_activityhistory.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = g_activityhistory.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -186,7 +186,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-            If g_activityhistory.LastModifiedOn.HasValue() Then
+            If g_activityhistory.LastModifiedOn.HasValue() AndAlso g_activityhistory.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = g_activityhistory.LastModifiedOn
             Else
                 objValue = DBNull.Value

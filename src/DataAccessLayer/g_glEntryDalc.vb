@@ -129,7 +129,7 @@ Public Class g_glEntryDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("OrgElementId"), DbType.Int32, dbParam)
 
-		If (g_glentry.TransactionDate.HasValue) Then
+		If (g_glentry.TransactionDate.HasValue AndAlso g_glentry.TransactionDate.Value <> DateTime.MinValue) Then
 			dbParam = g_glentry.TransactionDate
 		Else
 			dbParam = DBNull.Value
@@ -164,14 +164,14 @@ Public Class g_glEntryDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbParam)
 
-		If (g_glentry.CreatedOn.HasValue) Then
+		If (g_glentry.CreatedOn.HasValue AndAlso g_glentry.CreatedOn.Value <> DateTime.MinValue) Then
 			dbParam = g_glentry.CreatedOn
 		Else
 			dbParam = DBNull.Value
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, dbParam)
 
-		If (g_glentry.LastModifiedOn.HasValue) Then
+		If (g_glentry.LastModifiedOn.HasValue AndAlso g_glentry.LastModifiedOn.Value <> DateTime.MinValue) Then
 			dbParam = g_glentry.LastModifiedOn
 		Else
 			dbParam = DBNull.Value

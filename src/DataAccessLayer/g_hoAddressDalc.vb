@@ -145,7 +145,7 @@ Public Class g_hoAddressDalc
             parameterValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-        If g_hoaddress.CreatedOn.HasValue Then
+        If g_hoaddress.CreatedOn.HasValue AndAlso g_hoaddress.CreatedOn.Value <> DateTime.MinValue Then
                 parameterValue = g_hoaddress.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -157,7 +157,7 @@ Public Class g_hoAddressDalc
             parameterValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
-        If g_hoaddress.LastModifiedOn.HasValue Then
+        If g_hoaddress.LastModifiedOn.HasValue AndAlso g_hoaddress.LastModifiedOn.Value <> DateTime.MinValue Then
                 parameterValue = g_hoaddress.LastModifiedOn
         Else
             parameterValue = DBNull.Value

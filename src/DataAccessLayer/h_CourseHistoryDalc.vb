@@ -134,14 +134,14 @@ Public Class h_CourseHistoryDalc
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("TrainingNominationId"), DbType.Int32, tempValue)
 
-			If h_coursehistory.StartDate IsNot Nothing Then
+			If h_coursehistory.StartDate IsNot Nothing AndAlso h_coursehistory.StartDate.Value <> DateTime.MinValue Then
 				tempValue = h_coursehistory.StartDate
 			Else
 				tempValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("StartDate"), DbType.DateTime, tempValue)
 
-			If h_coursehistory.EndDate IsNot Nothing Then
+			If h_coursehistory.EndDate IsNot Nothing AndAlso h_coursehistory.EndDate.Value <> DateTime.MinValue Then
 				tempValue = h_coursehistory.EndDate
 			Else
 				tempValue = DBNull.Value
@@ -169,7 +169,7 @@ Public Class h_CourseHistoryDalc
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempValue)
 
-			If h_coursehistory.CreatedOn IsNot Nothing Then
+			If h_coursehistory.CreatedOn IsNot Nothing AndAlso h_coursehistory.CreatedOn.Value <> DateTime.MinValue Then
 				tempValue = h_coursehistory.CreatedOn
 			Else
 				tempValue = DBNull.Value
@@ -183,7 +183,7 @@ Public Class h_CourseHistoryDalc
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempValue)
 
-			If h_coursehistory.LastModifiedOn IsNot Nothing Then
+			If h_coursehistory.LastModifiedOn IsNot Nothing AndAlso h_coursehistory.LastModifiedOn.Value <> DateTime.MinValue Then
 				tempValue = h_coursehistory.LastModifiedOn
 			Else
 				tempValue = DBNull.Value

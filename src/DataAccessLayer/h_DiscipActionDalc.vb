@@ -145,7 +145,7 @@ Public Class h_DiscipActionDalc
 		End If
 		database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, dbParamValue)
 
-		If h_discipaction.CreatedOn.HasValue Then
+		If h_discipaction.CreatedOn.HasValue AndAlso h_discipaction.CreatedOn.Value <> DateTime.MinValue Then
 			dbParamValue = h_discipaction.CreatedOn
 		Else
 			dbParamValue = DBNull.Value
@@ -159,7 +159,7 @@ Public Class h_DiscipActionDalc
 		End If
 		database.AddInParameter(dbCommand, database.BuildParameterName("LastModfiedBy"), DbType.Int32, dbParamValue)
 
-		If h_discipaction.LastModifiedOn.HasValue Then
+		If h_discipaction.LastModifiedOn.HasValue AndAlso h_discipaction.LastModifiedOn.Value <> DateTime.MinValue Then
 			dbParamValue = h_discipaction.LastModifiedOn
 		Else
 			dbParamValue = DBNull.Value

@@ -85,7 +85,7 @@ Public Class h_DiscipActionHistoryDalc
 		
         db.AddInParameter(dbCommand, db.BuildParameterName("EmployeeId"), DbType.Int32, objectValue)
 		
-		If h_discipactionhistory.DiscpActDate IsNot Nothing Then
+		If h_discipactionhistory.DiscpActDate IsNot Nothing AndAlso h_discipactionhistory.DiscpActDate.Value <> DateTime.MinValue Then
 			objectValue =  h_discipactionhistory.DiscpActDate
 		Else 
 			objectValue = DBNull.Value
@@ -117,7 +117,7 @@ Public Class h_DiscipActionHistoryDalc
 		
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 		
-		If h_discipactionhistory.CreatedOn IsNot Nothing Then
+		If h_discipactionhistory.CreatedOn IsNot Nothing AndAlso h_discipactionhistory.CreatedOn.Value <> DateTime.MinValue Then
 			objectValue =  h_discipactionhistory.CreatedOn
 		Else 
 			objectValue = DBNull.Value
@@ -133,7 +133,7 @@ Public Class h_DiscipActionHistoryDalc
 		
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 		
-		If h_discipactionhistory.LastModifiedOn IsNot Nothing Then
+		If h_discipactionhistory.LastModifiedOn IsNot Nothing AndAlso h_discipactionhistory.LastModifiedOn.Value <> DateTime.MinValue Then
 			objectValue =  h_discipactionhistory.LastModifiedOn
 		Else 
 			objectValue = DBNull.Value

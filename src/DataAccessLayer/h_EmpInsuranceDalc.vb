@@ -192,7 +192,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If h_empinsurance.CreatedOn.HasValue Then
+            If h_empinsurance.CreatedOn.HasValue AndAlso h_empinsurance.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = h_empinsurance.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -206,7 +206,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("ModifiedBy"), DbType.Int32, paramValue)
 
-            If h_empinsurance.ModifiedOn.HasValue Then
+            If h_empinsurance.ModifiedOn.HasValue AndAlso h_empinsurance.ModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = h_empinsurance.ModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -188,19 +188,19 @@ Public Class h_EmployeeDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("StepId"), DbType.Int32, objectValue)
-        If h_employee.Dob IsNot Nothing Then
+        If h_employee.Dob IsNot Nothing AndAlso h_employee.Dob.Value <> DateTime.MinValue Then
             objectValue = h_employee.Dob
         Else
             objectValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("Dob"), DbType.DateTime, objectValue)
-        If h_employee.Doj IsNot Nothing Then
+        If h_employee.Doj IsNot Nothing AndAlso h_employee.Doj.Value <> DateTime.MinValue Then
             objectValue = h_employee.Doj
         Else
             objectValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("Doj"), DbType.DateTime, objectValue)
-        If h_employee.Doc IsNot Nothing Then
+        If h_employee.Doc IsNot Nothing AndAlso h_employee.Doc.Value <> DateTime.MinValue Then
             objectValue = h_employee.Doc
         Else
             objectValue = DBNull.Value
@@ -212,7 +212,7 @@ Public Class h_EmployeeDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("BloodGroup"), DbType.String, objectValue)
-        If h_employee.PresentAppointmentJoining IsNot Nothing Then
+        If h_employee.PresentAppointmentJoining IsNot Nothing AndAlso h_employee.PresentAppointmentJoining.Value <> DateTime.MinValue Then
             objectValue = h_employee.PresentAppointmentJoining
         Else
             objectValue = DBNull.Value
@@ -362,7 +362,7 @@ Public Class h_EmployeeDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("DisabilityRemarks"), DbType.String, objectValue)
-        If h_employee.RetirementDate IsNot Nothing Then
+        If h_employee.RetirementDate IsNot Nothing AndAlso h_employee.RetirementDate.Value <> DateTime.MinValue Then
             objectValue = h_employee.RetirementDate
         Else
             objectValue = DBNull.Value
@@ -374,7 +374,7 @@ Public Class h_EmployeeDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-        If h_employee.CreatedOn IsNot Nothing Then
+        If h_employee.CreatedOn IsNot Nothing AndAlso h_employee.CreatedOn.Value <> DateTime.MinValue Then
             objectValue = h_employee.CreatedOn
         Else
             objectValue = DBNull.Value
@@ -386,7 +386,7 @@ Public Class h_EmployeeDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
-        If h_employee.LastModifiedOn IsNot Nothing Then
+        If h_employee.LastModifiedOn IsNot Nothing AndAlso h_employee.LastModifiedOn.Value <> DateTime.MinValue Then
             objectValue = h_employee.LastModifiedOn
         Else
             objectValue = DBNull.Value

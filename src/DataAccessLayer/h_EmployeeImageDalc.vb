@@ -98,7 +98,7 @@ Namespace DataAccessLayer
             db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
 
-            If h_employeeimage.CreatedOn.HasValue Then
+            If h_employeeimage.CreatedOn.HasValue AndAlso h_employeeimage.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = h_employeeimage.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -107,7 +107,7 @@ Namespace DataAccessLayer
             db.AddInParameter(command, db.BuildParameterName("CreatedOn"), DbType.DateTime, paramValue)
 
 
-            If h_employeeimage.LastModifiedOn.HasValue Then
+            If h_employeeimage.LastModifiedOn.HasValue AndAlso h_employeeimage.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = h_employeeimage.LastModifiedOn
             Else
                 paramValue = DBNull.Value

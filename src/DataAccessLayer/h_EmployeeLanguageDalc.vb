@@ -89,7 +89,7 @@ Namespace DataAccessLayer
 				obj = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-			If h_employeelanguage.CreatedOn.HasValue Then
+			If h_employeelanguage.CreatedOn.HasValue AndAlso h_employeelanguage.CreatedOn.Value <> DateTime.MinValue Then
 				obj = h_employeelanguage.CreatedOn
 			Else
 				obj = DBNull.Value
@@ -101,7 +101,7 @@ Namespace DataAccessLayer
 				obj = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
-			If h_employeelanguage.LastModifiedOn.HasValue Then
+			If h_employeelanguage.LastModifiedOn.HasValue AndAlso h_employeelanguage.LastModifiedOn.Value <> DateTime.MinValue Then
 				obj = h_employeelanguage.LastModifiedOn
 			Else
 				obj = DBNull.Value

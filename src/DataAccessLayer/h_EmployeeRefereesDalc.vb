@@ -193,7 +193,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
 
-            If h_employeereferees.CreatedOn.HasValue Then
+            If h_employeereferees.CreatedOn.HasValue AndAlso h_employeereferees.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = h_employeereferees.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -209,7 +209,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
 
-            If h_employeereferees.LastModifiedOn.HasValue Then
+            If h_employeereferees.LastModifiedOn.HasValue AndAlso h_employeereferees.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = h_employeereferees.LastModifiedOn
             Else
                 paramValue = DBNull.Value

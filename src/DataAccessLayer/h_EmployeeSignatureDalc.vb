@@ -114,7 +114,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If h_employeesignature.CreatedOn Is Nothing Then
+			If h_employeesignature.CreatedOn Is Nothing OrElse h_employeesignature.CreatedOn.Value = DateTime.MinValue Then
 				paramValue = DBNull.Value
 			Else
 				paramValue = h_employeesignature.CreatedOn
@@ -128,7 +128,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If h_employeesignature.LastModifiedOn Is Nothing Then
+			If h_employeesignature.LastModifiedOn Is Nothing OrElse h_employeesignature.LastModifiedOn.Value = DateTime.MinValue Then
 				paramValue = DBNull.Value
 			Else
 				paramValue = h_employeesignature.LastModifiedOn

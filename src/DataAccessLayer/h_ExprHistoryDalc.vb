@@ -100,7 +100,7 @@ Public Class h_ExprHistoryDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("PrevOrgDesig"), DbType.String, dbo)
 
-        If h_exprhistory.PrevOrgFrom IsNot Nothing Then
+        If h_exprhistory.PrevOrgFrom IsNot Nothing AndAlso h_exprhistory.PrevOrgFrom.Value <> DateTime.MinValue Then
             dbo = h_exprhistory.PrevOrgFrom
         Else
             dbo = DBNull.Value
@@ -108,7 +108,7 @@ Public Class h_ExprHistoryDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("PrevOrgFrom"), DbType.DateTime, dbo)
 
-        If h_exprhistory.PrevOrgTo IsNot Nothing Then
+        If h_exprhistory.PrevOrgTo IsNot Nothing AndAlso h_exprhistory.PrevOrgTo.Value <> DateTime.MinValue Then
             dbo = h_exprhistory.PrevOrgTo
         Else
             dbo = DBNull.Value
@@ -132,7 +132,7 @@ Public Class h_ExprHistoryDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbo)
 
-        If h_exprhistory.CreatedOn IsNot Nothing Then
+        If h_exprhistory.CreatedOn IsNot Nothing AndAlso h_exprhistory.CreatedOn.Value <> DateTime.MinValue Then
             dbo = h_exprhistory.CreatedOn
         Else
             dbo = DBNull.Value
@@ -148,7 +148,7 @@ Public Class h_ExprHistoryDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbo)
 
-        If h_exprhistory.LastModifiedOn IsNot Nothing Then
+        If h_exprhistory.LastModifiedOn IsNot Nothing AndAlso h_exprhistory.LastModifiedOn.Value <> DateTime.MinValue Then
             dbo = h_exprhistory.LastModifiedOn
         Else
             dbo = DBNull.Value

@@ -110,7 +110,7 @@ Public Class h_HonAwardDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, htInputParams)
 
-        If h_honaward.CreatedOn.HasValue Then
+        If h_honaward.CreatedOn.HasValue AndAlso h_honaward.CreatedOn.Value <> DateTime.MinValue Then
             htInputParams = h_honaward.CreatedOn
         Else
             ' Substitute to DBNull
@@ -126,7 +126,7 @@ Public Class h_HonAwardDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, htInputParams)
 
-        If h_honaward.LastModifiedOn.HasValue Then
+        If h_honaward.LastModifiedOn.HasValue AndAlso h_honaward.LastModifiedOn.Value <> DateTime.MinValue Then
             htInputParams = h_honaward.LastModifiedOn
         Else
             ' Substitute to DBNull

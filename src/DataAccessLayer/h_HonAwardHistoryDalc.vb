@@ -96,7 +96,7 @@ Public Class h_HonAwardHistoryDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("EmployeeId"), DbType.Int32, value)
 
-        If h_honawardhistory.HonAwardDate Is Nothing Then
+        If h_honawardhistory.HonAwardDate Is Nothing OrElse h_honawardhistory.HonAwardDate.Value = DateTime.MinValue Then
             value = DBNull.Value
         Else
             value = h_honawardhistory.HonAwardDate
@@ -138,7 +138,7 @@ Public Class h_HonAwardHistoryDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-        If h_honawardhistory.LastModifiedOn Is Nothing Then
+        If h_honawardhistory.LastModifiedOn Is Nothing OrElse h_honawardhistory.LastModifiedOn.Value = DateTime.MinValue Then
             value = DBNull.Value
         Else
             value = h_honawardhistory.LastModifiedOn

@@ -131,7 +131,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If h_leaveallocation.CreatedOn IsNot Nothing Then
+			If h_leaveallocation.CreatedOn IsNot Nothing AndAlso h_leaveallocation.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = h_leaveallocation.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -145,7 +145,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If h_leaveallocation.LastModifiedOn IsNot Nothing Then
+			If h_leaveallocation.LastModifiedOn IsNot Nothing AndAlso h_leaveallocation.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = h_leaveallocation.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -179,7 +179,7 @@ Namespace DataAccessLayer
                 paramValue = h_leaveallocationdetail.CreatedBy
             End If
             genericDataAccess.AddInParameter(genericDbCommand, genericDataAccess.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If h_leaveallocationdetail.CreatedOn Is Nothing Then
+            If h_leaveallocationdetail.CreatedOn Is Nothing OrElse h_leaveallocationdetail.CreatedOn.Value = DateTime.MinValue Then
                 paramValue = DBNull.Value
             Else
                 paramValue = h_leaveallocationdetail.CreatedOn
@@ -191,7 +191,7 @@ Namespace DataAccessLayer
                 paramValue = h_leaveallocationdetail.LastModifiedBy
             End If
             genericDataAccess.AddInParameter(genericDbCommand, genericDataAccess.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-            If h_leaveallocationdetail.LastModifiedOn Is Nothing Then
+            If h_leaveallocationdetail.LastModifiedOn Is Nothing OrElse h_leaveallocationdetail.LastModifiedOn.Value = DateTime.MinValue Then
                 paramValue = DBNull.Value
             Else
                 paramValue = h_leaveallocationdetail.LastModifiedOn

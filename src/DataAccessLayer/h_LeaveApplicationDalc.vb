@@ -106,13 +106,13 @@ Public Class h_LeaveApplicationDalc
         If h_leaveapplication.EmployeeId IsNot Nothing Then objValue = h_leaveapplication.EmployeeId Else objValue = DBNull.Value
         db.AddInParameter(command, db.BuildParameterName("EmployeeId"), DbType.Int32, objValue)
 
-        If h_leaveapplication.ApplicationDate IsNot Nothing Then objValue = h_leaveapplication.ApplicationDate Else objValue = DBNull.Value
+        If h_leaveapplication.ApplicationDate IsNot Nothing AndAlso h_leaveapplication.ApplicationDate.Value <> DateTime.MinValue Then objValue = h_leaveapplication.ApplicationDate Else objValue = DBNull.Value
         db.AddInParameter(command, db.BuildParameterName("ApplicationDate"), DbType.DateTime, objValue)
 
-        If h_leaveapplication.FromDate IsNot Nothing Then objValue = h_leaveapplication.FromDate Else objValue = DBNull.Value
+        If h_leaveapplication.FromDate IsNot Nothing AndAlso h_leaveapplication.FromDate.Value <> DateTime.MinValue Then objValue = h_leaveapplication.FromDate Else objValue = DBNull.Value
         db.AddInParameter(command, db.BuildParameterName("FromDate"), DbType.DateTime, objValue)
 
-        If h_leaveapplication.ToDate IsNot Nothing Then objValue = h_leaveapplication.ToDate Else objValue = DBNull.Value
+        If h_leaveapplication.ToDate IsNot Nothing AndAlso h_leaveapplication.ToDate.Value <> DateTime.MinValue Then objValue = h_leaveapplication.ToDate Else objValue = DBNull.Value
         db.AddInParameter(command, db.BuildParameterName("ToDate"), DbType.DateTime, objValue)
 
         If h_leaveapplication.TotalDays IsNot Nothing Then objValue = h_leaveapplication.TotalDays Else objValue = DBNull.Value
@@ -133,13 +133,13 @@ Public Class h_LeaveApplicationDalc
         If h_leaveapplication.CreatedBy IsNot Nothing Then objValue = h_leaveapplication.CreatedBy Else objValue = DBNull.Value
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-        If h_leaveapplication.CreatedOn IsNot Nothing Then objValue = h_leaveapplication.CreatedOn Else objValue = DBNull.Value
+        If h_leaveapplication.CreatedOn IsNot Nothing AndAlso h_leaveapplication.CreatedOn.Value <> DateTime.MinValue Then objValue = h_leaveapplication.CreatedOn Else objValue = DBNull.Value
         db.AddInParameter(command, db.BuildParameterName("CreatedOn"), DbType.DateTime, objValue)
 
         If h_leaveapplication.LastModifiedBy IsNot Nothing Then objValue = h_leaveapplication.LastModifiedBy Else objValue = DBNull.Value
         db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-        If h_leaveapplication.LastModifiedOn IsNot Nothing Then objValue = h_leaveapplication.LastModifiedOn Else objValue = DBNull.Value
+        If h_leaveapplication.LastModifiedOn IsNot Nothing AndAlso h_leaveapplication.LastModifiedOn.Value <> DateTime.MinValue Then objValue = h_leaveapplication.LastModifiedOn Else objValue = DBNull.Value
         db.AddInParameter(command, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, objValue)
 
 

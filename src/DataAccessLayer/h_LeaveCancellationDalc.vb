@@ -161,13 +161,13 @@ Namespace DataAccessLayer
 				insertParam = DBNull.Value
 			End If
 			db.AddInParameter(command, db.BuildParameterName("LeaveApplicationId"), DbType.Int32, insertParam)
-			If h_leavecancellation.FromDate IsNot Nothing Then
+			If h_leavecancellation.FromDate IsNot Nothing AndAlso h_leavecancellation.FromDate.Value <> DateTime.MinValue Then
 				insertParam = h_leavecancellation.FromDate
 			Else
 				insertParam = DBNull.Value
 			End If
 			db.AddInParameter(command, db.BuildParameterName("FromDate"), DbType.DateTime, insertParam)
-			If h_leavecancellation.ToDate IsNot Nothing Then
+			If h_leavecancellation.ToDate IsNot Nothing AndAlso h_leavecancellation.ToDate.Value <> DateTime.MinValue Then
 				insertParam = h_leavecancellation.ToDate
 			Else
 				insertParam = DBNull.Value
@@ -185,7 +185,7 @@ Namespace DataAccessLayer
 				insertParam = DBNull.Value
 			End If
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, insertParam)
-			If h_leavecancellation.CreatedOn IsNot Nothing Then
+			If h_leavecancellation.CreatedOn IsNot Nothing AndAlso h_leavecancellation.CreatedOn.Value <> DateTime.MinValue Then
 				insertParam = h_leavecancellation.CreatedOn
 			Else
 				insertParam = DBNull.Value
@@ -197,7 +197,7 @@ Namespace DataAccessLayer
 				insertParam = DBNull.Value
 			End If
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, insertParam)
-			If h_leavecancellation.LastModifiedOn IsNot Nothing Then
+			If h_leavecancellation.LastModifiedOn IsNot Nothing AndAlso h_leavecancellation.LastModifiedOn.Value <> DateTime.MinValue Then
 				insertParam = h_leavecancellation.LastModifiedOn
 			Else
 				insertParam = DBNull.Value

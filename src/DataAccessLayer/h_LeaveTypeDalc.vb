@@ -123,7 +123,7 @@ Namespace DataAccessLayer
     db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
     
     
-    If (h_leavetype.CreatedOn.HasValue) Then 
+    If (h_leavetype.CreatedOn.HasValue AndAlso h_leavetype.CreatedOn.Value <> DateTime.MinValue) Then 
       value = h_leavetype.CreatedOn.Value
     Else
       value = DBNull.Value
@@ -139,7 +139,7 @@ Namespace DataAccessLayer
     db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
     
     
-    If (h_leavetype.LastModifiedOn.HasValue) Then 
+    If (h_leavetype.LastModifiedOn.HasValue AndAlso h_leavetype.LastModifiedOn.Value <> DateTime.MinValue) Then 
       value = h_leavetype.LastModifiedOn.Value
     Else
       value = DBNull.Value

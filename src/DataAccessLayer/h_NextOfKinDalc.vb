@@ -108,7 +108,7 @@ Namespace DataAccessLayer
 						tempobj = DBNull.Value
 					End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, tempobj)
-					If h_nextofkin.CreatedOn.HasValue Then
+					If h_nextofkin.CreatedOn.HasValue AndAlso h_nextofkin.CreatedOn.Value <> DateTime.MinValue Then
 						tempobj = h_nextofkin.CreatedOn
 					Else
 						tempobj = DBNull.Value
@@ -120,7 +120,7 @@ Namespace DataAccessLayer
 						tempobj = DBNull.Value
 					End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, tempobj)
-					If h_nextofkin.LastModifiedOn.HasValue Then
+					If h_nextofkin.LastModifiedOn.HasValue AndAlso h_nextofkin.LastModifiedOn.Value <> DateTime.MinValue Then
 						tempobj = h_nextofkin.LastModifiedOn
 					Else
 						tempobj = DBNull.Value

@@ -133,7 +133,7 @@ Public Class h_PromHistoryDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("EmployeeId"), DbType.Int32, objectValue)
 
-		If h_promhistory.PromDate.HasValue Then
+		If h_promhistory.PromDate.HasValue AndAlso h_promhistory.PromDate.Value <> DateTime.MinValue Then
 						objectValue = h_promhistory.PromDate
 		Else
 			objectValue = DBNull.Value
@@ -161,7 +161,7 @@ Public Class h_PromHistoryDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-		If h_promhistory.CreatedOn.HasValue Then
+		If h_promhistory.CreatedOn.HasValue AndAlso h_promhistory.CreatedOn.Value <> DateTime.MinValue Then
 						objectValue = h_promhistory.CreatedOn
 		Else
 			objectValue = DBNull.Value
@@ -175,7 +175,7 @@ Public Class h_PromHistoryDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-		If h_promhistory.LastModifiedOn.HasValue Then
+		If h_promhistory.LastModifiedOn.HasValue AndAlso h_promhistory.LastModifiedOn.Value <> DateTime.MinValue Then
 						objectValue = h_promhistory.LastModifiedOn
 		Else
 			objectValue = DBNull.Value

@@ -87,7 +87,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("EmployeeId"), DbType.Int32, param)
 
-            If h_promotion.PromotionDate.HasValue Then
+            If h_promotion.PromotionDate.HasValue AndAlso h_promotion.PromotionDate.Value <> DateTime.MinValue Then
                 param = h_promotion.PromotionDate
             Else
                 param = DBNull.Value
@@ -143,7 +143,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-            If h_promotion.CreatedOn.HasValue Then
+            If h_promotion.CreatedOn.HasValue AndAlso h_promotion.CreatedOn.Value <> DateTime.MinValue Then
                 param = h_promotion.CreatedOn
             Else
                 param = DBNull.Value
@@ -157,7 +157,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-            If h_promotion.LastModifiedOn.HasValue Then
+            If h_promotion.LastModifiedOn.HasValue AndAlso h_promotion.LastModifiedOn.Value <> DateTime.MinValue Then
                 param = h_promotion.LastModifiedOn
             Else
                 param = DBNull.Value

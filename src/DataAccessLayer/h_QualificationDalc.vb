@@ -97,7 +97,7 @@ Namespace DataAccessLayer
       End If
       database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-      If h_qualification.LastModifiedOn.HasValue Then
+      If h_qualification.LastModifiedOn.HasValue AndAlso h_qualification.LastModifiedOn.Value <> DateTime.MinValue Then
         paramValue = h_qualification.LastModifiedOn
       Else
         paramValue = DBNull.Value

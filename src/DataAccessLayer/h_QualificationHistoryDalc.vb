@@ -183,7 +183,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempObj)
 
-            If h_qualificationhistory.CreatedOn.HasValue Then
+            If h_qualificationhistory.CreatedOn.HasValue AndAlso h_qualificationhistory.CreatedOn.Value <> DateTime.MinValue Then
                 tempObj = h_qualificationhistory.CreatedOn
             Else
                 tempObj = DBNull.Value
@@ -197,7 +197,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempObj)
 
-            If h_qualificationhistory.LastModifiedOn.HasValue Then
+            If h_qualificationhistory.LastModifiedOn.HasValue AndAlso h_qualificationhistory.LastModifiedOn.Value <> DateTime.MinValue Then
                 tempObj = h_qualificationhistory.LastModifiedOn
             Else
                 tempObj = DBNull.Value

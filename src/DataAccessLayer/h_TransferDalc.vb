@@ -107,13 +107,13 @@ Public Class h_TransferDalc
 			value = DBNull.Value
         End If
 		db.AddInParameter(cmd, db.BuildParameterName("EmployeeId"), DbType.Int32, value)
-		If h_transfer.EffectiveDate.HasValue Then
+		If h_transfer.EffectiveDate.HasValue AndAlso h_transfer.EffectiveDate.Value <> DateTime.MinValue Then
 			value = h_transfer.EffectiveDate
 		Else
 			value = DBNull.Value
         End If
 		db.AddInParameter(cmd, db.BuildParameterName("EffectiveDate"), DbType.DateTime, value)
-		If h_transfer.PresentAppointmentDate.HasValue Then
+		If h_transfer.PresentAppointmentDate.HasValue AndAlso h_transfer.PresentAppointmentDate.Value <> DateTime.MinValue Then
 			value = h_transfer.PresentAppointmentDate
 		Else
 			value = DBNull.Value
@@ -149,19 +149,19 @@ Public Class h_TransferDalc
 			value = DBNull.Value
         End If
 		db.AddInParameter(cmd, db.BuildParameterName("TransferRefNumber"), DbType.String, value)
-		If h_transfer.RelievingDate.HasValue Then
+		If h_transfer.RelievingDate.HasValue AndAlso h_transfer.RelievingDate.Value <> DateTime.MinValue Then
 			value = h_transfer.RelievingDate
 		Else
 			value = DBNull.Value
         End If
 		db.AddInParameter(cmd, db.BuildParameterName("RelievingDate"), DbType.DateTime, value)
-		If h_transfer.ProposedJoiningDate.HasValue Then
+		If h_transfer.ProposedJoiningDate.HasValue AndAlso h_transfer.ProposedJoiningDate.Value <> DateTime.MinValue Then
 			value = h_transfer.ProposedJoiningDate
 		Else
 			value = DBNull.Value
         End If
 		db.AddInParameter(cmd, db.BuildParameterName("ProposedJoiningDate"), DbType.DateTime, value)
-		If h_transfer.JoiningDate.HasValue Then
+		If h_transfer.JoiningDate.HasValue AndAlso h_transfer.JoiningDate.Value <> DateTime.MinValue Then
 			value = h_transfer.JoiningDate
 		Else
 			value = DBNull.Value
@@ -215,7 +215,7 @@ Public Class h_TransferDalc
 			value = DBNull.Value
         End If
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-		If h_transfer.CreatedOn.HasValue Then
+		If h_transfer.CreatedOn.HasValue AndAlso h_transfer.CreatedOn.Value <> DateTime.MinValue Then
 			value = h_transfer.CreatedOn
 		Else
 			value = DBNull.Value
@@ -227,7 +227,7 @@ Public Class h_TransferDalc
 			value = DBNull.Value
         End If
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-		If h_transfer.LastModifiedOn.HasValue Then
+		If h_transfer.LastModifiedOn.HasValue AndAlso h_transfer.LastModifiedOn.Value <> DateTime.MinValue Then
 			value = h_transfer.LastModifiedOn
 		Else
 			value = DBNull.Value

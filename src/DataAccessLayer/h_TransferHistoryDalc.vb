@@ -79,7 +79,7 @@ Public Class h_TransferHistoryDalc
 		
 		db.AddInParameter(dbCommand, db.BuildParameterName("EmployeeId"), DbType.Int32, objValue)
 	
-		If h_transferhistory.TransferDate.HasValue Then
+		If h_transferhistory.TransferDate.HasValue AndAlso h_transferhistory.TransferDate.Value <> DateTime.MinValue Then
 			objValue = h_transferhistory.TransferDate
 		else
 			objValue = DBNull.Value
@@ -143,7 +143,7 @@ Public Class h_TransferHistoryDalc
 		
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 	
-		If h_transferhistory.CreatedOn.HasValue Then
+		If h_transferhistory.CreatedOn.HasValue AndAlso h_transferhistory.CreatedOn.Value <> DateTime.MinValue Then
 			objValue = h_transferhistory.CreatedOn
 		else
 			objValue = DBNull.Value
@@ -159,7 +159,7 @@ Public Class h_TransferHistoryDalc
 		
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 	
-		If h_transferhistory.LastModifiedOn.HasValue Then
+		If h_transferhistory.LastModifiedOn.HasValue AndAlso h_transferhistory.LastModifiedOn.Value <> DateTime.MinValue Then
 			objValue = h_transferhistory.LastModifiedOn
 		else
 			objValue = DBNull.Value

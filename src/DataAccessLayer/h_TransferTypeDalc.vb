@@ -174,7 +174,7 @@ Namespace DataAccessLayer
             End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, oValue)
 
-            If h_transfertype.CreatedOn IsNot Nothing Then
+            If h_transfertype.CreatedOn IsNot Nothing AndAlso h_transfertype.CreatedOn.Value <> DateTime.MinValue Then
 				oValue = h_transfertype.CreatedOn
 			Else
 				oValue = DBNull.Value
@@ -188,7 +188,7 @@ Namespace DataAccessLayer
             End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, oValue)
 
-            If h_transfertype.LastModifiedOn IsNot Nothing Then
+            If h_transfertype.LastModifiedOn IsNot Nothing AndAlso h_transfertype.LastModifiedOn.Value <> DateTime.MinValue Then
 				oValue = h_transfertype.LastModifiedOn
 			Else
 				oValue = DBNull.Value

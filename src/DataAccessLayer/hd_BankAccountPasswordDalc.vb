@@ -201,7 +201,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, ParameterValue)
 
-            If hd_bankaccountpassword.CreatedOn.HasValue Then
+            If hd_bankaccountpassword.CreatedOn.HasValue AndAlso hd_bankaccountpassword.CreatedOn.Value <> DateTime.MinValue Then
                 ParameterValue = hd_bankaccountpassword.CreatedOn
             Else
                 ParameterValue = System.DBNull.Value
@@ -215,7 +215,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, ParameterValue)
 
-            If hd_bankaccountpassword.LastModifiedOn.HasValue Then
+            If hd_bankaccountpassword.LastModifiedOn.HasValue AndAlso hd_bankaccountpassword.LastModifiedOn.Value <> DateTime.MinValue Then
                 ParameterValue = hd_bankaccountpassword.LastModifiedOn
             Else
                 ParameterValue = System.DBNull.Value

@@ -161,7 +161,7 @@ Public Class hd_MailRequestDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("AccountHeadId"), DbType.Int32, o)
 
-        If hd_mailrequest.RequestDate IsNot Nothing Then
+        If hd_mailrequest.RequestDate IsNot Nothing AndAlso hd_mailrequest.RequestDate.Value <> DateTime.MinValue Then
             o = hd_mailrequest.RequestDate
         Else
             o = DBNull.Value
@@ -182,21 +182,21 @@ Public Class hd_MailRequestDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("Status"), DbType.Boolean, o)
 
-        If hd_mailrequest.StatusResponseDate IsNot Nothing Then
+        If hd_mailrequest.StatusResponseDate IsNot Nothing AndAlso hd_mailrequest.StatusResponseDate.Value <> DateTime.MinValue Then
             o = hd_mailrequest.StatusResponseDate
         Else
             o = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("StatusResponseDate"), DbType.DateTime, o)
 
-        If hd_mailrequest.FromDate IsNot Nothing Then
+        If hd_mailrequest.FromDate IsNot Nothing AndAlso hd_mailrequest.FromDate.Value <> DateTime.MinValue Then
             o = hd_mailrequest.FromDate
         Else
             o = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, o)
 
-        If hd_mailrequest.ToDate IsNot Nothing Then
+        If hd_mailrequest.ToDate IsNot Nothing AndAlso hd_mailrequest.ToDate.Value <> DateTime.MinValue Then
             o = hd_mailrequest.ToDate
         Else
             o = DBNull.Value
@@ -210,7 +210,7 @@ Public Class hd_MailRequestDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("ChequeNo"), DbType.Int32, o)
 
-        If hd_mailrequest.ChequeDate IsNot Nothing Then
+        If hd_mailrequest.ChequeDate IsNot Nothing AndAlso hd_mailrequest.ChequeDate.Value <> DateTime.MinValue Then
             o = hd_mailrequest.ChequeDate
         Else
             o = DBNull.Value

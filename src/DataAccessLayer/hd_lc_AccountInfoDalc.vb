@@ -92,7 +92,7 @@ Public Class hd_lc_AccountInfoDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-        If hd_lc_accountinfo.CreatedOn.HasValue Then
+        If hd_lc_accountinfo.CreatedOn.HasValue AndAlso hd_lc_accountinfo.CreatedOn.Value <> DateTime.MinValue Then
             objValue = hd_lc_accountinfo.CreatedOn
         Else
             objValue = DBNull.Value
@@ -106,7 +106,7 @@ Public Class hd_lc_AccountInfoDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("LastModifyBy"), DbType.Int32, objValue)
 
-        If hd_lc_accountinfo.LastModifiedOn.HasValue Then
+        If hd_lc_accountinfo.LastModifiedOn.HasValue AndAlso hd_lc_accountinfo.LastModifiedOn.Value <> DateTime.MinValue Then
             objValue = hd_lc_accountinfo.LastModifiedOn
         Else
             objValue = DBNull.Value

@@ -118,7 +118,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-			If hd_lc_enclosure.CreatedOn.HasValue Then
+			If hd_lc_enclosure.CreatedOn.HasValue AndAlso hd_lc_enclosure.CreatedOn.Value <> DateTime.MinValue Then
 				value = hd_lc_enclosure.CreatedOn
 			Else
 				value = DBNull.Value
@@ -132,7 +132,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-			If hd_lc_enclosure.LastModifiedOn.HasValue Then
+			If hd_lc_enclosure.LastModifiedOn.HasValue AndAlso hd_lc_enclosure.LastModifiedOn.Value <> DateTime.MinValue Then
 				value = hd_lc_enclosure.LastModifiedOn
 			Else
 				value = DBNull.Value

@@ -167,7 +167,7 @@ Public Class hd_lc_PaymentDetailDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
         '-- CreatedOn
-        If hd_lc_paymentdetail.CreatedOn.HasValue Then
+        If hd_lc_paymentdetail.CreatedOn.HasValue AndAlso hd_lc_paymentdetail.CreatedOn.Value <> DateTime.MinValue Then
             o = hd_lc_paymentdetail.CreatedOn
         Else
             o = DBNull.Value
@@ -183,7 +183,7 @@ Public Class hd_lc_PaymentDetailDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, o)
 
         '-- LastModifiedOn
-        If hd_lc_paymentdetail.LastModifiedOn.HasValue Then
+        If hd_lc_paymentdetail.LastModifiedOn.HasValue AndAlso hd_lc_paymentdetail.LastModifiedOn.Value <> DateTime.MinValue Then
             o = hd_lc_paymentdetail.LastModifiedOn
         Else
             o = DBNull.Value

@@ -230,7 +230,7 @@ Public Class hd_lc_applicationDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("Quantity"), DbType.Int32, objectValue)
-        If hd_lc_application.LCExpiryDate IsNot Nothing Then
+        If hd_lc_application.LCExpiryDate IsNot Nothing AndAlso hd_lc_application.LCExpiryDate.Value <> DateTime.MinValue Then
             objectValue = hd_lc_application.LCExpiryDate
         Else
             objectValue = DBNull.Value
@@ -242,7 +242,7 @@ Public Class hd_lc_applicationDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("LCPeriod"), DbType.Int32, objectValue)
-        If hd_lc_application.DeliveryDate IsNot Nothing Then
+        If hd_lc_application.DeliveryDate IsNot Nothing AndAlso hd_lc_application.DeliveryDate.Value <> DateTime.MinValue Then
             objectValue = hd_lc_application.DeliveryDate
         Else
             objectValue = DBNull.Value
@@ -254,7 +254,7 @@ Public Class hd_lc_applicationDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("DispatchFor"), DbType.String, objectValue)
-        If hd_lc_application.DispatchOn IsNot Nothing Then
+        If hd_lc_application.DispatchOn IsNot Nothing AndAlso hd_lc_application.DispatchOn.Value <> DateTime.MinValue Then
             objectValue = hd_lc_application.DispatchOn
         Else
             objectValue = DBNull.Value
@@ -308,13 +308,13 @@ Public Class hd_lc_applicationDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("LCClose"), DbType.Boolean, objectValue)
-        If hd_lc_application.LCClosingDate IsNot Nothing Then
+        If hd_lc_application.LCClosingDate IsNot Nothing AndAlso hd_lc_application.LCClosingDate.Value <> DateTime.MinValue Then
             objectValue = hd_lc_application.LCClosingDate
         Else
             objectValue = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("LCClosingDate"), DbType.DateTime, objectValue)
-        If hd_lc_application.LCDate IsNot Nothing Then
+        If hd_lc_application.LCDate IsNot Nothing AndAlso hd_lc_application.LCDate.Value <> DateTime.MinValue Then
             objectValue = hd_lc_application.LCDate
         Else
             objectValue = DBNull.Value
@@ -326,7 +326,7 @@ Public Class hd_lc_applicationDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-        If hd_lc_application.CreatedOn IsNot Nothing Then
+        If hd_lc_application.CreatedOn IsNot Nothing AndAlso hd_lc_application.CreatedOn.Value <> DateTime.MinValue Then
             objectValue = hd_lc_application.CreatedOn
         Else
             objectValue = DBNull.Value
@@ -338,7 +338,7 @@ Public Class hd_lc_applicationDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("LastModifyBy"), DbType.Int32, objectValue)
-        If hd_lc_application.LastModifiedOn IsNot Nothing Then
+        If hd_lc_application.LastModifiedOn IsNot Nothing AndAlso hd_lc_application.LastModifiedOn.Value <> DateTime.MinValue Then
             objectValue = hd_lc_application.LastModifiedOn
         Else
             objectValue = DBNull.Value
@@ -386,7 +386,7 @@ Public Class hd_lc_applicationDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("ShipmentTo"), DbType.String, objectValue)
-        If hd_lc_application.LastShipmentDate IsNot Nothing Then
+        If hd_lc_application.LastShipmentDate IsNot Nothing AndAlso hd_lc_application.LastShipmentDate.Value <> DateTime.MinValue Then
             objectValue = hd_lc_application.LastShipmentDate
         Else
             objectValue = DBNull.Value

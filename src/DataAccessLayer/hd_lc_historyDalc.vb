@@ -215,7 +215,7 @@ Public Class hd_lc_historyDalc
         db.AddInParameter(sqlCmd, db.BuildParameterName("Quantity"), DbType.Int32, paramValueThisQuantity)
 
         Dim paramValueThisLCExpiryDate As Object
-        If hd_lc_history.LCExpiryDate IsNot Nothing Then
+        If hd_lc_history.LCExpiryDate IsNot Nothing AndAlso hd_lc_history.LCExpiryDate.Value <> DateTime.MinValue Then
             paramValueThisLCExpiryDate = hd_lc_history.LCExpiryDate
         Else
             paramValueThisLCExpiryDate = DBNull.Value
@@ -231,7 +231,7 @@ Public Class hd_lc_historyDalc
         db.AddInParameter(sqlCmd, db.BuildParameterName("LCPeriod"), DbType.Int32, paramValueThisLCPeriod)
 
         Dim paramValueThisDeliveryDate As Object
-        If hd_lc_history.DeliveryDate IsNot Nothing Then
+        If hd_lc_history.DeliveryDate IsNot Nothing AndAlso hd_lc_history.DeliveryDate.Value <> DateTime.MinValue Then
             paramValueThisDeliveryDate = hd_lc_history.DeliveryDate
         Else
             paramValueThisDeliveryDate = DBNull.Value
@@ -247,7 +247,7 @@ Public Class hd_lc_historyDalc
         db.AddInParameter(sqlCmd, db.BuildParameterName("DispatchFor"), DbType.String, paramValueThisDispatchFor)
 
         Dim paramValueThisDispatchOn As Object
-        If hd_lc_history.DispatchOn IsNot Nothing Then
+        If hd_lc_history.DispatchOn IsNot Nothing AndAlso hd_lc_history.DispatchOn.Value <> DateTime.MinValue Then
             paramValueThisDispatchOn = hd_lc_history.DispatchOn
         Else
             paramValueThisDispatchOn = DBNull.Value
@@ -319,7 +319,7 @@ Public Class hd_lc_historyDalc
         db.AddInParameter(sqlCmd, db.BuildParameterName("LCClose"), DbType.Boolean, paramValueThisLCClose)
 
         Dim paramValueThisLCClosingDate As Object
-        If hd_lc_history.LCClosingDate IsNot Nothing Then
+        If hd_lc_history.LCClosingDate IsNot Nothing AndAlso hd_lc_history.LCClosingDate.Value <> DateTime.MinValue Then
             paramValueThisLCClosingDate = hd_lc_history.LCClosingDate
         Else
             paramValueThisLCClosingDate = DBNull.Value
@@ -327,7 +327,7 @@ Public Class hd_lc_historyDalc
         db.AddInParameter(sqlCmd, db.BuildParameterName("LCClosingDate"), DbType.DateTime, paramValueThisLCClosingDate)
 
         Dim paramValueThisLCDate As Object
-        If hd_lc_history.LCDate IsNot Nothing Then
+        If hd_lc_history.LCDate IsNot Nothing AndAlso hd_lc_history.LCDate.Value <> DateTime.MinValue Then
             paramValueThisLCDate = hd_lc_history.LCDate
         Else
             paramValueThisLCDate = DBNull.Value
@@ -343,7 +343,7 @@ Public Class hd_lc_historyDalc
         db.AddInParameter(sqlCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValueThisCreatedBy)
 
         Dim paramValueThisCreatedOn As Object
-        If hd_lc_history.CreatedOn IsNot Nothing Then
+        If hd_lc_history.CreatedOn IsNot Nothing AndAlso hd_lc_history.CreatedOn.Value <> DateTime.MinValue Then
             paramValueThisCreatedOn = hd_lc_history.CreatedOn
         Else
             paramValueThisCreatedOn = DBNull.Value
@@ -359,7 +359,7 @@ Public Class hd_lc_historyDalc
         db.AddInParameter(sqlCmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValueThisLastModifyBy)
 
         Dim paramValueThisLastModifiedOn As Object
-        If hd_lc_history.LastModifiedOn IsNot Nothing Then
+        If hd_lc_history.LastModifiedOn IsNot Nothing AndAlso hd_lc_history.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValueThisLastModifiedOn = hd_lc_history.LastModifiedOn
         Else
             paramValueThisLastModifiedOn = DBNull.Value
@@ -407,7 +407,7 @@ Public Class hd_lc_historyDalc
         db.AddInParameter(sqlCmd, db.BuildParameterName("CurrencyCode"), DbType.String, paramValueThisCurrencyCode)
 
         Dim paramValueThisLCHistoryDate As Object
-        If hd_lc_history.LCHistoryDate IsNot Nothing Then
+        If hd_lc_history.LCHistoryDate IsNot Nothing AndAlso hd_lc_history.LCHistoryDate.Value <> DateTime.MinValue Then
             paramValueThisLCHistoryDate = hd_lc_history.LCHistoryDate
         Else
             paramValueThisLCHistoryDate = DBNull.Value

@@ -89,7 +89,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("ItemId"), DbType.Int32, o)
 
-            If i_assetdisposal.DateofDispose.HasValue Then
+            If i_assetdisposal.DateofDispose.HasValue AndAlso i_assetdisposal.DateofDispose.Value <> DateTime.MinValue Then
                 o = i_assetdisposal.DateofDispose
             Else
                 o = DBNull.Value
@@ -117,7 +117,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-            If i_assetdisposal.CreatedOn.HasValue Then
+            If i_assetdisposal.CreatedOn.HasValue AndAlso i_assetdisposal.CreatedOn.Value <> DateTime.MinValue Then
                 o = i_assetdisposal.CreatedOn
             Else
                 o = DBNull.Value
@@ -131,7 +131,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-            If i_assetdisposal.LastModifiedOn.HasValue Then
+            If i_assetdisposal.LastModifiedOn.HasValue AndAlso i_assetdisposal.LastModifiedOn.Value <> DateTime.MinValue Then
                 o = i_assetdisposal.LastModifiedOn
             Else
                 o = DBNull.Value

@@ -89,7 +89,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If i_budgetcategoryaccountheadmapping.CreatedOn.HasValue Then
+            If i_budgetcategoryaccountheadmapping.CreatedOn.HasValue AndAlso i_budgetcategoryaccountheadmapping.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = i_budgetcategoryaccountheadmapping.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -101,7 +101,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-            If i_budgetcategoryaccountheadmapping.LastModifiedOn.HasValue Then
+            If i_budgetcategoryaccountheadmapping.LastModifiedOn.HasValue AndAlso i_budgetcategoryaccountheadmapping.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = i_budgetcategoryaccountheadmapping.LastModifiedOn
             Else
                 paramValue = DBNull.Value

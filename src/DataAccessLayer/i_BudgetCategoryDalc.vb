@@ -99,7 +99,7 @@ Namespace DataAccessLayer
       End If
       database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-      If i_budgetcategory.CreatedOn IsNot Nothing Then
+      If i_budgetcategory.CreatedOn IsNot Nothing AndAlso i_budgetcategory.CreatedOn.Value <> DateTime.MinValue Then
         paramValue = i_budgetcategory.CreatedOn
       Else
         paramValue = DBNull.Value
@@ -113,7 +113,7 @@ Namespace DataAccessLayer
       End If
       database.AddInParameter(cmd, database.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
 
-      If i_budgetcategory.LastModifiedOn IsNot Nothing Then
+      If i_budgetcategory.LastModifiedOn IsNot Nothing AndAlso i_budgetcategory.LastModifiedOn.Value <> DateTime.MinValue Then
         paramValue = i_budgetcategory.LastModifiedOn
       Else
         paramValue = DBNull.Value

@@ -348,7 +348,7 @@ Public Class i_BudgetCategoryTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("ApprovedBy"), DbType.Int32, paramValue)
 
 
-        If i_budgetcategorytransaction.ApprovedOn IsNot Nothing Then
+        If i_budgetcategorytransaction.ApprovedOn IsNot Nothing AndAlso i_budgetcategorytransaction.ApprovedOn.Value <> DateTime.MinValue Then
             paramValue = i_budgetcategorytransaction.ApprovedOn
         Else
             paramValue = DBNull.Value
@@ -372,7 +372,7 @@ Public Class i_BudgetCategoryTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
 
-        If i_budgetcategorytransaction.CreatedOn IsNot Nothing Then
+        If i_budgetcategorytransaction.CreatedOn IsNot Nothing AndAlso i_budgetcategorytransaction.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = i_budgetcategorytransaction.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -388,7 +388,7 @@ Public Class i_BudgetCategoryTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
 
-        If i_budgetcategorytransaction.LastModifiedOn IsNot Nothing Then
+        If i_budgetcategorytransaction.LastModifiedOn IsNot Nothing AndAlso i_budgetcategorytransaction.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = i_budgetcategorytransaction.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -165,7 +165,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-            If i_budgetestimate.CreatedOn IsNot Nothing Then
+            If i_budgetestimate.CreatedOn IsNot Nothing AndAlso i_budgetestimate.CreatedOn.Value <> DateTime.MinValue Then
                 o = i_budgetestimate.CreatedOn
             Else
                 o = DBNull.Value
@@ -179,7 +179,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-            If i_budgetestimate.LastModifiedOn IsNot Nothing Then
+            If i_budgetestimate.LastModifiedOn IsNot Nothing AndAlso i_budgetestimate.LastModifiedOn.Value <> DateTime.MinValue Then
                 o = i_budgetestimate.LastModifiedOn
             Else
                 o = DBNull.Value

@@ -187,7 +187,7 @@ Namespace DataAccessLayer
 			
 			 'Casting To Object Instead of DbType
 			 Dim objDepricitionMonth As Object
-			 If i_depreciationpost.DepricitionMonth.HasValue then
+			 If i_depreciationpost.DepricitionMonth.HasValue AndAlso i_depreciationpost.DepricitionMonth.Value <> DateTime.MinValue then
 				objDepricitionMonth = i_depreciationpost.DepricitionMonth
 			 Else
 				objDepricitionMonth = DBNull.Value
@@ -207,7 +207,7 @@ Namespace DataAccessLayer
 			
 			 'Casting To Object Instead of DbType
 			 Dim objPostingDate As Object
-			 If i_depreciationpost.PostingDate.HasValue then
+			 If i_depreciationpost.PostingDate.HasValue AndAlso i_depreciationpost.PostingDate.Value <> DateTime.MinValue then
 				objPostingDate = i_depreciationpost.PostingDate
 			 Else
 				objPostingDate = DBNull.Value

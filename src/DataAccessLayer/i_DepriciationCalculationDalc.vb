@@ -94,7 +94,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("OrgElementID"), DbType.Int32, field)
 			
-			If i_depriciationcalculation.DepreciationMonth.HasValue Then
+			If i_depriciationcalculation.DepreciationMonth.HasValue AndAlso i_depriciationcalculation.DepreciationMonth.Value <> DateTime.MinValue Then
 				field = i_depriciationcalculation.DepreciationMonth
 			Else
 				field = DBNull.Value
@@ -108,7 +108,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("FinancialYearId"), DbType.Int32, field)
 			
-			If i_depriciationcalculation.PurchaseDate.HasValue Then
+			If i_depriciationcalculation.PurchaseDate.HasValue AndAlso i_depriciationcalculation.PurchaseDate.Value <> DateTime.MinValue Then
 				field = i_depriciationcalculation.PurchaseDate
 			Else
 				field = DBNull.Value
@@ -157,7 +157,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, field)
 			
-			If i_depriciationcalculation.CreatedOn.HasValue Then
+			If i_depriciationcalculation.CreatedOn.HasValue AndAlso i_depriciationcalculation.CreatedOn.Value <> DateTime.MinValue Then
 				field = i_depriciationcalculation.CreatedOn
 			Else
 				field = DBNull.Value
@@ -171,7 +171,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, field)
 			
-			If i_depriciationcalculation.LastModifiedOn.HasValue Then
+			If i_depriciationcalculation.LastModifiedOn.HasValue AndAlso i_depriciationcalculation.LastModifiedOn.Value <> DateTime.MinValue Then
 				field = i_depriciationcalculation.LastModifiedOn
 			Else
 				field = DBNull.Value

@@ -128,7 +128,7 @@ Public Class i_InventoryRegisterDalc
         Dim paramvalue As Object
         ' Map params
 
-        If i_inventoryregister.TransactionDate.HasValue Then
+        If i_inventoryregister.TransactionDate.HasValue AndAlso i_inventoryregister.TransactionDate.Value <> DateTime.MinValue Then
             paramvalue = i_inventoryregister.TransactionDate
         Else
             paramvalue = DBNull.Value
@@ -205,7 +205,7 @@ Public Class i_InventoryRegisterDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramvalue)
 
-        If i_inventoryregister.CreatedOn.HasValue Then
+        If i_inventoryregister.CreatedOn.HasValue AndAlso i_inventoryregister.CreatedOn.Value <> DateTime.MinValue Then
             paramvalue = i_inventoryregister.CreatedOn
         Else
             paramvalue = DBNull.Value
@@ -219,7 +219,7 @@ Public Class i_InventoryRegisterDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramvalue)
 
-        If i_inventoryregister.LastModifiedOn.HasValue Then
+        If i_inventoryregister.LastModifiedOn.HasValue AndAlso i_inventoryregister.LastModifiedOn.Value <> DateTime.MinValue Then
             paramvalue = i_inventoryregister.LastModifiedOn
         Else
             paramvalue = DBNull.Value

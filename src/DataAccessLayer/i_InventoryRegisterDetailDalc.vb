@@ -129,7 +129,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-            If i_inventoryregisterdetail.CreatedOn IsNot Nothing Then
+            If i_inventoryregisterdetail.CreatedOn IsNot Nothing AndAlso i_inventoryregisterdetail.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = i_inventoryregisterdetail.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -143,7 +143,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-            If i_inventoryregisterdetail.LastModifiedOn IsNot Nothing Then
+            If i_inventoryregisterdetail.LastModifiedOn IsNot Nothing AndAlso i_inventoryregisterdetail.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = i_inventoryregisterdetail.LastModifiedOn
             Else
                 objValue = DBNull.Value

@@ -183,7 +183,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("SalvageValue"), DbType.Decimal, paramSalvageValue)
 
 			Dim paramLastDepriciationDate As Object
-			If Not (i_item.LastDepriciationDate Is Nothing) Then
+			If Not (i_item.LastDepriciationDate Is Nothing) AndAlso i_item.LastDepriciationDate.Value <> DateTime.MinValue Then
 				paramLastDepriciationDate = i_item.LastDepriciationDate
 			Else
 			    paramLastDepriciationDate = DBNull.Value
@@ -210,7 +210,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramCreatedBy)
 
 			Dim paramCreatedOn As Object
-			If Not (i_item.CreatedOn Is Nothing) Then
+			If Not (i_item.CreatedOn Is Nothing) AndAlso i_item.CreatedOn.Value <> DateTime.MinValue Then
 				paramCreatedOn = i_item.CreatedOn
 			Else
 			    paramCreatedOn = DBNull.Value
@@ -228,7 +228,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramLastModifiedBy)
 
 			Dim paramLastModifiedOn As Object
-			If Not (i_item.LastModifiedOn Is Nothing) Then
+			If Not (i_item.LastModifiedOn Is Nothing) AndAlso i_item.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramLastModifiedOn = i_item.LastModifiedOn
 			Else
 			    paramLastModifiedOn = DBNull.Value

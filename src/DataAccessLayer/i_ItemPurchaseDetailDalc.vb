@@ -150,7 +150,7 @@ Public Class i_ItemPurchaseDetailDalc
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o_CreatedBy)
 
 		Dim o_CreatedOn As Object
-        If i_itempurchasedetail.CreatedOn IsNot Nothing Then
+        If i_itempurchasedetail.CreatedOn IsNot Nothing AndAlso i_itempurchasedetail.CreatedOn.Value <> DateTime.MinValue Then
             o_CreatedOn = i_itempurchasedetail.CreatedOn
         Else
             o_CreatedOn = DBNull.Value
@@ -166,7 +166,7 @@ Public Class i_ItemPurchaseDetailDalc
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o_LastModifiedBy)
 
 		Dim o_LastModifiedOn As Object
-        If i_itempurchasedetail.LastModifiedOn IsNot Nothing Then
+        If i_itempurchasedetail.LastModifiedOn IsNot Nothing AndAlso i_itempurchasedetail.LastModifiedOn.Value <> DateTime.MinValue Then
             o_LastModifiedOn = i_itempurchasedetail.LastModifiedOn
         Else
             o_LastModifiedOn = DBNull.Value

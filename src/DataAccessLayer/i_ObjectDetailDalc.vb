@@ -172,7 +172,7 @@ Public Class i_ObjectDetailDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectNull)
 
-		If i_objectdetail.CreatedOn.HasValue Then
+		If i_objectdetail.CreatedOn.HasValue AndAlso i_objectdetail.CreatedOn.Value <> DateTime.MinValue Then
 			objectNull = i_objectdetail.CreatedOn
 		Else
 			objectNull = DBNull.Value
@@ -186,7 +186,7 @@ Public Class i_ObjectDetailDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectNull)
 
-		If i_objectdetail.LastModifiedOn.HasValue Then
+		If i_objectdetail.LastModifiedOn.HasValue AndAlso i_objectdetail.LastModifiedOn.Value <> DateTime.MinValue Then
 			objectNull = i_objectdetail.LastModifiedOn
 		Else
 			objectNull = DBNull.Value

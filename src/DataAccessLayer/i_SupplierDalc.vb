@@ -158,7 +158,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o_Obj)
 
-            If i_supplier.CreatedOn.HasValue Then
+            If i_supplier.CreatedOn.HasValue AndAlso i_supplier.CreatedOn.Value <> DateTime.MinValue Then
                 o_Obj = i_supplier.CreatedOn
             Else
                 o_Obj = DBNull.Value
@@ -172,14 +172,14 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o_Obj)
 
-            If i_supplier.LastModifiedOn.HasValue Then
+            If i_supplier.LastModifiedOn.HasValue AndAlso i_supplier.LastModifiedOn.Value <> DateTime.MinValue Then
                 o_Obj = i_supplier.LastModifiedOn
             Else
                 o_Obj = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, o_Obj)
 
-            If i_supplier.RegistrationDate.HasValue Then
+            If i_supplier.RegistrationDate.HasValue AndAlso i_supplier.RegistrationDate.Value <> DateTime.MinValue Then
                 o_Obj = i_supplier.RegistrationDate
             Else
                 o_Obj = DBNull.Value

@@ -140,7 +140,7 @@ Namespace DataAccessLayer
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o_CreatedBy)
 
 		Dim o_CreatedOn As Object
-		If Not i_unitofmeasurement.CreatedOn Is Nothing Then
+		If Not i_unitofmeasurement.CreatedOn Is Nothing AndAlso i_unitofmeasurement.CreatedOn.Value <> DateTime.MinValue Then
 			o_CreatedOn = i_unitofmeasurement.CreatedOn
 		Else
 			o_CreatedOn = DBNull.Value
@@ -156,7 +156,7 @@ Namespace DataAccessLayer
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o_LastModifiedBy)
 
 		Dim o_LastModifiedOn As Object
-		If Not i_unitofmeasurement.LastModifiedOn Is Nothing Then
+		If Not i_unitofmeasurement.LastModifiedOn Is Nothing AndAlso i_unitofmeasurement.LastModifiedOn.Value <> DateTime.MinValue Then
 			o_LastModifiedOn = i_unitofmeasurement.LastModifiedOn
 		Else
 			o_LastModifiedOn = DBNull.Value

@@ -175,7 +175,7 @@ Public Class k_LockerEntryDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, params)
 
-        If k_lockerentry.CreatedOn IsNot Nothing Then
+        If k_lockerentry.CreatedOn IsNot Nothing AndAlso k_lockerentry.CreatedOn.Value <> DateTime.MinValue Then
             params = k_lockerentry.CreatedOn
         Else
             params = DBNull.Value
@@ -191,7 +191,7 @@ Public Class k_LockerEntryDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, params)
 
-        If k_lockerentry.LastModifiedOn IsNot Nothing Then
+        If k_lockerentry.LastModifiedOn IsNot Nothing AndAlso k_lockerentry.LastModifiedOn.Value <> DateTime.MinValue Then
             params = k_lockerentry.LastModifiedOn
         Else
             params = DBNull.Value

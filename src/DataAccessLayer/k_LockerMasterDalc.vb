@@ -142,7 +142,7 @@ Public Class k_LockerMasterDalc
             paramValue = System.DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-        If k_lockermaster.CreatedOn.HasValue = True Then
+        If k_lockermaster.CreatedOn.HasValue = True AndAlso k_lockermaster.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = k_lockermaster.CreatedOn
         Else
             paramValue = System.DBNull.Value
@@ -154,7 +154,7 @@ Public Class k_LockerMasterDalc
             paramValue = System.DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
-        If k_lockermaster.LastModifiedOn.HasValue = True Then
+        If k_lockermaster.LastModifiedOn.HasValue = True AndAlso k_lockermaster.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = k_lockermaster.LastModifiedOn
         Else
             paramValue = System.DBNull.Value

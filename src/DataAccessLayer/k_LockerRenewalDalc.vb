@@ -86,7 +86,7 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LockerIssueId"), DbType.Int32, parameterValue)
-			If k_lockerrenewal.RenewalDate.HasValue Then
+			If k_lockerrenewal.RenewalDate.HasValue AndAlso k_lockerrenewal.RenewalDate.Value <> DateTime.MinValue Then
 				parameterValue = k_lockerrenewal.RenewalDate
 			Else
 				parameterValue = DBNull.Value
@@ -98,7 +98,7 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-			If k_lockerrenewal.CreatedOn.HasValue Then
+			If k_lockerrenewal.CreatedOn.HasValue AndAlso k_lockerrenewal.CreatedOn.Value <> DateTime.MinValue Then
 				parameterValue = k_lockerrenewal.CreatedOn
 			Else
 				parameterValue = DBNull.Value
@@ -110,7 +110,7 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LastModifyBy"), DbType.Int32, parameterValue)
-			If k_lockerrenewal.LastModifiedOn.HasValue Then
+			If k_lockerrenewal.LastModifiedOn.HasValue AndAlso k_lockerrenewal.LastModifiedOn.Value <> DateTime.MinValue Then
 				parameterValue = k_lockerrenewal.LastModifiedOn
 			Else
 				parameterValue = DBNull.Value

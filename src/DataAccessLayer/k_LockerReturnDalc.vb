@@ -74,7 +74,7 @@ Public Class k_LockerReturnDalc
 
         cmd = db.GetSqlStringCommand(sqlCommand.ToString())
 
-        If k_lockerreturn.LockerReturnDate.HasValue Then
+        If k_lockerreturn.LockerReturnDate.HasValue AndAlso k_lockerreturn.LockerReturnDate.Value <> DateTime.MinValue Then
             oParam = k_lockerreturn.LockerReturnDate
         Else
             oParam = DBNull.Value
@@ -98,7 +98,7 @@ Public Class k_LockerReturnDalc
             oParam = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, oParam)
-        If k_lockerreturn.CreatedOn.HasValue Then
+        If k_lockerreturn.CreatedOn.HasValue AndAlso k_lockerreturn.CreatedOn.Value <> DateTime.MinValue Then
             oParam = k_lockerreturn.CreatedOn
         Else
             oParam = DBNull.Value
@@ -110,7 +110,7 @@ Public Class k_LockerReturnDalc
             oParam = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, oParam)
-        If k_lockerreturn.LastModifiedOn.HasValue Then
+        If k_lockerreturn.LastModifiedOn.HasValue AndAlso k_lockerreturn.LastModifiedOn.Value <> DateTime.MinValue Then
             oParam = k_lockerreturn.LastModifiedOn
         Else
             oParam = DBNull.Value

@@ -107,7 +107,7 @@ Namespace DataAccessLayer
 		End IF
 		db.AddInParameter(sqlCmd, db.BuildParameterName("CreatedBy"), DbType.Int32 , outValue ) 
 		
-		If k_lockertype.CreatedOn is Nothing Then
+		If k_lockertype.CreatedOn is Nothing OrElse k_lockertype.CreatedOn.Value = DateTime.MinValue Then
 			outValue = DBNull.value 
 		Else
 			outValue = k_lockertype.CreatedOn
@@ -121,7 +121,7 @@ Namespace DataAccessLayer
 		End IF
 		db.AddInParameter(sqlCmd, db.BuildParameterName("LastModifyBy"), DbType.Int32 , outValue ) 
 		
-		If k_lockertype.LastModifiedOn is Nothing Then
+		If k_lockertype.LastModifiedOn is Nothing OrElse k_lockertype.LastModifiedOn.Value = DateTime.MinValue Then
 			outValue = DBNull.value 
 		Else
 			outValue = k_lockertype.LastModifiedOn

@@ -93,21 +93,21 @@ Namespace DataAccessLayer
 			End If
 			dbManager.AddInParameter(sqlCommand, dbManager.BuildParameterName("LockerIssueId"), DbType.Int32, tempLockerIssueId)
 			Dim tempIntime As Object
-			If k_lockervisiting.Intime.HasValue Then
+			If k_lockervisiting.Intime.HasValue AndAlso k_lockervisiting.Intime.Value <> DateTime.MinValue Then
 				tempIntime = k_lockervisiting.Intime
 			Else
 				tempIntime = DBNull.Value
 			End If
 			dbManager.AddInParameter(sqlCommand, dbManager.BuildParameterName("Intime"), DbType.DateTime, tempIntime)
 			Dim tempOutTime As Object
-			If k_lockervisiting.OutTime.HasValue Then
+			If k_lockervisiting.OutTime.HasValue AndAlso k_lockervisiting.OutTime.Value <> DateTime.MinValue Then
 				tempOutTime = k_lockervisiting.OutTime
 			Else
 				tempOutTime = DBNull.Value
 			End If
 			dbManager.AddInParameter(sqlCommand, dbManager.BuildParameterName("OutTime"), DbType.DateTime, tempOutTime)
 			Dim tempEntryDate As Object
-			If k_lockervisiting.EntryDate.HasValue Then
+			If k_lockervisiting.EntryDate.HasValue AndAlso k_lockervisiting.EntryDate.Value <> DateTime.MinValue Then
 				tempEntryDate = k_lockervisiting.EntryDate
 			Else
 				tempEntryDate = DBNull.Value
@@ -121,7 +121,7 @@ Namespace DataAccessLayer
 			End If
 			dbManager.AddInParameter(sqlCommand, dbManager.BuildParameterName("CreatedBy"), DbType.Int32, tempCreatedBy)
 			Dim tempCreatedOn As Object
-			If k_lockervisiting.CreatedOn.HasValue Then
+			If k_lockervisiting.CreatedOn.HasValue AndAlso k_lockervisiting.CreatedOn.Value <> DateTime.MinValue Then
 				tempCreatedOn = k_lockervisiting.CreatedOn
 			Else
 				tempCreatedOn = DBNull.Value
@@ -135,7 +135,7 @@ Namespace DataAccessLayer
 			End If
 			dbManager.AddInParameter(sqlCommand, dbManager.BuildParameterName("LastModifyBy"), DbType.Int32, tempLastModifyBy)
 			Dim tempLastModifiedOn As Object
-			If k_lockervisiting.LastModifiedOn.HasValue Then
+			If k_lockervisiting.LastModifiedOn.HasValue AndAlso k_lockervisiting.LastModifiedOn.Value <> DateTime.MinValue Then
 				tempLastModifiedOn = k_lockervisiting.LastModifiedOn
 			Else
 				tempLastModifiedOn = DBNull.Value

@@ -109,7 +109,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
-            If k_nomineeoperator.CreatedOn IsNot Nothing Then
+            If k_nomineeoperator.CreatedOn IsNot Nothing AndAlso k_nomineeoperator.CreatedOn.Value <> DateTime.MinValue Then
                 param = k_nomineeoperator.CreatedOn
             Else
                 param = DBNull.Value
@@ -121,7 +121,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, param)
-            If k_nomineeoperator.LastModifiedOn IsNot Nothing Then
+            If k_nomineeoperator.LastModifiedOn IsNot Nothing AndAlso k_nomineeoperator.LastModifiedOn.Value <> DateTime.MinValue Then
                 param = k_nomineeoperator.LastModifiedOn
             Else
                 param = DBNull.Value

@@ -134,7 +134,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o_CreatedBy)
 			Dim o_CreatedOn As Object = Nothing
-			If l_author.CreatedOn.HasValue Then
+			If l_author.CreatedOn.HasValue AndAlso l_author.CreatedOn.Value <> DateTime.MinValue Then
 				o_CreatedOn = l_author.CreatedOn
 			Else
 				o_CreatedOn = DBNull.Value
@@ -148,7 +148,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, o_LastModifyBy)
 			Dim o_LastModifiedOn As Object = Nothing
-			If l_author.LastModifiedOn.HasValue Then
+			If l_author.LastModifiedOn.HasValue AndAlso l_author.LastModifiedOn.Value <> DateTime.MinValue Then
 				o_LastModifiedOn = l_author.LastModifiedOn
 			Else
 				o_LastModifiedOn = DBNull.Value

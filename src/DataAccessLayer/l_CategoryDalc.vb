@@ -107,7 +107,7 @@ Public Class l_CategoryDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If l_category.CreatedOn.HasValue Then
+        If l_category.CreatedOn.HasValue AndAlso l_category.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = l_category.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -121,7 +121,7 @@ Public Class l_CategoryDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
 
-        If l_category.LastModifiedOn.HasValue Then
+        If l_category.LastModifiedOn.HasValue AndAlso l_category.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = l_category.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -245,7 +245,7 @@ Namespace DataAccessLayer
                     tempValue = DBNull.Value
                 End If
                 db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, tempValue)
-                If l_item.CreatedOn.HasValue Then
+                If l_item.CreatedOn.HasValue AndAlso l_item.CreatedOn.Value <> DateTime.MinValue Then
                     tempValue = l_item.CreatedOn
                 Else
                     tempValue = DBNull.Value
@@ -257,7 +257,7 @@ Namespace DataAccessLayer
                     tempValue = DBNull.Value
                 End If
                 db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, tempValue)
-                If l_item.LastModifiedOn.HasValue Then
+                If l_item.LastModifiedOn.HasValue AndAlso l_item.LastModifiedOn.Value <> DateTime.MinValue Then
                     tempValue = l_item.LastModifiedOn
                 Else
                     tempValue = DBNull.Value
@@ -269,7 +269,7 @@ Namespace DataAccessLayer
                     tempValue = DBNull.Value
                 End If
                 db.AddInParameter(cmd, db.BuildParameterName("ISBN"), DbType.String, tempValue)
-                If l_item.DateOfPublication.HasValue Then
+                If l_item.DateOfPublication.HasValue AndAlso l_item.DateOfPublication.Value <> DateTime.MinValue Then
                     tempValue = l_item.DateOfPublication
                 Else
                     tempValue = DBNull.Value
@@ -281,7 +281,7 @@ Namespace DataAccessLayer
                     tempValue = DBNull.Value
                 End If
                 db.AddInParameter(cmd, db.BuildParameterName("PlaceOfPublication"), DbType.String, tempValue)
-                If l_item.PurchaseDate.HasValue Then
+                If l_item.PurchaseDate.HasValue AndAlso l_item.PurchaseDate.Value <> DateTime.MinValue Then
                     tempValue = l_item.PurchaseDate
                 Else
                     tempValue = DBNull.Value

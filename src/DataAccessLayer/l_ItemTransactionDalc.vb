@@ -143,7 +143,7 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			myDatabase.AddInParameter(l_itemtransactionCommand, myDatabase.BuildParameterName("ItemID"), DbType.Decimal, parameterValue)
-			If l_itemtransaction.DateOfIssues IsNot Nothing Then
+			If l_itemtransaction.DateOfIssues IsNot Nothing AndAlso l_itemtransaction.DateOfIssues.Value <> DateTime.MinValue Then
 				parameterValue = l_itemtransaction.DateOfIssues
 			Else
 				parameterValue = DBNull.Value
@@ -155,19 +155,19 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			myDatabase.AddInParameter(l_itemtransactionCommand, myDatabase.BuildParameterName("IssuesForNoOfDays"), DbType.Decimal, parameterValue)
-			If l_itemtransaction.RenewalDate IsNot Nothing Then
+			If l_itemtransaction.RenewalDate IsNot Nothing AndAlso l_itemtransaction.RenewalDate.Value <> DateTime.MinValue Then
 				parameterValue = l_itemtransaction.RenewalDate
 			Else
 				parameterValue = DBNull.Value
 			End If
 			myDatabase.AddInParameter(l_itemtransactionCommand, myDatabase.BuildParameterName("RenewalDate"), DbType.DateTime, parameterValue)
-			If l_itemtransaction.ActualReturnDate IsNot Nothing Then
+			If l_itemtransaction.ActualReturnDate IsNot Nothing AndAlso l_itemtransaction.ActualReturnDate.Value <> DateTime.MinValue Then
 				parameterValue = l_itemtransaction.ActualReturnDate
 			Else
 				parameterValue = DBNull.Value
 			End If
 			myDatabase.AddInParameter(l_itemtransactionCommand, myDatabase.BuildParameterName("ActualReturnDate"), DbType.DateTime, parameterValue)
-			If l_itemtransaction.ExtensionGiven IsNot Nothing Then
+			If l_itemtransaction.ExtensionGiven IsNot Nothing AndAlso l_itemtransaction.ExtensionGiven.Value <> DateTime.MinValue Then
 				parameterValue = l_itemtransaction.ExtensionGiven
 			Else
 				parameterValue = DBNull.Value
@@ -179,7 +179,7 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			myDatabase.AddInParameter(l_itemtransactionCommand, myDatabase.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-			If l_itemtransaction.CreatedOn IsNot Nothing Then
+			If l_itemtransaction.CreatedOn IsNot Nothing AndAlso l_itemtransaction.CreatedOn.Value <> DateTime.MinValue Then
 				parameterValue = l_itemtransaction.CreatedOn
 			Else
 				parameterValue = DBNull.Value
@@ -191,7 +191,7 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			myDatabase.AddInParameter(l_itemtransactionCommand, myDatabase.BuildParameterName("LastModifyBy"), DbType.Int32, parameterValue)
-			If l_itemtransaction.LastModifiedOn IsNot Nothing Then
+			If l_itemtransaction.LastModifiedOn IsNot Nothing AndAlso l_itemtransaction.LastModifiedOn.Value <> DateTime.MinValue Then
 				parameterValue = l_itemtransaction.LastModifiedOn
 			Else
 				parameterValue = DBNull.Value

@@ -83,7 +83,7 @@ Namespace DataAccessLayer
                 parameterValue = DBNull.Value
             End If
             database.AddInParameter(cmd,database.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-            If l_itemtype.CreatedOn.HasValue Then
+            If l_itemtype.CreatedOn.HasValue AndAlso l_itemtype.CreatedOn.Value <> DateTime.MinValue Then
                 parameterValue = l_itemtype.CreatedOn
             Else
                 parameterValue = DBNull.Value
@@ -95,7 +95,7 @@ Namespace DataAccessLayer
                 parameterValue = DBNull.Value
             End If
             database.AddInParameter(cmd,database.BuildParameterName("LastModifyBy"), DbType.Int32, parameterValue)
-            If l_itemtype.LastModifiedOn.HasValue Then
+            If l_itemtype.LastModifiedOn.HasValue AndAlso l_itemtype.LastModifiedOn.Value <> DateTime.MinValue Then
                 parameterValue = l_itemtype.LastModifiedOn
             Else
                 parameterValue = DBNull.Value

@@ -132,7 +132,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-			If (l_language.CreatedOn.HasValue) Then
+			If (l_language.CreatedOn.HasValue AndAlso l_language.CreatedOn.Value <> DateTime.MinValue) Then
 				param = l_language.CreatedOn
 			Else
 				param = DBNull.Value
@@ -146,7 +146,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, param)
 
-			If (l_language.LastModifiedOn.HasValue) Then
+			If (l_language.LastModifiedOn.HasValue AndAlso l_language.LastModifiedOn.Value <> DateTime.MinValue) Then
 				param = l_language.LastModifiedOn
 			Else
 				param = DBNull.Value

@@ -95,7 +95,7 @@ Public Class l_PublisherDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbParam)
 
-        If l_publisher.CreatedOn.HasValue Then
+        If l_publisher.CreatedOn.HasValue AndAlso l_publisher.CreatedOn.Value <> DateTime.MinValue Then
             dbParam = l_publisher.CreatedOn
         Else
             dbParam = DBNull.Value
@@ -109,7 +109,7 @@ Public Class l_PublisherDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, dbParam)
 
-        If l_publisher.LastModifiedOn.HasValue Then
+        If l_publisher.LastModifiedOn.HasValue AndAlso l_publisher.LastModifiedOn.Value <> DateTime.MinValue Then
             dbParam = l_publisher.LastModifiedOn
         Else
             dbParam = DBNull.Value

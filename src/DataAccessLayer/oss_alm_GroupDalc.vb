@@ -117,7 +117,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If oss_alm_group.CreatedOn IsNot Nothing Then
+            If oss_alm_group.CreatedOn IsNot Nothing AndAlso oss_alm_group.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = oss_alm_group.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -133,7 +133,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If oss_alm_group.LastModifiedOn IsNot Nothing Then
+			If oss_alm_group.LastModifiedOn IsNot Nothing AndAlso oss_alm_group.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = oss_alm_group.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -127,7 +127,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, parData)
 
-            If oss_alm_subgroupcolumn.CreatedOn IsNot Nothing Then
+            If oss_alm_subgroupcolumn.CreatedOn IsNot Nothing AndAlso oss_alm_subgroupcolumn.CreatedOn.Value <> DateTime.MinValue Then
                 parData = oss_alm_subgroupcolumn.CreatedOn
             Else
                 parData = DBNull.Value
@@ -141,7 +141,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parData)
 
-            If oss_alm_subgroupcolumn.LastModifiedOn IsNot Nothing Then
+            If oss_alm_subgroupcolumn.LastModifiedOn IsNot Nothing AndAlso oss_alm_subgroupcolumn.LastModifiedOn.Value <> DateTime.MinValue Then
                 parData = oss_alm_subgroupcolumn.LastModifiedOn
             Else
                 parData = DBNull.Value

@@ -108,7 +108,7 @@ Public Class oss_alm_SubGroupColumnFormulaDalc
         End If
         genericDatabase.AddInParameter(sqlCmd, genericDatabase.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-        If oss_alm_subgroupcolumnformula.CreatedOn.HasValue Then
+        If oss_alm_subgroupcolumnformula.CreatedOn.HasValue AndAlso oss_alm_subgroupcolumnformula.CreatedOn.Value <> DateTime.MinValue Then
             objectValue = oss_alm_subgroupcolumnformula.CreatedOn
         Else
             objectValue = DBNull.Value
@@ -122,7 +122,7 @@ Public Class oss_alm_SubGroupColumnFormulaDalc
         End If
         genericDatabase.AddInParameter(sqlCmd, genericDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-        If oss_alm_subgroupcolumnformula.LastModifiedOn.HasValue Then
+        If oss_alm_subgroupcolumnformula.LastModifiedOn.HasValue AndAlso oss_alm_subgroupcolumnformula.LastModifiedOn.Value <> DateTime.MinValue Then
             objectValue = oss_alm_subgroupcolumnformula.LastModifiedOn
         Else
             objectValue = DBNull.Value

@@ -140,7 +140,7 @@ Public Class oss_alm_SubGroupDalc
    db.AddInParameter(sqlCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpCreatedBy)
 	
    Dim tmpCreatedOn As Object
-   If oss_alm_subgroup.CreatedOn IsNot Nothing Then
+   If oss_alm_subgroup.CreatedOn IsNot Nothing AndAlso oss_alm_subgroup.CreatedOn.Value <> DateTime.MinValue Then
       tmpCreatedOn= oss_alm_subgroup.CreatedOn
    Else
       tmpCreatedOn = DBNull.Value
@@ -156,7 +156,7 @@ Public Class oss_alm_SubGroupDalc
    db.AddInParameter(sqlCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpLastModifiedBy)
 	
    Dim tmpLastModifiedOn As Object
-   If oss_alm_subgroup.LastModifiedOn IsNot Nothing Then
+   If oss_alm_subgroup.LastModifiedOn IsNot Nothing AndAlso oss_alm_subgroup.LastModifiedOn.Value <> DateTime.MinValue Then
       tmpLastModifiedOn= oss_alm_subgroup.LastModifiedOn
    Else
       tmpLastModifiedOn = DBNull.Value

@@ -174,7 +174,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-            If Not (oss_alm_subgroupitem.CreatedOn Is Nothing) Then
+            If Not (oss_alm_subgroupitem.CreatedOn Is Nothing) AndAlso oss_alm_subgroupitem.CreatedOn.Value <> DateTime.MinValue Then
                 parameterValue = oss_alm_subgroupitem.CreatedOn
             Else
                 parameterValue = DBNull.Value
@@ -190,7 +190,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-            If Not (oss_alm_subgroupitem.LastModifiedOn Is Nothing) Then
+            If Not (oss_alm_subgroupitem.LastModifiedOn Is Nothing) AndAlso oss_alm_subgroupitem.LastModifiedOn.Value <> DateTime.MinValue Then
                 parameterValue = oss_alm_subgroupitem.LastModifiedOn
             Else
                 parameterValue = DBNull.Value

@@ -137,7 +137,7 @@ Public Class oss_alm_SubGroupItemFormulaDalc
     db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, _value)   
     
     
-        if (oss_alm_subgroupitemformula.CreatedOn.HasValue) Then
+        if (oss_alm_subgroupitemformula.CreatedOn.HasValue AndAlso oss_alm_subgroupitemformula.CreatedOn.Value <> DateTime.MinValue) Then
         _value = oss_alm_subgroupitemformula.CreatedOn
         Else
         _value = DBNull.Value  
@@ -155,7 +155,7 @@ Public Class oss_alm_SubGroupItemFormulaDalc
     db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, _value)   
     
     
-        if (oss_alm_subgroupitemformula.LastModifiedOn.HasValue) Then
+        if (oss_alm_subgroupitemformula.LastModifiedOn.HasValue AndAlso oss_alm_subgroupitemformula.LastModifiedOn.Value <> DateTime.MinValue) Then
         _value = oss_alm_subgroupitemformula.LastModifiedOn
         Else
         _value = DBNull.Value  

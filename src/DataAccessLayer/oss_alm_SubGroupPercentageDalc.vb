@@ -100,7 +100,7 @@ Public Class oss_alm_SubGroupPercentageDalc
             parameterValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-        If oss_alm_subgrouppercentage.CreatedOn IsNot Nothing Then
+        If oss_alm_subgrouppercentage.CreatedOn IsNot Nothing AndAlso oss_alm_subgrouppercentage.CreatedOn.Value <> DateTime.MinValue Then
             parameterValue = oss_alm_subgrouppercentage.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -112,7 +112,7 @@ Public Class oss_alm_SubGroupPercentageDalc
             parameterValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
-        If oss_alm_subgrouppercentage.LastModifiedOn IsNot Nothing Then
+        If oss_alm_subgrouppercentage.LastModifiedOn IsNot Nothing AndAlso oss_alm_subgrouppercentage.LastModifiedOn.Value <> DateTime.MinValue Then
             parameterValue = oss_alm_subgrouppercentage.LastModifiedOn
         Else
             parameterValue = DBNull.Value

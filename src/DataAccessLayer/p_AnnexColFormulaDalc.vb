@@ -148,7 +148,7 @@ Namespace DataAccessLayer
 				val = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, val)
-			If p_annexcolformula.CreatedOn.HasValue Then
+			If p_annexcolformula.CreatedOn.HasValue AndAlso p_annexcolformula.CreatedOn.Value <> DateTime.MinValue Then
 				val = p_annexcolformula.CreatedOn
 			Else
 				val = DBNull.Value
@@ -160,7 +160,7 @@ Namespace DataAccessLayer
 				val = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-			If p_annexcolformula.LastModifiedOn.HasValue Then
+			If p_annexcolformula.LastModifiedOn.HasValue AndAlso p_annexcolformula.LastModifiedOn.Value <> DateTime.MinValue Then
 				val = p_annexcolformula.LastModifiedOn
 			Else
 				val = DBNull.Value

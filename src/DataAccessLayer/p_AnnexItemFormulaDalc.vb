@@ -221,7 +221,7 @@ Namespace DataAccessLayer
 			End If
 			_db.AddInParameter(_dbcmd, _db.BuildParameterName("CreatedBy"), DbType.Int32, _result)
 
-			If p_annexitemformula.CreatedOn IsNot Nothing Then
+			If p_annexitemformula.CreatedOn IsNot Nothing AndAlso p_annexitemformula.CreatedOn.Value <> DateTime.MinValue Then
 				_result = p_annexitemformula.CreatedOn
 			Else
 				_result = DBNull.Value
@@ -235,7 +235,7 @@ Namespace DataAccessLayer
 			End If
 			_db.AddInParameter(_dbcmd, _db.BuildParameterName("LastModifiedBy"), DbType.Int32, _result)
 
-			If p_annexitemformula.LastModifiedOn IsNot Nothing Then
+			If p_annexitemformula.LastModifiedOn IsNot Nothing AndAlso p_annexitemformula.LastModifiedOn.Value <> DateTime.MinValue Then
 				_result = p_annexitemformula.LastModifiedOn
 			Else
 				_result = DBNull.Value

@@ -135,7 +135,7 @@ Public Class p_AnnexRowFormulaDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-        If p_annexrowformula.CreatedOn IsNot Nothing Then
+        If p_annexrowformula.CreatedOn IsNot Nothing AndAlso p_annexrowformula.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = p_annexrowformula.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -147,7 +147,7 @@ Public Class p_AnnexRowFormulaDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-        If p_annexrowformula.LastModifiedOn IsNot Nothing Then
+        If p_annexrowformula.LastModifiedOn IsNot Nothing AndAlso p_annexrowformula.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = p_annexrowformula.LastModifiedOn
         Else
             paramValue = DBNull.Value

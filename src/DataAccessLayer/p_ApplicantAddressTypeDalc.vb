@@ -105,7 +105,7 @@ Namespace DataAccessLayer
 				val = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-			If p_applicantaddresstype.CreatedOn.HasValue Then
+			If p_applicantaddresstype.CreatedOn.HasValue AndAlso p_applicantaddresstype.CreatedOn.Value <> DateTime.MinValue Then
 				val = p_applicantaddresstype.CreatedOn
 			Else
 				val = DBNull.Value
@@ -117,7 +117,7 @@ Namespace DataAccessLayer
 				val = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-			If p_applicantaddresstype.LastModifiedOn.HasValue Then
+			If p_applicantaddresstype.LastModifiedOn.HasValue AndAlso p_applicantaddresstype.LastModifiedOn.Value <> DateTime.MinValue Then
 				val = p_applicantaddresstype.LastModifiedOn
 			Else
 				val = DBNull.Value

@@ -127,11 +127,11 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("Remarks"), DbType.String ,insertId)
 			If p_applicantbank.CreatedBy.hasvalue Then insertId = p_applicantbank.CreatedBy else insertId = DBNull.Value
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32 ,insertId)
-			If p_applicantbank.CreatedOn.HasValue Then insertId = p_applicantbank.CreatedOn else insertId = DBNull.Value
+			If p_applicantbank.CreatedOn.HasValue AndAlso p_applicantbank.CreatedOn.Value <> DateTime.MinValue Then insertId = p_applicantbank.CreatedOn else insertId = DBNull.Value
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedOn"), DbType.DateTime ,insertId)
 			If p_applicantbank.LastModifiedBy.hasvalue Then insertId = p_applicantbank.LastModifiedBy else insertId = DBNull.Value
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32 ,insertId)
-			If p_applicantbank.LastModifiedOn.HasValue Then insertId = p_applicantbank.LastModifiedOn else insertId = DBNull.Value
+			If p_applicantbank.LastModifiedOn.HasValue AndAlso p_applicantbank.LastModifiedOn.Value <> DateTime.MinValue Then insertId = p_applicantbank.LastModifiedOn else insertId = DBNull.Value
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedOn"), DbType.DateTime ,insertId)
 
 			Try

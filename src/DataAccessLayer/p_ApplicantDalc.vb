@@ -178,7 +178,7 @@ Public Class p_ApplicantDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("Gender"), DbType.Int32, commonValue)
 
-        If p_applicant.DOB.HasValue Then
+        If p_applicant.DOB.HasValue AndAlso p_applicant.DOB.Value <> DateTime.MinValue Then
             commonValue = p_applicant.DOB
         Else
             commonValue = DBNull.Value
@@ -241,7 +241,7 @@ Public Class p_ApplicantDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("RegNo"), DbType.String, commonValue)
 
-        If p_applicant.RegDate.HasValue Then
+        If p_applicant.RegDate.HasValue AndAlso p_applicant.RegDate.Value <> DateTime.MinValue Then
             commonValue = p_applicant.RegDate
         Else
             commonValue = DBNull.Value
@@ -276,7 +276,7 @@ Public Class p_ApplicantDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, commonValue)
 
-        If p_applicant.CreatedOn.HasValue Then
+        If p_applicant.CreatedOn.HasValue AndAlso p_applicant.CreatedOn.Value <> DateTime.MinValue Then
             commonValue = p_applicant.CreatedOn
         Else
             commonValue = DBNull.Value
@@ -290,7 +290,7 @@ Public Class p_ApplicantDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, commonValue)
 
-        If p_applicant.LastModifiedOn.HasValue Then
+        If p_applicant.LastModifiedOn.HasValue AndAlso p_applicant.LastModifiedOn.Value <> DateTime.MinValue Then
             commonValue = p_applicant.LastModifiedOn
         Else
             commonValue = DBNull.Value

@@ -127,19 +127,19 @@ Public Class p_ApplicantInDebtedDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("Tenor"), DbType.Int32, paramValue)
-		If (p_applicantindebted.ApprovalDate.HasValue) Then
+		If (p_applicantindebted.ApprovalDate.HasValue AndAlso p_applicantindebted.ApprovalDate.Value <> DateTime.MinValue) Then
 			paramValue = p_applicantindebted.ApprovalDate
 		Else
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("ApprovalDate"), DbType.DateTime, paramValue)
-		If (p_applicantindebted.RepaymentDate.HasValue) Then
+		If (p_applicantindebted.RepaymentDate.HasValue AndAlso p_applicantindebted.RepaymentDate.Value <> DateTime.MinValue) Then
 			paramValue = p_applicantindebted.RepaymentDate
 		Else
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("RepaymentDate"), DbType.DateTime, paramValue)
-		If (p_applicantindebted.ExpiryDate.HasValue) Then
+		If (p_applicantindebted.ExpiryDate.HasValue AndAlso p_applicantindebted.ExpiryDate.Value <> DateTime.MinValue) Then
 			paramValue = p_applicantindebted.ExpiryDate
 		Else
 			paramValue = DBNull.Value
@@ -163,7 +163,7 @@ Public Class p_ApplicantInDebtedDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-		If (p_applicantindebted.CreatedOn.HasValue) Then
+		If (p_applicantindebted.CreatedOn.HasValue AndAlso p_applicantindebted.CreatedOn.Value <> DateTime.MinValue) Then
 			paramValue = p_applicantindebted.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -175,7 +175,7 @@ Public Class p_ApplicantInDebtedDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-		If (p_applicantindebted.LastModifiedOn.HasValue) Then
+		If (p_applicantindebted.LastModifiedOn.HasValue AndAlso p_applicantindebted.LastModifiedOn.Value <> DateTime.MinValue) Then
 			paramValue = p_applicantindebted.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

@@ -177,7 +177,7 @@ Namespace DataAccessLayer
 			End If
 			m_Database.AddInParameter(cmd, m_Database.BuildParameterName("CreatedBy"), DbType.Int32, val)
 																							
-			If Not p_appraisal.CreatedOn Is Nothing Then
+			If Not p_appraisal.CreatedOn Is Nothing AndAlso p_appraisal.CreatedOn.Value <> DateTime.MinValue Then
 				val = p_appraisal.CreatedOn
 			Else
 				val = DBNull.Value
@@ -191,7 +191,7 @@ Namespace DataAccessLayer
 			End If
 			m_Database.AddInParameter(cmd, m_Database.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
 																							
-			If Not p_appraisal.LastModifiedOn Is Nothing Then
+			If Not p_appraisal.LastModifiedOn Is Nothing AndAlso p_appraisal.LastModifiedOn.Value <> DateTime.MinValue Then
 				val = p_appraisal.LastModifiedOn
 			Else
 				val = DBNull.Value

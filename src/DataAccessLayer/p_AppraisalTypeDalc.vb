@@ -178,7 +178,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If p_appraisaltype.CreatedOn IsNot Nothing Then
+            If p_appraisaltype.CreatedOn IsNot Nothing AndAlso p_appraisaltype.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = p_appraisaltype.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -192,7 +192,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If p_appraisaltype.LastModifiedOn IsNot Nothing Then
+            If p_appraisaltype.LastModifiedOn IsNot Nothing AndAlso p_appraisaltype.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = p_appraisaltype.LastModifiedOn
             Else
                 paramValue = DBNull.Value

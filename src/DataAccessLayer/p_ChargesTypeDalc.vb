@@ -122,7 +122,7 @@ Namespace DataAccessLayer
 				objectValue = DBNull.Value
 			End If			
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-			If (p_chargestype.CreatedOn IsNot Nothing) Then
+			If (p_chargestype.CreatedOn IsNot Nothing AndAlso p_chargestype.CreatedOn.Value <> DateTime.MinValue) Then
 				objectValue = p_chargestype.CreatedOn
 			Else
 				objectValue = DBNull.Value
@@ -134,7 +134,7 @@ Namespace DataAccessLayer
 				objectValue = DBNull.Value
 			End If			
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
-			If (p_chargestype.LastModifiedOn IsNot Nothing) Then
+			If (p_chargestype.LastModifiedOn IsNot Nothing AndAlso p_chargestype.LastModifiedOn.Value <> DateTime.MinValue) Then
 				objectValue = p_chargestype.LastModifiedOn
 			Else
 				objectValue = DBNull.Value

@@ -145,7 +145,7 @@ Public Shared Sub Insert(ByVal p_coefficienthead As p_CoefficientHead)
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objVal)
 
-        If (p_coefficienthead.CreatedOn IsNot Nothing) Then
+        If (p_coefficienthead.CreatedOn IsNot Nothing AndAlso p_coefficienthead.CreatedOn.Value <> DateTime.MinValue) Then
             objVal = p_coefficienthead.CreatedOn
         Else
             objVal = DBNull.Value
@@ -159,7 +159,7 @@ Public Shared Sub Insert(ByVal p_coefficienthead As p_CoefficientHead)
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objVal)
 
-        If (p_coefficienthead.LastModifiedOn IsNot Nothing) Then
+        If (p_coefficienthead.LastModifiedOn IsNot Nothing AndAlso p_coefficienthead.LastModifiedOn.Value <> DateTime.MinValue) Then
             objVal = p_coefficienthead.LastModifiedOn
         Else
             objVal = DBNull.Value

@@ -139,7 +139,7 @@ sqlCommand.Append("[CoefficientHeadId], [Code], [Name], [SeqNo], [Remarks], [Con
             val = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-        If p_coefficientitem.CreatedOn IsNot Nothing Then
+        If p_coefficientitem.CreatedOn IsNot Nothing AndAlso p_coefficientitem.CreatedOn.Value <> DateTime.MinValue Then
             val = p_coefficientitem.CreatedOn
         Else
             val = DBNull.Value
@@ -151,7 +151,7 @@ sqlCommand.Append("[CoefficientHeadId], [Code], [Name], [SeqNo], [Remarks], [Con
             val = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-        If p_coefficientitem.LastModifiedOn IsNot Nothing Then
+        If p_coefficientitem.LastModifiedOn IsNot Nothing AndAlso p_coefficientitem.LastModifiedOn.Value <> DateTime.MinValue Then
             val = p_coefficientitem.LastModifiedOn
         Else
             val = DBNull.Value

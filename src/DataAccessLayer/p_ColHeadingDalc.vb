@@ -112,7 +112,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-            If p_colheading.CreatedOn IsNot Nothing Then
+            If p_colheading.CreatedOn IsNot Nothing AndAlso p_colheading.CreatedOn.Value <> DateTime.MinValue Then
                 val = p_colheading.CreatedOn
             Else
                 val = DBNull.Value
@@ -124,7 +124,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-            If p_colheading.LastModifiedOn IsNot Nothing Then
+            If p_colheading.LastModifiedOn IsNot Nothing AndAlso p_colheading.LastModifiedOn.Value <> DateTime.MinValue Then
                 val = p_colheading.LastModifiedOn
             Else
                 val = DBNull.Value

@@ -113,7 +113,7 @@ Namespace DataAccessLayer
 			paramValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-			If p_coltype.CreatedOn IsNot Nothing Then
+			If p_coltype.CreatedOn IsNot Nothing AndAlso p_coltype.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = p_coltype.CreatedOn
 			Else
 			paramValue = DBNull.Value
@@ -125,7 +125,7 @@ Namespace DataAccessLayer
 			paramValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-			If p_coltype.LastModifiedOn IsNot Nothing Then
+			If p_coltype.LastModifiedOn IsNot Nothing AndAlso p_coltype.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = p_coltype.LastModifiedOn
 			Else
 			paramValue = DBNull.Value

@@ -168,7 +168,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-            If p_committee.CreatedOn.HasValue Then
+            If p_committee.CreatedOn.HasValue AndAlso p_committee.CreatedOn.Value <> DateTime.MinValue Then
                 param = p_committee.CreatedOn
             Else
                 param = DBNull.Value
@@ -182,7 +182,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-            If p_committee.LastModifiedOn.HasValue Then
+            If p_committee.LastModifiedOn.HasValue AndAlso p_committee.LastModifiedOn.Value <> DateTime.MinValue Then
                 param = p_committee.LastModifiedOn
             Else
                 param = DBNull.Value

@@ -131,14 +131,14 @@ End Sub
 		End If
 		db.AddInParameter(Cmd, db.BuildParameterName("EmployeeId"), DbType.Int32, Value)
 		
-		If (p_committeemember.JoinDate.HasValue ) Then
+		If (p_committeemember.JoinDate.HasValue AndAlso p_committeemember.JoinDate.Value <> DateTime.MinValue) Then
 			Value = p_committeemember.JoinDate 
 		Else
 			Value = System.DBNull.Value 
 		End If
 		db.AddInParameter(Cmd, db.BuildParameterName("JoinDate"), DbType.DateTime, Value)
 		
-		If (p_committeemember.LeaveDate.HasValue ) Then
+		If (p_committeemember.LeaveDate.HasValue AndAlso p_committeemember.LeaveDate.Value <> DateTime.MinValue) Then
 			Value = p_committeemember.LeaveDate 
 		Else
 			Value = System.DBNull.Value 
@@ -166,7 +166,7 @@ End Sub
 		End If
 		db.AddInParameter(Cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, Value)
 		
-		If (p_committeemember.CreatedOn.HasValue ) Then
+		If (p_committeemember.CreatedOn.HasValue AndAlso p_committeemember.CreatedOn.Value <> DateTime.MinValue) Then
 			Value = p_committeemember.CreatedOn 
 		Else
 			Value = System.DBNull.Value 
@@ -180,7 +180,7 @@ End Sub
 		End If
 		db.AddInParameter(Cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, Value)
 		
-		If (p_committeemember.LastModifiedOn.HasValue ) Then
+		If (p_committeemember.LastModifiedOn.HasValue AndAlso p_committeemember.LastModifiedOn.Value <> DateTime.MinValue) Then
 			Value = p_committeemember.LastModifiedOn 
 		Else
 			Value = System.DBNull.Value 

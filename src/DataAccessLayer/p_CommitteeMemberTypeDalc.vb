@@ -245,7 +245,7 @@ Public Class p_CommitteeMemberTypeDalc
         database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
 
-        If (Not p_committeemembertype.CreatedOn Is Nothing) Then
+        If (Not p_committeemembertype.CreatedOn Is Nothing AndAlso p_committeemembertype.CreatedOn.Value <> DateTime.MinValue) Then
             parameterValue = p_committeemembertype.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -263,7 +263,7 @@ Public Class p_CommitteeMemberTypeDalc
         database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
 
-        If (Not p_committeemembertype.LastModifiedOn Is Nothing) Then
+        If (Not p_committeemembertype.LastModifiedOn Is Nothing AndAlso p_committeemembertype.LastModifiedOn.Value <> DateTime.MinValue) Then
             parameterValue = p_committeemembertype.LastModifiedOn
         Else
             parameterValue = DBNull.Value

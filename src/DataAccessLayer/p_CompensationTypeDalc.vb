@@ -154,7 +154,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbParam)
 
-            If p_compensationtype.CreatedOn.HasValue Then
+            If p_compensationtype.CreatedOn.HasValue AndAlso p_compensationtype.CreatedOn.Value <> DateTime.MinValue Then
                 dbParam = p_compensationtype.CreatedOn
             Else
                 dbParam = DBNull.Value
@@ -168,7 +168,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbParam)
 
-            If p_compensationtype.LastModifiedOn.HasValue Then
+            If p_compensationtype.LastModifiedOn.HasValue AndAlso p_compensationtype.LastModifiedOn.Value <> DateTime.MinValue Then
                 dbParam = p_compensationtype.LastModifiedOn
             Else
                 dbParam = DBNull.Value

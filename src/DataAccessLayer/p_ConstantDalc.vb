@@ -148,7 +148,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, CreatedByParameterValue)
 
             Dim CreatedOnParameterValue As Object
-            If p_constant.CreatedOn.HasValue Then
+            If p_constant.CreatedOn.HasValue AndAlso p_constant.CreatedOn.Value <> DateTime.MinValue Then
                 CreatedOnParameterValue = p_constant.CreatedOn
             Else
                 CreatedOnParameterValue = DBNull.Value
@@ -164,7 +164,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, LastModifiedByParameterValue)
 
             Dim LastModifiedOnParameterValue As Object
-            If p_constant.LastModifiedOn.HasValue Then
+            If p_constant.LastModifiedOn.HasValue AndAlso p_constant.LastModifiedOn.Value <> DateTime.MinValue Then
                 LastModifiedOnParameterValue = p_constant.LastModifiedOn
             Else
                 LastModifiedOnParameterValue = DBNull.Value

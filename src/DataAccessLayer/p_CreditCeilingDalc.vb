@@ -150,7 +150,7 @@ Public Class p_CreditCeilingDalc
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, valueCreatedBy)
 
         Dim valueCreatedOn As Object
-        If p_creditceiling.CreatedOn IsNot Nothing Then        
+        If p_creditceiling.CreatedOn IsNot Nothing AndAlso p_creditceiling.CreatedOn.Value <> DateTime.MinValue Then        
             valueCreatedOn = p_creditceiling.CreatedOn
         Else       
             valueCreatedOn = DBNull.Value       
@@ -166,7 +166,7 @@ Public Class p_CreditCeilingDalc
         db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, valueLastModifiedBy)
 
         Dim valueLastModifiedOn As Object
-        If p_creditceiling.LastModifiedOn IsNot Nothing Then        
+        If p_creditceiling.LastModifiedOn IsNot Nothing AndAlso p_creditceiling.LastModifiedOn.Value <> DateTime.MinValue Then        
             valueLastModifiedOn = p_creditceiling.LastModifiedOn
         Else       
             valueLastModifiedOn = DBNull.Value       

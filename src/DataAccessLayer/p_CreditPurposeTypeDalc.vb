@@ -127,7 +127,7 @@ Public Class p_CreditPurposeTypeDalc
 			val = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-		If p_creditpurposetype.CreatedOn IsNot Nothing Then
+		If p_creditpurposetype.CreatedOn IsNot Nothing AndAlso p_creditpurposetype.CreatedOn.Value <> DateTime.MinValue Then
 			val = p_creditpurposetype.CreatedOn
 		Else
 			val = DBNull.Value
@@ -139,7 +139,7 @@ Public Class p_CreditPurposeTypeDalc
 			val = DBNull.Value
 		End If
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-		If p_creditpurposetype.LastModifiedOn IsNot Nothing Then
+		If p_creditpurposetype.LastModifiedOn IsNot Nothing AndAlso p_creditpurposetype.LastModifiedOn.Value <> DateTime.MinValue Then
 			val = p_creditpurposetype.LastModifiedOn
 		Else
 			val = DBNull.Value

@@ -118,7 +118,7 @@ Public Class p_CreditTenorDalc
 		Dim tempCreditTypeId As Object = If(p_credittenor.CreditTypeId.HasValue, p_credittenor.CreditTypeId, DBNull.Value)
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreditTypeId"), DbType.Int32, tempCreditTypeId)
 
-		Dim tempApplicableDate As Object = If(p_credittenor.ApplicableDate.HasValue, p_credittenor.ApplicableDate, DBNull.Value)
+		Dim tempApplicableDate As Object = If(p_credittenor.ApplicableDate.HasValue AndAlso p_credittenor.ApplicableDate.Value <> DateTime.MinValue, p_credittenor.ApplicableDate, DBNull.Value)
 		db.AddInParameter(dbCommand, db.BuildParameterName("ApplicableDate"), DbType.DateTime, tempApplicableDate)
 
 		Dim tempMinTenor As Object = If(p_credittenor.MinTenor.HasValue, p_credittenor.MinTenor, DBNull.Value)
@@ -136,13 +136,13 @@ Public Class p_CreditTenorDalc
 		Dim tempCreatedBy As Object = If(p_credittenor.CreatedBy.HasValue, p_credittenor.CreatedBy, DBNull.Value)
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempCreatedBy)
 
-		Dim tempCreatedOn As Object = If(p_credittenor.CreatedOn.HasValue, p_credittenor.CreatedOn, DBNull.Value)
+		Dim tempCreatedOn As Object = If(p_credittenor.CreatedOn.HasValue AndAlso p_credittenor.CreatedOn.Value <> DateTime.MinValue, p_credittenor.CreatedOn, DBNull.Value)
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, tempCreatedOn)
 
 		Dim tempLastModifiedBy As Object = If(p_credittenor.LastModifiedBy.HasValue, p_credittenor.LastModifiedBy, DBNull.Value)
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempLastModifiedBy)
 
-		Dim tempLastModifiedOn As Object = If(p_credittenor.LastModifiedOn.HasValue, p_credittenor.LastModifiedOn, DBNull.Value)
+		Dim tempLastModifiedOn As Object = If(p_credittenor.LastModifiedOn.HasValue AndAlso p_credittenor.LastModifiedOn.Value <> DateTime.MinValue, p_credittenor.LastModifiedOn, DBNull.Value)
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, tempLastModifiedOn)
 		
 		Try

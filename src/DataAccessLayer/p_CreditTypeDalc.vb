@@ -140,11 +140,11 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("Status"), DbType.Int32, parameterValue)
             parameterValue = If(p_credittype.CreatedBy.HasValue, CObj(p_credittype.CreatedBy), DBNull.Value)
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-            parameterValue = If(p_credittype.CreatedOn.HasValue, CObj(p_credittype.CreatedOn), DBNull.Value)
+            parameterValue = If(p_credittype.CreatedOn.HasValue AndAlso p_credittype.CreatedOn.Value <> DateTime.MinValue, CObj(p_credittype.CreatedOn), DBNull.Value)
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, parameterValue)
             parameterValue = If(p_credittype.LastModifiedBy.HasValue, CObj(p_credittype.LastModifiedBy), DBNull.Value)
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
-            parameterValue = If(p_credittype.LastModifiedOn.HasValue, CObj(p_credittype.LastModifiedOn), DBNull.Value)
+            parameterValue = If(p_credittype.LastModifiedOn.HasValue AndAlso p_credittype.LastModifiedOn.Value <> DateTime.MinValue, CObj(p_credittype.LastModifiedOn), DBNull.Value)
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, parameterValue)
             Try
                 ' execute the command

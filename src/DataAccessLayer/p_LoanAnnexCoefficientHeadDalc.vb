@@ -126,7 +126,7 @@ Public Class p_LoanAnnexCoefficientHeadDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, iCreatedBy)
 
 		Dim iCreatedOn As Object
-		If p_loanannexcoefficienthead.CreatedOn.HasValue Then
+		If p_loanannexcoefficienthead.CreatedOn.HasValue AndAlso p_loanannexcoefficienthead.CreatedOn.Value <> DateTime.MinValue Then
            iCreatedOn = p_loanannexcoefficienthead.CreatedOn
 		Else
            iCreatedOn = DBNull.Value
@@ -142,7 +142,7 @@ Public Class p_LoanAnnexCoefficientHeadDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, iLastModifiedBy)
 
 		Dim iLastModifiedOn As Object
-		If p_loanannexcoefficienthead.LastModifiedOn.HasValue Then
+		If p_loanannexcoefficienthead.LastModifiedOn.HasValue AndAlso p_loanannexcoefficienthead.LastModifiedOn.Value <> DateTime.MinValue Then
            iLastModifiedOn = p_loanannexcoefficienthead.LastModifiedOn
 		Else
            iLastModifiedOn = DBNull.Value

@@ -96,7 +96,7 @@ Public Class p_LoanAnnexCoefficientItemDalc
             value = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-        If (p_loanannexcoefficientitem.CreatedOn IsNot Nothing) Then
+        If (p_loanannexcoefficientitem.CreatedOn IsNot Nothing AndAlso p_loanannexcoefficientitem.CreatedOn.Value <> DateTime.MinValue) Then
             value = p_loanannexcoefficientitem.CreatedOn
         Else
             value = DBNull.Value
@@ -108,7 +108,7 @@ Public Class p_LoanAnnexCoefficientItemDalc
             value = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-        If (p_loanannexcoefficientitem.LastModifiedOn IsNot Nothing) Then
+        If (p_loanannexcoefficientitem.LastModifiedOn IsNot Nothing AndAlso p_loanannexcoefficientitem.LastModifiedOn.Value <> DateTime.MinValue) Then
             value = p_loanannexcoefficientitem.LastModifiedOn
         Else
             value = DBNull.Value

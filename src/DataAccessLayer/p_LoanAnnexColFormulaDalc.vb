@@ -250,7 +250,7 @@ Namespace DataAccessLayer
             dbase.AddInParameter(cmd, dbase.BuildParameterName("CreatedBy"), DbType.Int32, tempCreatedBy)
 
             Dim tempCreatedOn As Object
-            If p_loanannexcolformula.CreatedOn Is Nothing Then
+            If p_loanannexcolformula.CreatedOn Is Nothing OrElse p_loanannexcolformula.CreatedOn.Value = DateTime.MinValue Then
                 tempCreatedOn = DBNull.Value
             Else
                 tempCreatedOn = p_loanannexcolformula.CreatedOn
@@ -268,7 +268,7 @@ Namespace DataAccessLayer
             dbase.AddInParameter(cmd, dbase.BuildParameterName("LastModifiedBy"), DbType.Int32, tempLastModifiedBy)
 
             Dim tempLastModifiedOn As Object
-            If p_loanannexcolformula.LastModifiedOn Is Nothing Then
+            If p_loanannexcolformula.LastModifiedOn Is Nothing OrElse p_loanannexcolformula.LastModifiedOn.Value = DateTime.MinValue Then
                 tempLastModifiedOn = DBNull.Value
             Else
                 tempLastModifiedOn = p_loanannexcolformula.LastModifiedOn

@@ -116,7 +116,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
 
-			If p_loanannexcolheading.CreatedOn IsNot Nothing Then
+			If p_loanannexcolheading.CreatedOn IsNot Nothing AndAlso p_loanannexcolheading.CreatedOn.Value <> DateTime.MinValue Then
 				value = p_loanannexcolheading.CreatedOn
 			Else
 				value = DBNull.Value
@@ -132,7 +132,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
 
-			If p_loanannexcolheading.LastModifiedOn IsNot Nothing Then
+			If p_loanannexcolheading.LastModifiedOn IsNot Nothing AndAlso p_loanannexcolheading.LastModifiedOn.Value <> DateTime.MinValue Then
 				value = p_loanannexcolheading.LastModifiedOn
 			Else
 				value = DBNull.Value

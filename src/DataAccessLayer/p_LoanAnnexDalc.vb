@@ -112,7 +112,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             dbase.AddInParameter(dbCom, dbase.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If (p_loanannex.CreatedOn.HasValue) Then
+            If (p_loanannex.CreatedOn.HasValue AndAlso p_loanannex.CreatedOn.Value <> DateTime.MinValue) Then
                 paramValue = p_loanannex.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -124,7 +124,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             dbase.AddInParameter(dbCom, dbase.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-            If (p_loanannex.LastModifiedOn.HasValue) Then
+            If (p_loanannex.LastModifiedOn.HasValue AndAlso p_loanannex.LastModifiedOn.Value <> DateTime.MinValue) Then
                 paramValue = p_loanannex.LastModifiedOn
             Else
                 paramValue = DBNull.Value

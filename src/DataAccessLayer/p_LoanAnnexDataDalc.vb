@@ -170,7 +170,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 			
-			If p_loanannexdata.CreatedOn.HasValue Then
+			If p_loanannexdata.CreatedOn.HasValue AndAlso p_loanannexdata.CreatedOn.Value <> DateTime.MinValue Then
 				o = p_loanannexdata.CreatedOn
 			Else
 				o = DBNull.Value
@@ -184,7 +184,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 			
-			If p_loanannexdata.LastModifiedOn.HasValue Then
+			If p_loanannexdata.LastModifiedOn.HasValue AndAlso p_loanannexdata.LastModifiedOn.Value <> DateTime.MinValue Then
 				o = p_loanannexdata.LastModifiedOn
 			Else
 				o = DBNull.Value

@@ -210,7 +210,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, toDbValue)
 
-			If p_loanannexitemformula.CreatedOn IsNot Nothing Then
+			If p_loanannexitemformula.CreatedOn IsNot Nothing AndAlso p_loanannexitemformula.CreatedOn.Value <> DateTime.MinValue Then
 				toDbValue = p_loanannexitemformula.CreatedOn
 			Else
 				toDbValue = DBNull.Value
@@ -224,7 +224,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, toDbValue)
 
-			If p_loanannexitemformula.LastModifiedOn IsNot Nothing Then
+			If p_loanannexitemformula.LastModifiedOn IsNot Nothing AndAlso p_loanannexitemformula.LastModifiedOn.Value <> DateTime.MinValue Then
 				toDbValue = p_loanannexitemformula.LastModifiedOn
 			Else
 				toDbValue = DBNull.Value

@@ -184,7 +184,7 @@ Public Class p_LoanCaseAppraisalStatusDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("AppraisalId"), DbType.Int32, objectValue)
 
-        If p_loancaseappraisalstatus.TransactionDate Is Nothing Then
+        If p_loancaseappraisalstatus.TransactionDate Is Nothing OrElse p_loancaseappraisalstatus.TransactionDate.Value = DateTime.MinValue Then
             objectValue = DBNull.Value
         Else
             objectValue = p_loancaseappraisalstatus.TransactionDate
@@ -208,7 +208,7 @@ Public Class p_LoanCaseAppraisalStatusDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-        If p_loancaseappraisalstatus.CreatedOn Is Nothing Then
+        If p_loancaseappraisalstatus.CreatedOn Is Nothing OrElse p_loancaseappraisalstatus.CreatedOn.Value = DateTime.MinValue Then
             objectValue = DBNull.Value
         Else
             objectValue = p_loancaseappraisalstatus.CreatedOn
@@ -224,7 +224,7 @@ Public Class p_LoanCaseAppraisalStatusDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-        If p_loancaseappraisalstatus.LastModifiedOn Is Nothing Then
+        If p_loancaseappraisalstatus.LastModifiedOn Is Nothing OrElse p_loancaseappraisalstatus.LastModifiedOn.Value = DateTime.MinValue Then
             objectValue = DBNull.Value
         Else
             objectValue = p_loancaseappraisalstatus.LastModifiedOn

@@ -197,7 +197,7 @@ Public Class p_LoanCaseDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LoanCaseNo"), DbType.String, params)
 
-        If p_loancase.ApplicationDate Is Nothing Then
+        If p_loancase.ApplicationDate Is Nothing OrElse p_loancase.ApplicationDate.Value = DateTime.MinValue Then
             params = DBNull.Value
         Else
             params = p_loancase.ApplicationDate
@@ -301,7 +301,7 @@ Public Class p_LoanCaseDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, params)
 
-        If p_loancase.CreatedOn Is Nothing Then
+        If p_loancase.CreatedOn Is Nothing OrElse p_loancase.CreatedOn.Value = DateTime.MinValue Then
             params = DBNull.Value
         Else
             params = p_loancase.CreatedOn
@@ -317,7 +317,7 @@ Public Class p_LoanCaseDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, params)
 
-        If p_loancase.LastModifiedOn Is Nothing Then
+        If p_loancase.LastModifiedOn Is Nothing OrElse p_loancase.LastModifiedOn.Value = DateTime.MinValue Then
             params = DBNull.Value
         Else
             params = p_loancase.LastModifiedOn

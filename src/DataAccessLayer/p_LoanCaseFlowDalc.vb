@@ -84,7 +84,7 @@ Public Class p_LoanCaseFlowDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("AppraisalTypeId"), DbType.Int32, objectValue)
-        If (p_loancaseflow.TransactionDate IsNot Nothing) Then
+        If (p_loancaseflow.TransactionDate IsNot Nothing AndAlso p_loancaseflow.TransactionDate.Value <> DateTime.MinValue) Then
             objectValue = p_loancaseflow.TransactionDate
         Else
             objectValue = DBNull.Value
@@ -114,7 +114,7 @@ Public Class p_LoanCaseFlowDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-        If (p_loancaseflow.CreatedOn IsNot Nothing) Then
+        If (p_loancaseflow.CreatedOn IsNot Nothing AndAlso p_loancaseflow.CreatedOn.Value <> DateTime.MinValue) Then
             objectValue = p_loancaseflow.CreatedOn
         Else
             objectValue = DBNull.Value
@@ -126,7 +126,7 @@ Public Class p_LoanCaseFlowDalc
             objectValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
-        If (p_loancaseflow.LastModifiedOn IsNot Nothing) Then
+        If (p_loancaseflow.LastModifiedOn IsNot Nothing AndAlso p_loancaseflow.LastModifiedOn.Value <> DateTime.MinValue) Then
             objectValue = p_loancaseflow.LastModifiedOn
         Else
             objectValue = DBNull.Value

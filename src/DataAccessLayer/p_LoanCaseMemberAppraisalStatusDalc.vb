@@ -192,7 +192,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("AppraisalId"), DbType.Int32, tempValue)   
 		
-		 If p_loancasememberappraisalstatus.TransactionDate IsNot Nothing Then
+		 If p_loancasememberappraisalstatus.TransactionDate IsNot Nothing AndAlso p_loancasememberappraisalstatus.TransactionDate.Value <> DateTime.MinValue Then
 				tempValue = p_loancasememberappraisalstatus.TransactionDate
 			Else
 				tempValue = DBNull.Value
@@ -213,7 +213,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempValue)   
 		
-		 If p_loancasememberappraisalstatus.CreatedOn IsNot Nothing Then
+		 If p_loancasememberappraisalstatus.CreatedOn IsNot Nothing AndAlso p_loancasememberappraisalstatus.CreatedOn.Value <> DateTime.MinValue Then
 				tempValue = p_loancasememberappraisalstatus.CreatedOn
 			Else
 				tempValue = DBNull.Value
@@ -227,7 +227,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempValue)   
 		
-		 If p_loancasememberappraisalstatus.LastModifiedOn IsNot Nothing Then
+		 If p_loancasememberappraisalstatus.LastModifiedOn IsNot Nothing AndAlso p_loancasememberappraisalstatus.LastModifiedOn.Value <> DateTime.MinValue Then
 				tempValue = p_loancasememberappraisalstatus.LastModifiedOn
 			Else
 				tempValue = DBNull.Value

@@ -184,7 +184,7 @@ Namespace DataAccessLayer
                 tmpObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("AppraisalId"), DbType.Int32, tmpObject)
-            If p_loancasememberstatus.TransactionDate IsNot Nothing Then
+            If p_loancasememberstatus.TransactionDate IsNot Nothing AndAlso p_loancasememberstatus.TransactionDate.Value <> DateTime.MinValue Then
                 tmpObject = p_loancasememberstatus.TransactionDate
             Else
                 tmpObject = DBNull.Value
@@ -202,7 +202,7 @@ Namespace DataAccessLayer
                 tmpObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpObject)
-            If p_loancasememberstatus.CreatedOn IsNot Nothing Then
+            If p_loancasememberstatus.CreatedOn IsNot Nothing AndAlso p_loancasememberstatus.CreatedOn.Value <> DateTime.MinValue Then
                 tmpObject = p_loancasememberstatus.CreatedOn
             Else
                 tmpObject = DBNull.Value
@@ -214,7 +214,7 @@ Namespace DataAccessLayer
                 tmpObject = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpObject)
-            If p_loancasememberstatus.LastModifiedOn IsNot Nothing Then
+            If p_loancasememberstatus.LastModifiedOn IsNot Nothing AndAlso p_loancasememberstatus.LastModifiedOn.Value <> DateTime.MinValue Then
                 tmpObject = p_loancasememberstatus.LastModifiedOn
             Else
                 tmpObject = DBNull.Value

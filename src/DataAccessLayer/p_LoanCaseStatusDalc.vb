@@ -94,7 +94,7 @@ Public Class p_LoanCaseStatusDalc
 		db.AddInParameter(cmd, db.BuildParameterName("AppraisalId"), DbType.Int32, paramValue)
 
 		'TransactionDate
-		If (p_loancasestatus.TransactionDate IsNot Nothing) Then
+		If (p_loancasestatus.TransactionDate IsNot Nothing AndAlso p_loancasestatus.TransactionDate.Value <> DateTime.MinValue) Then
 			paramValue = p_loancasestatus.TransactionDate
 		Else
 			paramValue = DBNull.Value
@@ -118,7 +118,7 @@ Public Class p_LoanCaseStatusDalc
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
 		'CreatedOn
-		If (p_loancasestatus.CreatedOn IsNot Nothing) Then
+		If (p_loancasestatus.CreatedOn IsNot Nothing AndAlso p_loancasestatus.CreatedOn.Value <> DateTime.MinValue) Then
 			paramValue = p_loancasestatus.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -134,7 +134,7 @@ Public Class p_LoanCaseStatusDalc
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
 		'LastModifiedOn
-		If (p_loancasestatus.LastModifiedOn IsNot Nothing) Then
+		If (p_loancasestatus.LastModifiedOn IsNot Nothing AndAlso p_loancasestatus.LastModifiedOn.Value <> DateTime.MinValue) Then
 			paramValue = p_loancasestatus.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

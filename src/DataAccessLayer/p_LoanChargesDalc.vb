@@ -102,7 +102,7 @@ Public Class p_LoanChargesDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
         
-        If p_loancharges.CreatedOn IsNot Nothing Then
+        If p_loancharges.CreatedOn IsNot Nothing AndAlso p_loancharges.CreatedOn.Value <> DateTime.MinValue Then
             parameterValue = p_loancharges.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -116,7 +116,7 @@ Public Class p_LoanChargesDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
         
-        If p_loancharges.LastModifiedOn IsNot Nothing Then
+        If p_loancharges.LastModifiedOn IsNot Nothing AndAlso p_loancharges.LastModifiedOn.Value <> DateTime.MinValue Then
             parameterValue = p_loancharges.LastModifiedOn
         Else
             parameterValue = DBNull.Value

@@ -164,7 +164,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-			If p_loancompensation.CreatedOn IsNot Nothing Then
+			If p_loancompensation.CreatedOn IsNot Nothing AndAlso p_loancompensation.CreatedOn.Value <> DateTime.MinValue Then
 				objectValue = p_loancompensation.CreatedOn
 			Else
 				objectValue = DBNull.Value
@@ -178,7 +178,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-			If p_loancompensation.LastModifiedOn IsNot Nothing Then
+			If p_loancompensation.LastModifiedOn IsNot Nothing AndAlso p_loancompensation.LastModifiedOn.Value <> DateTime.MinValue Then
 				objectValue = p_loancompensation.LastModifiedOn
 			Else
 				objectValue = DBNull.Value

@@ -97,7 +97,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-            If p_loandocument.CreatedOn.HasValue Then
+            If p_loandocument.CreatedOn.HasValue AndAlso p_loandocument.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = p_loandocument.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -111,7 +111,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-            If p_loandocument.LastModifiedOn.HasValue Then
+            If p_loandocument.LastModifiedOn.HasValue AndAlso p_loandocument.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = p_loandocument.LastModifiedOn
             Else
                 objValue = DBNull.Value

@@ -139,7 +139,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-            If p_loandocumentrate.CreatedOn IsNot Nothing Then
+            If p_loandocumentrate.CreatedOn IsNot Nothing AndAlso p_loandocumentrate.CreatedOn.Value <> DateTime.MinValue Then
                 val = p_loandocumentrate.CreatedOn
             Else
                 val = DBNull.Value
@@ -151,7 +151,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-            If p_loandocumentrate.LastModifiedOn IsNot Nothing Then
+            If p_loandocumentrate.LastModifiedOn IsNot Nothing AndAlso p_loandocumentrate.LastModifiedOn.Value <> DateTime.MinValue Then
                 val = p_loandocumentrate.LastModifiedOn
             Else
                 val = DBNull.Value

@@ -176,7 +176,7 @@ Public Class p_LoanPurposeDalc
         database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, paramCreatedBy)
 
         Dim paramCreatedOn As Object
-        If p_loanpurpose.CreatedOn IsNot Nothing Then
+        If p_loanpurpose.CreatedOn IsNot Nothing AndAlso p_loanpurpose.CreatedOn.Value <> DateTime.MinValue Then
             paramCreatedOn = p_loanpurpose.CreatedOn
         Else
             paramCreatedOn = DBNull.Value
@@ -192,7 +192,7 @@ Public Class p_LoanPurposeDalc
         database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, paramLastModifiedBy)
 
         Dim paramLastModifiedOn As Object
-        If p_loanpurpose.LastModifiedOn IsNot Nothing Then
+        If p_loanpurpose.LastModifiedOn IsNot Nothing AndAlso p_loanpurpose.LastModifiedOn.Value <> DateTime.MinValue Then
             paramLastModifiedOn = p_loanpurpose.LastModifiedOn
         Else
             paramLastModifiedOn = DBNull.Value

@@ -149,7 +149,7 @@ Public Class p_LoanTargetDalc
             tmpObject = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpObject)
-        If (p_loantarget.CreatedOn.HasValue) Then
+        If (p_loantarget.CreatedOn.HasValue AndAlso p_loantarget.CreatedOn.Value <> DateTime.MinValue) Then
             tmpObject = p_loantarget.CreatedOn
         Else
             tmpObject = DBNull.Value
@@ -161,7 +161,7 @@ Public Class p_LoanTargetDalc
             tmpObject = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpObject)
-        If (p_loantarget.LastModifiedOn.HasValue) Then
+        If (p_loantarget.LastModifiedOn.HasValue AndAlso p_loantarget.LastModifiedOn.Value <> DateTime.MinValue) Then
             tmpObject = p_loantarget.LastModifiedOn
         Else
             tmpObject = DBNull.Value

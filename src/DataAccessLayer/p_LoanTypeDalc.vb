@@ -168,7 +168,7 @@ Public Class p_LoanTypeDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-        If (p_loantype.CreatedOn Is Nothing) Then
+        If (p_loantype.CreatedOn Is Nothing OrElse p_loantype.CreatedOn.Value = DateTime.MinValue) Then
             objectValue = DBNull.Value
         Else
             objectValue = p_loantype.CreatedOn
@@ -184,7 +184,7 @@ Public Class p_LoanTypeDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-        If (p_loantype.LastModifiedOn Is Nothing) Then
+        If (p_loantype.LastModifiedOn Is Nothing OrElse p_loantype.LastModifiedOn.Value = DateTime.MinValue) Then
             objectValue = DBNull.Value
         Else
             objectValue = p_loantype.LastModifiedOn

@@ -73,7 +73,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("LoanTypeId"), DbType.Int32, __LoanTypeId)
 
             Dim __ApplicableDate As Object
-            If p_maxallocation.ApplicableDate.HasValue Then __ApplicableDate = p_maxallocation.ApplicableDate Else __ApplicableDate = DBNull.Value
+            If p_maxallocation.ApplicableDate.HasValue AndAlso p_maxallocation.ApplicableDate.Value <> DateTime.MinValue Then __ApplicableDate = p_maxallocation.ApplicableDate Else __ApplicableDate = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("ApplicableDate"), DbType.DateTime, __ApplicableDate)
 
             Dim __Percentage As Object
@@ -93,7 +93,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, __CreatedBy)
 
             Dim __CreatedOn As Object
-            If p_maxallocation.CreatedOn.HasValue Then __CreatedOn = p_maxallocation.CreatedOn Else __CreatedOn = DBNull.Value
+            If p_maxallocation.CreatedOn.HasValue AndAlso p_maxallocation.CreatedOn.Value <> DateTime.MinValue Then __CreatedOn = p_maxallocation.CreatedOn Else __CreatedOn = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, __CreatedOn)
 
             Dim __LastModifiedBy As Object
@@ -101,7 +101,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, __LastModifiedBy)
 
             Dim __LastModifiedOn As Object
-            If p_maxallocation.LastModifiedOn.HasValue Then __LastModifiedOn = p_maxallocation.LastModifiedOn Else __LastModifiedOn = DBNull.Value
+            If p_maxallocation.LastModifiedOn.HasValue AndAlso p_maxallocation.LastModifiedOn.Value <> DateTime.MinValue Then __LastModifiedOn = p_maxallocation.LastModifiedOn Else __LastModifiedOn = DBNull.Value
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, __LastModifiedOn)
 
             Try

@@ -98,7 +98,7 @@ Public Class p_MaxApprovalLimitDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CommitteeId"), DbType.Int32, varCommitteeId)
         Dim varApplicableDate As Object
-        If (p_maxapprovallimit.ApplicableDate.HasValue) Then
+        If (p_maxapprovallimit.ApplicableDate.HasValue AndAlso p_maxapprovallimit.ApplicableDate.Value <> DateTime.MinValue) Then
             varApplicableDate = p_maxapprovallimit.ApplicableDate
         Else
             varApplicableDate = DBNull.Value
@@ -133,7 +133,7 @@ Public Class p_MaxApprovalLimitDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, varCreatedBy)
         Dim varCreatedOn As Object
-        If (p_maxapprovallimit.CreatedOn.HasValue) Then
+        If (p_maxapprovallimit.CreatedOn.HasValue AndAlso p_maxapprovallimit.CreatedOn.Value <> DateTime.MinValue) Then
             varCreatedOn = p_maxapprovallimit.CreatedOn
         Else
             varCreatedOn = DBNull.Value
@@ -147,7 +147,7 @@ Public Class p_MaxApprovalLimitDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, varLastModifiedBy)
         Dim varLastModifiedOn As Object
-        If (p_maxapprovallimit.LastModifiedOn.HasValue) Then
+        If (p_maxapprovallimit.LastModifiedOn.HasValue AndAlso p_maxapprovallimit.LastModifiedOn.Value <> DateTime.MinValue) Then
             varLastModifiedOn = p_maxapprovallimit.LastModifiedOn
         Else
             varLastModifiedOn = DBNull.Value

@@ -72,7 +72,7 @@ Public Shared Sub Insert(ByVal p_meetingfrequency As p_MeetingFrequency, ByVal t
 		obj = DBNull.Value
 	End If
 	database.AddInParameter(sqlCommand, database.BuildParameterName("CommitteeId"), DbType.Int32, obj)
-	If p_meetingfrequency.ApplicableDate IsNot Nothing Then
+	If p_meetingfrequency.ApplicableDate IsNot Nothing AndAlso p_meetingfrequency.ApplicableDate.Value <> DateTime.MinValue Then
 		obj = p_meetingfrequency.ApplicableDate
 	Else
 		obj = DBNull.Value
@@ -102,7 +102,7 @@ Public Shared Sub Insert(ByVal p_meetingfrequency As p_MeetingFrequency, ByVal t
 		obj = DBNull.Value
 	End If
 	database.AddInParameter(sqlCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-	If p_meetingfrequency.CreatedOn IsNot Nothing Then
+	If p_meetingfrequency.CreatedOn IsNot Nothing AndAlso p_meetingfrequency.CreatedOn.Value <> DateTime.MinValue Then
 		obj = p_meetingfrequency.CreatedOn
 	Else
 		obj = DBNull.Value
@@ -114,7 +114,7 @@ Public Shared Sub Insert(ByVal p_meetingfrequency As p_MeetingFrequency, ByVal t
 		obj = DBNull.Value
 	End If
 	database.AddInParameter(sqlCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
-	If p_meetingfrequency.LastModifiedOn IsNot Nothing Then
+	If p_meetingfrequency.LastModifiedOn IsNot Nothing AndAlso p_meetingfrequency.LastModifiedOn.Value <> DateTime.MinValue Then
 		obj = p_meetingfrequency.LastModifiedOn
 	Else
 		obj = DBNull.Value

@@ -122,7 +122,7 @@ Public Class p_OperatorDalc
 		End If
 		database.AddInParameter(objectCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-		If (p_operator.CreatedOn.HasValue) Then
+		If (p_operator.CreatedOn.HasValue AndAlso p_operator.CreatedOn.Value <> DateTime.MinValue) Then
 			objectValue = p_operator.CreatedOn
 		Else
 			objectValue = DBNull.Value
@@ -136,7 +136,7 @@ Public Class p_OperatorDalc
 		End If
 		database.AddInParameter(objectCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-		If (p_operator.LastModifiedOn.HasValue) Then
+		If (p_operator.LastModifiedOn.HasValue AndAlso p_operator.LastModifiedOn.Value <> DateTime.MinValue) Then
 			objectValue = p_operator.LastModifiedOn
 		Else
 			objectValue = DBNull.Value

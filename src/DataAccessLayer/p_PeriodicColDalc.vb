@@ -129,7 +129,7 @@ Public Class p_PeriodicColDalc
 
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), System.Data.DbType.Int32, param)
 
-		If p_periodiccol.CreatedOn IsNot Nothing Then
+		If p_periodiccol.CreatedOn IsNot Nothing AndAlso p_periodiccol.CreatedOn.Value <> DateTime.MinValue Then
 			param = p_periodiccol.CreatedOn
 		Else
 
@@ -147,7 +147,7 @@ Public Class p_PeriodicColDalc
 
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), System.Data.DbType.Int32, param)
 
-		If p_periodiccol.LastModifiedOn IsNot Nothing Then
+		If p_periodiccol.LastModifiedOn IsNot Nothing AndAlso p_periodiccol.LastModifiedOn.Value <> DateTime.MinValue Then
 			param = p_periodiccol.LastModifiedOn
 		Else
 

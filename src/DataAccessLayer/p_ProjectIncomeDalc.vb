@@ -183,7 +183,7 @@ Public Class p_ProjectIncomeDalc
         Else
             genericDataAccess.AddInParameter(genericSqlQuery, genericDataAccess.BuildParameterName("CreatedBy"), DbType.Int32, DBNull.Value)
         End If
-        If (p_projectincome.CreatedOn IsNot Nothing) Then
+        If (p_projectincome.CreatedOn IsNot Nothing AndAlso p_projectincome.CreatedOn.Value <> DateTime.MinValue) Then
             genericDataAccess.AddInParameter(genericSqlQuery, genericDataAccess.BuildParameterName("CreatedOn"), DbType.DateTime, p_projectincome.CreatedOn)
         Else
             genericDataAccess.AddInParameter(genericSqlQuery, genericDataAccess.BuildParameterName("CreatedOn"), DbType.DateTime, DBNull.Value)
@@ -193,7 +193,7 @@ Public Class p_ProjectIncomeDalc
         Else
             genericDataAccess.AddInParameter(genericSqlQuery, genericDataAccess.BuildParameterName("LastModifiedBy"), DbType.Int32, DBNull.Value)
         End If
-        If (p_projectincome.LastModifiedOn IsNot Nothing) Then
+        If (p_projectincome.LastModifiedOn IsNot Nothing AndAlso p_projectincome.LastModifiedOn.Value <> DateTime.MinValue) Then
             genericDataAccess.AddInParameter(genericSqlQuery, genericDataAccess.BuildParameterName("LastModifiedOn"), DbType.DateTime, p_projectincome.LastModifiedOn)
         Else
             genericDataAccess.AddInParameter(genericSqlQuery, genericDataAccess.BuildParameterName("LastModifiedOn"), DbType.DateTime, DBNull.Value)

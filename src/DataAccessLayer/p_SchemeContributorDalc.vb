@@ -145,7 +145,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("SeqNo"), DbType.Int32, tmpObject)
 
-            If p_schemecontributor.ApplicableDate.HasValue Then
+            If p_schemecontributor.ApplicableDate.HasValue AndAlso p_schemecontributor.ApplicableDate.Value <> DateTime.MinValue Then
                 tmpObject = p_schemecontributor.ApplicableDate
             Else
                 tmpObject = DBNull.Value
@@ -173,7 +173,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpObject)
 
-            If p_schemecontributor.CreatedOn.HasValue Then
+            If p_schemecontributor.CreatedOn.HasValue AndAlso p_schemecontributor.CreatedOn.Value <> DateTime.MinValue Then
                 tmpObject = p_schemecontributor.CreatedOn
             Else
                 tmpObject = DBNull.Value
@@ -187,7 +187,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpObject)
 
-            If p_schemecontributor.LastModifiedOn.HasValue Then
+            If p_schemecontributor.LastModifiedOn.HasValue AndAlso p_schemecontributor.LastModifiedOn.Value <> DateTime.MinValue Then
                 tmpObject = p_schemecontributor.LastModifiedOn
             Else
                 tmpObject = DBNull.Value

@@ -97,14 +97,14 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("Name"), DbType.String, Name)
             Dim FromDate As Object
-            If p_scheme.FromDate.HasValue Then
+            If p_scheme.FromDate.HasValue AndAlso p_scheme.FromDate.Value <> DateTime.MinValue Then
                 FromDate = p_scheme.FromDate
             Else
                 FromDate = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, FromDate)
             Dim ToDate As Object
-            If p_scheme.ToDate.HasValue Then
+            If p_scheme.ToDate.HasValue AndAlso p_scheme.ToDate.Value <> DateTime.MinValue Then
                 ToDate = p_scheme.ToDate
             Else
                 ToDate = DBNull.Value
@@ -132,7 +132,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, CreatedBy)
             Dim CreatedOn As Object
-            If p_scheme.CreatedOn.HasValue Then
+            If p_scheme.CreatedOn.HasValue AndAlso p_scheme.CreatedOn.Value <> DateTime.MinValue Then
                 CreatedOn = p_scheme.CreatedOn
             Else
                 CreatedOn = DBNull.Value
@@ -146,7 +146,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, LastModifiedBy)
             Dim LastModifiedOn As Object
-            If p_scheme.LastModifiedOn.HasValue Then
+            If p_scheme.LastModifiedOn.HasValue AndAlso p_scheme.LastModifiedOn.Value <> DateTime.MinValue Then
                 LastModifiedOn = p_scheme.LastModifiedOn
             Else
                 LastModifiedOn = DBNull.Value

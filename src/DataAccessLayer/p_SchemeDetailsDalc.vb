@@ -290,7 +290,7 @@ Namespace DataAccessLayer
             End If
             database.AddInParameter(command, database.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-            If p_schemedetails.CreatedOn.HasValue Then
+            If p_schemedetails.CreatedOn.HasValue AndAlso p_schemedetails.CreatedOn.Value <> DateTime.MinValue Then
                 parameterValue = p_schemedetails.CreatedOn
             Else
                 parameterValue = DBNull.Value
@@ -304,7 +304,7 @@ Namespace DataAccessLayer
             End If
             database.AddInParameter(command, database.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-            If p_schemedetails.LastModifiedOn.HasValue Then
+            If p_schemedetails.LastModifiedOn.HasValue AndAlso p_schemedetails.LastModifiedOn.Value <> DateTime.MinValue Then
                 parameterValue = p_schemedetails.LastModifiedOn
             Else
                 parameterValue = DBNull.Value

@@ -99,7 +99,7 @@ Public Class p_SchemeOrgDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("OrgElementId"), DbType.Int32, sqlParamValue)
         '  DateTime? p_schemeorg.ApplicableDate 
-        If p_schemeorg.ApplicableDate IsNot Nothing Then 
+        If p_schemeorg.ApplicableDate IsNot Nothing AndAlso p_schemeorg.ApplicableDate.Value <> DateTime.MinValue Then 
             sqlParamValue = p_schemeorg.ApplicableDate
         Else
             sqlParamValue = DBNull.Value
@@ -127,7 +127,7 @@ Public Class p_SchemeOrgDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, sqlParamValue)
         '  DateTime? p_schemeorg.CreatedOn 
-        If p_schemeorg.CreatedOn IsNot Nothing Then 
+        If p_schemeorg.CreatedOn IsNot Nothing AndAlso p_schemeorg.CreatedOn.Value <> DateTime.MinValue Then 
             sqlParamValue = p_schemeorg.CreatedOn
         Else
             sqlParamValue = DBNull.Value
@@ -141,7 +141,7 @@ Public Class p_SchemeOrgDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, sqlParamValue)
         '  DateTime? p_schemeorg.LastModifiedOn 
-        If p_schemeorg.LastModifiedOn IsNot Nothing Then 
+        If p_schemeorg.LastModifiedOn IsNot Nothing AndAlso p_schemeorg.LastModifiedOn.Value <> DateTime.MinValue Then 
             sqlParamValue = p_schemeorg.LastModifiedOn
         Else
             sqlParamValue = DBNull.Value

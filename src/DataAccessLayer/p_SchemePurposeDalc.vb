@@ -193,7 +193,7 @@ Public Class p_SchemePurposeDalc
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objCreatedBy)
             Dim objCreatedOn As Object = Nothing
-            If p_schemepurpose.CreatedOn.HasValue Then
+            If p_schemepurpose.CreatedOn.HasValue AndAlso p_schemepurpose.CreatedOn.Value <> DateTime.MinValue Then
                 objCreatedOn = p_schemepurpose.CreatedOn
             Else
                 objCreatedOn = DBNull.Value
@@ -207,7 +207,7 @@ Public Class p_SchemePurposeDalc
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objLastModifiedBy)
             Dim objLastModifiedOn As Object = Nothing
-            If p_schemepurpose.LastModifiedOn.HasValue Then
+            If p_schemepurpose.LastModifiedOn.HasValue AndAlso p_schemepurpose.LastModifiedOn.Value <> DateTime.MinValue Then
                 objLastModifiedOn = p_schemepurpose.LastModifiedOn
             Else
                 objLastModifiedOn = DBNull.Value

@@ -129,7 +129,7 @@ Namespace DataAccessLayer
             End If
             database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, val)
 
-            If p_shareholder.CreatedOn Is Nothing Then
+            If p_shareholder.CreatedOn Is Nothing OrElse p_shareholder.CreatedOn.Value = DateTime.MinValue Then
                 val = DBNull.Value
             Else
                 val = p_shareholder.CreatedOn
@@ -143,7 +143,7 @@ Namespace DataAccessLayer
             End If
             database.AddInParameter(cmd, database.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
 
-            If p_shareholder.LastModifiedOn Is Nothing Then
+            If p_shareholder.LastModifiedOn Is Nothing OrElse p_shareholder.LastModifiedOn.Value = DateTime.MinValue Then
                 val = DBNull.Value
             Else
                 val = p_shareholder.LastModifiedOn

@@ -131,7 +131,7 @@ Public Class p_SocietyMemberTypeDalc
             val = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-        If p_societymembertype.CreatedOn.HasValue Then
+        If p_societymembertype.CreatedOn.HasValue AndAlso p_societymembertype.CreatedOn.Value <> DateTime.MinValue Then
             val = p_societymembertype.CreatedOn
         Else
             val = DBNull.Value
@@ -143,7 +143,7 @@ Public Class p_SocietyMemberTypeDalc
             val = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-        If p_societymembertype.LastModifiedOn.HasValue Then
+        If p_societymembertype.LastModifiedOn.HasValue AndAlso p_societymembertype.LastModifiedOn.Value <> DateTime.MinValue Then
             val = p_societymembertype.LastModifiedOn
         Else
             val = DBNull.Value

@@ -103,7 +103,7 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
-			If Not p_targetmarket.CreatedOn Is Nothing Then
+			If Not p_targetmarket.CreatedOn Is Nothing AndAlso p_targetmarket.CreatedOn.Value <> DateTime.MinValue Then
 				parameterValue = p_targetmarket.CreatedOn
 			Else
 				parameterValue = DBNull.Value
@@ -115,7 +115,7 @@ Namespace DataAccessLayer
 				parameterValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
-			If Not p_targetmarket.LastModifiedOn Is Nothing Then
+			If Not p_targetmarket.LastModifiedOn Is Nothing AndAlso p_targetmarket.LastModifiedOn.Value <> DateTime.MinValue Then
 				parameterValue = p_targetmarket.LastModifiedOn
 			Else
 				parameterValue = DBNull.Value

@@ -172,7 +172,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommandWrapper, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If p_targetpurpose.CreatedOn IsNot Nothing Then
+            If p_targetpurpose.CreatedOn IsNot Nothing AndAlso p_targetpurpose.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = p_targetpurpose.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -186,7 +186,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommandWrapper, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If p_targetpurpose.LastModifiedOn IsNot Nothing Then
+            If p_targetpurpose.LastModifiedOn IsNot Nothing AndAlso p_targetpurpose.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = p_targetpurpose.LastModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -98,7 +98,7 @@ Namespace DataAccessLayer
 				ValueToInsert = DBNull.Value
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, ValueToInsert)
-			If p_document.CreatedOn IsNot Nothing Then
+			If p_document.CreatedOn IsNot Nothing AndAlso p_document.CreatedOn.Value <> DateTime.MinValue Then
 				ValueToInsert = p_document.CreatedOn
 			Else
 				ValueToInsert = DBNull.Value
@@ -110,7 +110,7 @@ Namespace DataAccessLayer
 				ValueToInsert = DBNull.Value
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("LastModifiedBy"), DbType.Int32, ValueToInsert)
-			If p_document.LastModifiedOn IsNot Nothing Then
+			If p_document.LastModifiedOn IsNot Nothing AndAlso p_document.LastModifiedOn.Value <> DateTime.MinValue Then
 				ValueToInsert = p_document.LastModifiedOn
 			Else
 				ValueToInsert = DBNull.Value

@@ -84,7 +84,7 @@ Namespace DataAccessLayer
 				objectValue = DBNull.Value
 			End If
 			db.AddInParameter(command, db.BuildParameterName("BGAppraisalConfigId"), DbType.Int32, objectValue)
-			If psd_bgappraisaldata.AnalysisDate.HasValue Then
+			If psd_bgappraisaldata.AnalysisDate.HasValue AndAlso psd_bgappraisaldata.AnalysisDate.Value <> DateTime.MinValue Then
 				objectValue = psd_bgappraisaldata.AnalysisDate
 			Else
 				objectValue = DBNull.Value

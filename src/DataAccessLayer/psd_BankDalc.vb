@@ -408,7 +408,7 @@ Namespace DataAccessLayer
 					obj = DBNull.Value
 				End If
 				db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-				If psd_bank.CreatedOn.HasValue Then
+				If psd_bank.CreatedOn.HasValue AndAlso psd_bank.CreatedOn.Value <> DateTime.MinValue Then
 					obj = psd_bank.CreatedOn
 				Else
 					obj = DBNull.Value
@@ -420,7 +420,7 @@ Namespace DataAccessLayer
 					obj = DBNull.Value
 				End If
 				db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
-				If psd_bank.LastModifiedOn.HasValue Then
+				If psd_bank.LastModifiedOn.HasValue AndAlso psd_bank.LastModifiedOn.Value <> DateTime.MinValue Then
 					obj = psd_bank.LastModifiedOn
 				Else
 					obj = DBNull.Value

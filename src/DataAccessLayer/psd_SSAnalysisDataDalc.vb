@@ -86,7 +86,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("SSAnalysisConfigId"), DbType.Int32, o_SSAnalysisConfigId)
 			Dim o_AnalysisDate As Object
-			If psd_ssanalysisdata.AnalysisDate IsNot Nothing Then
+			If psd_ssanalysisdata.AnalysisDate IsNot Nothing AndAlso psd_ssanalysisdata.AnalysisDate.Value <> DateTime.MinValue Then
 				o_AnalysisDate = psd_ssanalysisdata.AnalysisDate
 			Else
 				o_AnalysisDate = DBNull.Value

@@ -133,7 +133,7 @@ Public Class psd_SSInsuranceDataDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("SSInsuranceConfigId"), DbType.Int32, o)
         'AnalysisDate
-        If (psd_ssinsurancedata.AnalysisDate.HasValue) Then
+        If (psd_ssinsurancedata.AnalysisDate.HasValue AndAlso psd_ssinsurancedata.AnalysisDate.Value <> DateTime.MinValue) Then
             o = psd_ssinsurancedata.AnalysisDate
         Else
             o = DBNull.Value

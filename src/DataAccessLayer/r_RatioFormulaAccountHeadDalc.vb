@@ -136,7 +136,7 @@ Namespace DataAccessLayer
 						value = DBNull.Value
 					End If
 						db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-					If r_ratioformulaaccounthead.CreatedOn IsNot Nothing Then
+					If r_ratioformulaaccounthead.CreatedOn IsNot Nothing AndAlso r_ratioformulaaccounthead.CreatedOn.Value <> DateTime.MinValue Then
 						value = r_ratioformulaaccounthead.CreatedOn
 					Else
 						value = DBNull.Value
@@ -148,7 +148,7 @@ Namespace DataAccessLayer
 						value = DBNull.Value
 					End If
 						db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-					If r_ratioformulaaccounthead.LastModifiedOn IsNot Nothing Then
+					If r_ratioformulaaccounthead.LastModifiedOn IsNot Nothing AndAlso r_ratioformulaaccounthead.LastModifiedOn.Value <> DateTime.MinValue Then
 						value = r_ratioformulaaccounthead.LastModifiedOn
 					Else
 						value = DBNull.Value

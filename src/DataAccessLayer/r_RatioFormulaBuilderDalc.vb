@@ -111,7 +111,7 @@ Public Class r_RatioFormulaBuilderDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, ParameterValue)
 
-        If r_ratioformulabuilder.CreatedOn IsNot Nothing Then
+        If r_ratioformulabuilder.CreatedOn IsNot Nothing AndAlso r_ratioformulabuilder.CreatedOn.Value <> DateTime.MinValue Then
             ParameterValue = r_ratioformulabuilder.CreatedOn
         Else
             ParameterValue = DBNull.Value
@@ -125,7 +125,7 @@ Public Class r_RatioFormulaBuilderDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, ParameterValue)
 
-        If r_ratioformulabuilder.LastModifiedOn IsNot Nothing Then
+        If r_ratioformulabuilder.LastModifiedOn IsNot Nothing AndAlso r_ratioformulabuilder.LastModifiedOn.Value <> DateTime.MinValue Then
             ParameterValue = r_ratioformulabuilder.LastModifiedOn
         Else
             ParameterValue = DBNull.Value

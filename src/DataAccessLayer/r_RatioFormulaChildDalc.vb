@@ -83,7 +83,7 @@ Namespace DataAccessLayer
 				
 						db.AddInParameter(cmd, db.BuildParameterName("RatioFormulaId"), DbType.Int32, val)
 	
-						If r_ratioformulachild.ApplicableDate IsNot Nothing Then
+						If r_ratioformulachild.ApplicableDate IsNot Nothing AndAlso r_ratioformulachild.ApplicableDate.Value <> DateTime.MinValue Then
 								val = r_ratioformulachild.ApplicableDate
 						Else
 								val = DBNull.Value

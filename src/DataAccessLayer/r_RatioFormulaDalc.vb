@@ -148,7 +148,7 @@ Public Class r_RatioFormulaDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objParam)
 
-        If r_ratioformula.CreatedOn.HasValue Then
+        If r_ratioformula.CreatedOn.HasValue AndAlso r_ratioformula.CreatedOn.Value <> DateTime.MinValue Then
             objParam = r_ratioformula.CreatedOn
         Else
             objParam = DBNull.Value
@@ -162,7 +162,7 @@ Public Class r_RatioFormulaDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objParam)
 
-        If r_ratioformula.LastModifiedOn.HasValue Then
+        If r_ratioformula.LastModifiedOn.HasValue AndAlso r_ratioformula.LastModifiedOn.Value <> DateTime.MinValue Then
             objParam = r_ratioformula.LastModifiedOn
         Else
             objParam = DBNull.Value

@@ -120,7 +120,7 @@ Public Class re_AccountDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, p_Value)
 
-		If re_account.CreatedOn IsNot Nothing Then
+		If re_account.CreatedOn IsNot Nothing AndAlso re_account.CreatedOn.Value <> DateTime.MinValue Then
 			p_Value = re_account.CreatedOn
 		Else
 			p_Value = DBNull.Value
@@ -134,7 +134,7 @@ Public Class re_AccountDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, p_Value)
 
-		If re_account.LastModifiedOn IsNot Nothing Then
+		If re_account.LastModifiedOn IsNot Nothing AndAlso re_account.LastModifiedOn.Value <> DateTime.MinValue Then
 			p_Value = re_account.LastModifiedOn
 		Else
 			p_Value = DBNull.Value

@@ -82,7 +82,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("AccountId"), System.Data.DbType.Int32, paramValue)
 
 
-			If re_balance.ReconciliationDate IsNot Nothing Then
+			If re_balance.ReconciliationDate IsNot Nothing AndAlso re_balance.ReconciliationDate.Value <> DateTime.MinValue Then
 				paramValue = re_balance.ReconciliationDate
 			Else
 				paramValue = DBNull.Value
@@ -122,7 +122,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), System.Data.DbType.Int32, paramValue)
 
 
-			If re_balance.CreatedOn IsNot Nothing Then
+			If re_balance.CreatedOn IsNot Nothing AndAlso re_balance.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = re_balance.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -138,7 +138,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), System.Data.DbType.Int32, paramValue)
 
 
-			If re_balance.LastModifiedOn IsNot Nothing Then
+			If re_balance.LastModifiedOn IsNot Nothing AndAlso re_balance.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = re_balance.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -137,7 +137,7 @@ Namespace DataAccessLayer
 			End If
 			genDb.AddInParameter(cmd, genDb.BuildParameterName("CreatedBy"), DbType.Int32, objectValueParam)
 
-			If Not re_code.CreatedOn Is Nothing Then
+			If Not re_code.CreatedOn Is Nothing AndAlso re_code.CreatedOn.Value <> DateTime.MinValue Then
 				objectValueParam = re_code.CreatedOn
 			Else
 				objectValueParam = DBNull.Value
@@ -151,7 +151,7 @@ Namespace DataAccessLayer
 			End If
 			genDb.AddInParameter(cmd, genDb.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValueParam)
 
-			If Not re_code.LastModifiedOn Is Nothing Then
+			If Not re_code.LastModifiedOn Is Nothing AndAlso re_code.LastModifiedOn.Value <> DateTime.MinValue Then
 				objectValueParam = re_code.LastModifiedOn
 			Else
 				objectValueParam = DBNull.Value

@@ -108,7 +108,7 @@ Public Class re_OLedgerDalc
 
         Dim valueObject As Object
 
-        If re_oledger.TransactionDate.HasValue Then
+        If re_oledger.TransactionDate.HasValue AndAlso re_oledger.TransactionDate.Value <> DateTime.MinValue Then
             valueObject = re_oledger.TransactionDate
         Else
             valueObject = DBNull.Value
@@ -143,7 +143,7 @@ Public Class re_OLedgerDalc
         End If
         sqlDatabase.AddInParameter(sqlCommand, sqlDatabase.BuildParameterName("InstrumentNumber"), DbType.String, valueObject)
 
-        If re_oledger.InstrumentDate.HasValue Then
+        If re_oledger.InstrumentDate.HasValue AndAlso re_oledger.InstrumentDate.Value <> DateTime.MinValue Then
             valueObject = re_oledger.InstrumentDate
         Else
             valueObject = DBNull.Value
@@ -171,7 +171,7 @@ Public Class re_OLedgerDalc
         End If
         sqlDatabase.AddInParameter(sqlCommand, sqlDatabase.BuildParameterName("IsReconciled"), DbType.Boolean, valueObject)
 
-        If re_oledger.ReconciliationDate.HasValue Then
+        If re_oledger.ReconciliationDate.HasValue AndAlso re_oledger.ReconciliationDate.Value <> DateTime.MinValue Then
             valueObject = re_oledger.ReconciliationDate
         Else
             valueObject = DBNull.Value
@@ -199,7 +199,7 @@ Public Class re_OLedgerDalc
         End If
         sqlDatabase.AddInParameter(sqlCommand, sqlDatabase.BuildParameterName("CreatedBy"), DbType.Int32, valueObject)
 
-        If re_oledger.CreatedOn.HasValue Then
+        If re_oledger.CreatedOn.HasValue AndAlso re_oledger.CreatedOn.Value <> DateTime.MinValue Then
             valueObject = re_oledger.CreatedOn
         Else
             valueObject = DBNull.Value
@@ -213,7 +213,7 @@ Public Class re_OLedgerDalc
         End If
         sqlDatabase.AddInParameter(sqlCommand, sqlDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, valueObject)
 
-        If re_oledger.LastModifiedOn.HasValue Then
+        If re_oledger.LastModifiedOn.HasValue AndAlso re_oledger.LastModifiedOn.Value <> DateTime.MinValue Then
             valueObject = re_oledger.LastModifiedOn
         Else
             valueObject = DBNull.Value

@@ -183,7 +183,7 @@ Public Class re_OutPutTypeDalc
 		db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), System.Data.DbType.Int32, paramValue)
 
 
-		If re_outputtype.CreatedOn IsNot Nothing Then
+		If re_outputtype.CreatedOn IsNot Nothing AndAlso re_outputtype.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = re_outputtype.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -199,7 +199,7 @@ Public Class re_OutPutTypeDalc
 		db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), System.Data.DbType.Int32, paramValue)
 
 
-		If re_outputtype.LastModifiedOn IsNot Nothing Then
+		If re_outputtype.LastModifiedOn IsNot Nothing AndAlso re_outputtype.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = re_outputtype.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

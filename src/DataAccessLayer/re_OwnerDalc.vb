@@ -117,13 +117,13 @@ Public Class re_OwnerDalc
             fieldValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("Address3"), DbType.String, fieldValue)
-        If re_owner.StartDate IsNot Nothing Then
+        If re_owner.StartDate IsNot Nothing AndAlso re_owner.StartDate.Value <> DateTime.MinValue Then
             fieldValue = re_owner.StartDate
         Else
             fieldValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("StartDate"), DbType.DateTime, fieldValue)
-        If re_owner.AMCExpiryDate IsNot Nothing Then
+        If re_owner.AMCExpiryDate IsNot Nothing AndAlso re_owner.AMCExpiryDate.Value <> DateTime.MinValue Then
             fieldValue = re_owner.AMCExpiryDate
         Else
             fieldValue = DBNull.Value

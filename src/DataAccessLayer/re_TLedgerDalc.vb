@@ -76,7 +76,7 @@ Namespace DataAccessLayer
 
 			dbCommand = database.GetSqlStringCommand(sqlCommand)
 			Dim dbParamValue As Object
-			If re_tledger.TransactionDate IsNot Nothing Then
+			If re_tledger.TransactionDate IsNot Nothing AndAlso re_tledger.TransactionDate.Value <> DateTime.MinValue Then
 				dbParamValue = re_tledger.TransactionDate
 			Else
 				dbParamValue = DBNull.Value
@@ -106,7 +106,7 @@ Namespace DataAccessLayer
 				dbParamValue = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("InstrumentNumber"), DbType.String, dbParamValue)
-			If re_tledger.InstrumentDate IsNot Nothing Then
+			If re_tledger.InstrumentDate IsNot Nothing AndAlso re_tledger.InstrumentDate.Value <> DateTime.MinValue Then
 				dbParamValue = re_tledger.InstrumentDate
 			Else
 				dbParamValue = DBNull.Value
@@ -142,7 +142,7 @@ Namespace DataAccessLayer
 				dbParamValue = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, dbParamValue)
-			If re_tledger.CreatedOn IsNot Nothing Then
+			If re_tledger.CreatedOn IsNot Nothing AndAlso re_tledger.CreatedOn.Value <> DateTime.MinValue Then
 				dbParamValue = re_tledger.CreatedOn
 			Else
 				dbParamValue = DBNull.Value
@@ -154,7 +154,7 @@ Namespace DataAccessLayer
 				dbParamValue = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, dbParamValue)
-			If re_tledger.LastModifiedOn IsNot Nothing Then
+			If re_tledger.LastModifiedOn IsNot Nothing AndAlso re_tledger.LastModifiedOn.Value <> DateTime.MinValue Then
 				dbParamValue = re_tledger.LastModifiedOn
 			Else
 				dbParamValue = DBNull.Value

@@ -128,7 +128,7 @@ Namespace DataAccessLayer
 
             Dim objValue As Object
 
-            If rp_employeecount.ReportDate IsNot Nothing Then
+            If rp_employeecount.ReportDate IsNot Nothing AndAlso rp_employeecount.ReportDate.Value <> DateTime.MinValue Then
                 objValue = rp_employeecount.ReportDate
             Else
                 objValue = DBNull.Value
@@ -149,7 +149,7 @@ Namespace DataAccessLayer
             End If
 
             db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
-            If rp_employeecount.CreatedOn IsNot Nothing Then
+            If rp_employeecount.CreatedOn IsNot Nothing AndAlso rp_employeecount.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = rp_employeecount.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -163,7 +163,7 @@ Namespace DataAccessLayer
             End If
 
             db.AddInParameter(dbCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
-            If rp_employeecount.LastModifiedOn IsNot Nothing Then
+            If rp_employeecount.LastModifiedOn IsNot Nothing AndAlso rp_employeecount.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = rp_employeecount.LastModifiedOn
             Else
                 objValue = DBNull.Value

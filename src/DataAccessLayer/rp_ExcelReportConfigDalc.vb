@@ -193,7 +193,7 @@ Namespace DataAccessLayer
 				db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, oCreatedBy)
 
 				Dim oCreatedOn As Object
-				If rp_excelreportconfig.CreatedOn IsNot Nothing Then
+				If rp_excelreportconfig.CreatedOn IsNot Nothing AndAlso rp_excelreportconfig.CreatedOn.Value <> DateTime.MinValue Then
 					oCreatedOn = rp_excelreportconfig.CreatedOn
 				Else
 					oCreatedOn = DBNull.Value
@@ -209,7 +209,7 @@ Namespace DataAccessLayer
 				db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, oLastModifiedBy)
 
 				Dim oLastModifiedOn As Object
-				If rp_excelreportconfig.LastModifiedOn IsNot Nothing Then
+				If rp_excelreportconfig.LastModifiedOn IsNot Nothing AndAlso rp_excelreportconfig.LastModifiedOn.Value <> DateTime.MinValue Then
 					oLastModifiedOn = rp_excelreportconfig.LastModifiedOn
 				Else
 					oLastModifiedOn = DBNull.Value

@@ -164,7 +164,7 @@ Public Class rp_ExcelReportConfigDalc_temp
             dbParamValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbParamValue)
-        If rp_excelreportconfig.CreatedOn.HasValue Then
+        If rp_excelreportconfig.CreatedOn.HasValue AndAlso rp_excelreportconfig.CreatedOn.Value <> DateTime.MinValue Then
             dbParamValue = rp_excelreportconfig.CreatedOn
         Else
             dbParamValue = DBNull.Value
@@ -176,7 +176,7 @@ Public Class rp_ExcelReportConfigDalc_temp
             dbParamValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbParamValue)
-        If rp_excelreportconfig.LastModifiedOn.HasValue Then
+        If rp_excelreportconfig.LastModifiedOn.HasValue AndAlso rp_excelreportconfig.LastModifiedOn.Value <> DateTime.MinValue Then
             dbParamValue = rp_excelreportconfig.LastModifiedOn
         Else
             dbParamValue = DBNull.Value

@@ -87,7 +87,7 @@ Public Class rp_GroupAccountHeadMappingDalc
             o = DBNull.Value : db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
         End If
 
-        If rp_groupaccountheadmapping.CreatedOn.HasValue Then
+        If rp_groupaccountheadmapping.CreatedOn.HasValue AndAlso rp_groupaccountheadmapping.CreatedOn.Value <> DateTime.MinValue Then
             o = rp_groupaccountheadmapping.CreatedOn : db.AddInParameter(cmd, db.BuildParameterName("CreatedOn"), DbType.DateTime, o)
         Else
             o = DBNull.Value : db.AddInParameter(cmd, db.BuildParameterName("CreatedOn"), DbType.DateTime, o)
@@ -99,7 +99,7 @@ Public Class rp_GroupAccountHeadMappingDalc
             o = DBNull.Value : db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
         End If
 
-        If rp_groupaccountheadmapping.LastModifiedOn.HasValue Then
+        If rp_groupaccountheadmapping.LastModifiedOn.HasValue AndAlso rp_groupaccountheadmapping.LastModifiedOn.Value <> DateTime.MinValue Then
             o = rp_groupaccountheadmapping.LastModifiedOn : db.AddInParameter(cmd, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, o)
         Else
             o = DBNull.Value : db.AddInParameter(cmd, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, o)

@@ -114,7 +114,7 @@ Namespace DataAccessLayer
 			End If
 
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-			If (rp_groups.CreatedOn IsNot Nothing) Then
+			If (rp_groups.CreatedOn IsNot Nothing AndAlso rp_groups.CreatedOn.Value <> DateTime.MinValue) Then
 				paramValue = rp_groups.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -128,7 +128,7 @@ Namespace DataAccessLayer
 			End If
 
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-			If (rp_groups.LastModifiedOn IsNot Nothing) Then
+			If (rp_groups.LastModifiedOn IsNot Nothing AndAlso rp_groups.LastModifiedOn.Value <> DateTime.MinValue) Then
 				paramValue = rp_groups.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

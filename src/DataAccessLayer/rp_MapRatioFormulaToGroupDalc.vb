@@ -102,7 +102,7 @@ Public Shared Sub Insert(ByVal rp_mapratioformulatogroup As rp_MapRatioFormulaTo
     End If
     db.AddInParameter(dbCommand, db.BuildParameterName("RatioFormulaBuilderId"), DbType.Int32, objectValue)
     
-    If rp_mapratioformulatogroup.CreatedOn IsNot Nothing Then
+    If rp_mapratioformulatogroup.CreatedOn IsNot Nothing AndAlso rp_mapratioformulatogroup.CreatedOn.Value <> DateTime.MinValue Then
         objectValue = rp_mapratioformulatogroup.CreatedOn
     Else
         objectValue = DBNull.Value
@@ -116,7 +116,7 @@ Public Shared Sub Insert(ByVal rp_mapratioformulatogroup As rp_MapRatioFormulaTo
     End If
     db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
     
-    If rp_mapratioformulatogroup.LastModifyOn IsNot Nothing Then
+    If rp_mapratioformulatogroup.LastModifyOn IsNot Nothing AndAlso rp_mapratioformulatogroup.LastModifyOn.Value <> DateTime.MinValue Then
         objectValue = rp_mapratioformulatogroup.LastModifyOn
     Else
         objectValue = DBNull.Value

@@ -90,7 +90,7 @@ Public Class rp_MappedRatioFormulaToGroupDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("RatioFormulaBuilderId"), DbType.Int32, value)
 
-        If rp_mappedratioformulatogroup.CreatedOn IsNot Nothing Then
+        If rp_mappedratioformulatogroup.CreatedOn IsNot Nothing AndAlso rp_mappedratioformulatogroup.CreatedOn.Value <> DateTime.MinValue Then
             value = rp_mappedratioformulatogroup.CreatedOn
         Else
             value = DBNull.Value
@@ -104,7 +104,7 @@ Public Class rp_MappedRatioFormulaToGroupDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-        If rp_mappedratioformulatogroup.LastModifyOn IsNot Nothing Then
+        If rp_mappedratioformulatogroup.LastModifyOn IsNot Nothing AndAlso rp_mappedratioformulatogroup.LastModifyOn.Value <> DateTime.MinValue Then
             value = rp_mappedratioformulatogroup.LastModifyOn
         Else
             value = DBNull.Value

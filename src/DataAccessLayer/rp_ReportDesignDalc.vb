@@ -126,7 +126,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o_CreatedBy)
 
             Dim o_CreatedOn As System.Object
-            If rp_reportdesign.CreatedOn.HasValue = True Then
+            If rp_reportdesign.CreatedOn.HasValue = True AndAlso rp_reportdesign.CreatedOn.Value <> DateTime.MinValue Then
                 o_CreatedOn = rp_reportdesign.CreatedOn
             Else
                 o_CreatedOn = DBNull.Value
@@ -142,7 +142,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o_LastModifiedBy)
 
             Dim o_LastModifiedOn As System.Object
-            If rp_reportdesign.LastModifiedOn.HasValue = True Then
+            If rp_reportdesign.LastModifiedOn.HasValue = True AndAlso rp_reportdesign.LastModifiedOn.Value <> DateTime.MinValue Then
                 o_LastModifiedOn = rp_reportdesign.LastModifiedOn
             Else
                 o_LastModifiedOn = DBNull.Value

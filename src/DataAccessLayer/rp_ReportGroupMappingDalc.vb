@@ -96,7 +96,7 @@ Public Class rp_ReportGroupMappingDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-		If rp_reportgroupmapping.CreatedOn IsNot Nothing Then
+		If rp_reportgroupmapping.CreatedOn IsNot Nothing AndAlso rp_reportgroupmapping.CreatedOn.Value <> DateTime.MinValue Then
 			parameterValue = rp_reportgroupmapping.CreatedOn
 		Else
 			parameterValue = DBNull.Value
@@ -110,7 +110,7 @@ Public Class rp_ReportGroupMappingDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-		If rp_reportgroupmapping.LastModifiedOn IsNot Nothing Then
+		If rp_reportgroupmapping.LastModifiedOn IsNot Nothing AndAlso rp_reportgroupmapping.LastModifiedOn.Value <> DateTime.MinValue Then
 			parameterValue = rp_reportgroupmapping.LastModifiedOn
 		Else
 			parameterValue = DBNull.Value

@@ -141,7 +141,7 @@ Public Class rp_ReportGrpNotesMappingDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If rp_reportgrpnotesmapping.CreatedOn.HasValue Then
+        If rp_reportgrpnotesmapping.CreatedOn.HasValue AndAlso rp_reportgrpnotesmapping.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = rp_reportgrpnotesmapping.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -155,7 +155,7 @@ Public Class rp_ReportGrpNotesMappingDalc
          End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If rp_reportgrpnotesmapping.LastModifiedOn.HasValue Then
+        If rp_reportgrpnotesmapping.LastModifiedOn.HasValue AndAlso rp_reportgrpnotesmapping.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = rp_reportgrpnotesmapping.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -95,7 +95,7 @@ Public Class rp_ReportItemGroupsMappingDalc
 	db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, CreatedBy)
 	
 	Dim CreatedOn As Object
-	If rp_reportitemgroupsmapping.CreatedOn.HasValue Then
+	If rp_reportitemgroupsmapping.CreatedOn.HasValue AndAlso rp_reportitemgroupsmapping.CreatedOn.Value <> DateTime.MinValue Then
 		CreatedOn = rp_reportitemgroupsmapping.CreatedOn
 	Else
 		CreatedOn = DBNull.Value
@@ -111,7 +111,7 @@ Public Class rp_ReportItemGroupsMappingDalc
 	db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, LastModifiedBy)
 	
 	Dim LastModifiedOn As Object
-	If rp_reportitemgroupsmapping.LastModifiedOn.HasValue Then
+	If rp_reportitemgroupsmapping.LastModifiedOn.HasValue AndAlso rp_reportitemgroupsmapping.LastModifiedOn.Value <> DateTime.MinValue Then
 		LastModifiedOn = rp_reportitemgroupsmapping.LastModifiedOn
 	Else
 		LastModifiedOn = DBNull.Value

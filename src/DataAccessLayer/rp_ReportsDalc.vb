@@ -83,7 +83,7 @@ Public Class rp_ReportsDalc
         End If
         db.AddInParameter(sqlCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-        If rp_reports.CreatedOn.HasValue Then
+        If rp_reports.CreatedOn.HasValue AndAlso rp_reports.CreatedOn.Value <> DateTime.MinValue Then
             objValue = rp_reports.CreatedOn
         Else
             objValue = DBNull.Value
@@ -97,7 +97,7 @@ Public Class rp_ReportsDalc
         End If
         db.AddInParameter(sqlCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-        If rp_reports.LastModifiedOn.HasValue Then
+        If rp_reports.LastModifiedOn.HasValue AndAlso rp_reports.LastModifiedOn.Value <> DateTime.MinValue Then
             objValue = rp_reports.LastModifiedOn
         Else
             objValue = DBNull.Value

@@ -134,7 +134,7 @@ Namespace DataAccessLayer
 			dbCommand = db.GetSqlStringCommand(sqlQuery.ToString())
 			
 			dim oEntryDate As Object
-			if s_allowancecalculation.EntryDate.HasValue then
+			if s_allowancecalculation.EntryDate.HasValue AndAlso s_allowancecalculation.EntryDate.Value <> DateTime.MinValue then
 				oEntryDate = s_allowancecalculation.EntryDate
 			else
 				oEntryDate = DBNull.Value
@@ -161,7 +161,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("T_AlownacelDeductionId"), DbType.Int32, oT_AlownacelDeductionId)
 			
 			dim oWithEffectFrom As Object
-			if s_allowancecalculation.WithEffectFrom.HasValue then
+			if s_allowancecalculation.WithEffectFrom.HasValue AndAlso s_allowancecalculation.WithEffectFrom.Value <> DateTime.MinValue then
 				oWithEffectFrom = s_allowancecalculation.WithEffectFrom
 			else
 				oWithEffectFrom = DBNull.Value
@@ -188,7 +188,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, oCreatedBy)
 			
 			dim oCreatedOn As Object
-			if s_allowancecalculation.CreatedOn.HasValue then
+			if s_allowancecalculation.CreatedOn.HasValue AndAlso s_allowancecalculation.CreatedOn.Value <> DateTime.MinValue then
 				oCreatedOn = s_allowancecalculation.CreatedOn
 			else
 				oCreatedOn = DBNull.Value
@@ -206,7 +206,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, oLastModifyBy)
 			
 			dim oLastModifiedOn As Object
-			if s_allowancecalculation.LastModifiedOn.HasValue then
+			if s_allowancecalculation.LastModifiedOn.HasValue AndAlso s_allowancecalculation.LastModifiedOn.Value <> DateTime.MinValue then
 				oLastModifiedOn = s_allowancecalculation.LastModifiedOn
 			else
 				oLastModifiedOn = DBNull.Value

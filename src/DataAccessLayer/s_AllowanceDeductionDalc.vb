@@ -193,7 +193,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-			If (s_allowancededuction.CreatedOn.HasValue) Then
+			If (s_allowancededuction.CreatedOn.HasValue AndAlso s_allowancededuction.CreatedOn.Value <> DateTime.MinValue) Then
 				param = s_allowancededuction.CreatedOn
 			Else
 				param = DBNull.Value
@@ -207,7 +207,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, param)
 
-			If (s_allowancededuction.LastModifiedOn.HasValue) Then
+			If (s_allowancededuction.LastModifiedOn.HasValue AndAlso s_allowancededuction.LastModifiedOn.Value <> DateTime.MinValue) Then
 				param = s_allowancededuction.LastModifiedOn
 			Else
 				param = DBNull.Value

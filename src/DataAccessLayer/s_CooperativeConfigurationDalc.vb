@@ -124,13 +124,13 @@ Public Class s_CooperativeConfigurationDalc
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("SavingAmount"), DbType.Decimal, param)
-        If (s_cooperativeconfiguration.FromDate.HasValue) Then
+        If (s_cooperativeconfiguration.FromDate.HasValue AndAlso s_cooperativeconfiguration.FromDate.Value <> DateTime.MinValue) Then
             param = s_cooperativeconfiguration.FromDate
         Else
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, param)
-        If (s_cooperativeconfiguration.ToDate.HasValue) Then
+        If (s_cooperativeconfiguration.ToDate.HasValue AndAlso s_cooperativeconfiguration.ToDate.Value <> DateTime.MinValue) Then
             param = s_cooperativeconfiguration.ToDate
         Else
             param = DBNull.Value
@@ -142,7 +142,7 @@ Public Class s_CooperativeConfigurationDalc
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
-        If (s_cooperativeconfiguration.CreatedOn.HasValue) Then
+        If (s_cooperativeconfiguration.CreatedOn.HasValue AndAlso s_cooperativeconfiguration.CreatedOn.Value <> DateTime.MinValue) Then
             param = s_cooperativeconfiguration.CreatedOn
         Else
             param = DBNull.Value
@@ -154,7 +154,7 @@ Public Class s_CooperativeConfigurationDalc
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, param)
-        If (s_cooperativeconfiguration.LastModifiedOn.HasValue) Then
+        If (s_cooperativeconfiguration.LastModifiedOn.HasValue AndAlso s_cooperativeconfiguration.LastModifiedOn.Value <> DateTime.MinValue) Then
             param = s_cooperativeconfiguration.LastModifiedOn
         Else
             param = DBNull.Value

@@ -74,7 +74,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 	
 
-			If s_cooperativemast.CreatedOn IsNot Nothing Then
+			If s_cooperativemast.CreatedOn IsNot Nothing AndAlso s_cooperativemast.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = s_cooperativemast.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -90,7 +90,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
 	
 
-			If s_cooperativemast.LastModifiedOn IsNot Nothing Then
+			If s_cooperativemast.LastModifiedOn IsNot Nothing AndAlso s_cooperativemast.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = s_cooperativemast.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -145,7 +145,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCommand, db.BuildParameterName("Amount"), DbType.Decimal, _Object)
 
-      If s_designationwiseslab.WithEffectFrom.HasValue Then
+      If s_designationwiseslab.WithEffectFrom.HasValue AndAlso s_designationwiseslab.WithEffectFrom.Value <> DateTime.MinValue Then
         _Object = s_designationwiseslab.WithEffectFrom
       Else
         _Object = DBNull.Value
@@ -173,7 +173,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, _Object)
 
-      If s_designationwiseslab.CreatedOn.HasValue Then
+      If s_designationwiseslab.CreatedOn.HasValue AndAlso s_designationwiseslab.CreatedOn.Value <> DateTime.MinValue Then
         _Object = s_designationwiseslab.CreatedOn
       Else
         _Object = DBNull.Value
@@ -187,14 +187,14 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, _Object)
 
-      If s_designationwiseslab.LastModifiedOn.HasValue Then
+      If s_designationwiseslab.LastModifiedOn.HasValue AndAlso s_designationwiseslab.LastModifiedOn.Value <> DateTime.MinValue Then
         _Object = s_designationwiseslab.LastModifiedOn
       Else
         _Object = DBNull.Value
       End If
       db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, _Object)
 
-      If s_designationwiseslab.entrydate.HasValue Then
+      If s_designationwiseslab.entrydate.HasValue AndAlso s_designationwiseslab.entrydate.Value <> DateTime.MinValue Then
         _Object = s_designationwiseslab.entrydate
       Else
         _Object = DBNull.Value

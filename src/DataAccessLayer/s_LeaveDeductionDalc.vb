@@ -95,7 +95,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbParamVal)
 
-            If s_leavededuction.CreatedOn IsNot Nothing Then
+            If s_leavededuction.CreatedOn IsNot Nothing AndAlso s_leavededuction.CreatedOn.Value <> DateTime.MinValue Then
                 dbParamVal = s_leavededuction.CreatedOn
             Else
                 dbParamVal = DBNull.Value
@@ -109,7 +109,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, dbParamVal)
 
-            If s_leavededuction.LastModifiedOn IsNot Nothing Then
+            If s_leavededuction.LastModifiedOn IsNot Nothing AndAlso s_leavededuction.LastModifiedOn.Value <> DateTime.MinValue Then
                 dbParamVal = s_leavededuction.LastModifiedOn
             Else
                 dbParamVal = DBNull.Value

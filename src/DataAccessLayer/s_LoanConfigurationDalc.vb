@@ -173,7 +173,7 @@ Public Class s_LoanConfigurationDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("Period"), DbType.Int32, fieldValue)
 
-        If s_loanconfiguration.StartingDate.HasValue Then
+        If s_loanconfiguration.StartingDate.HasValue AndAlso s_loanconfiguration.StartingDate.Value <> DateTime.MinValue Then
             fieldValue = s_loanconfiguration.StartingDate
         Else
             fieldValue = DBNull.Value
@@ -181,7 +181,7 @@ Public Class s_LoanConfigurationDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("StartingDate"), DbType.DateTime, fieldValue)
 
 
-        If s_loanconfiguration.ToDate.HasValue Then
+        If s_loanconfiguration.ToDate.HasValue AndAlso s_loanconfiguration.ToDate.Value <> DateTime.MinValue Then
             fieldValue = s_loanconfiguration.ToDate
         Else
             fieldValue = DBNull.Value
@@ -197,7 +197,7 @@ Public Class s_LoanConfigurationDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, fieldValue)
 
 
-        If s_loanconfiguration.CreatedOn.HasValue Then
+        If s_loanconfiguration.CreatedOn.HasValue AndAlso s_loanconfiguration.CreatedOn.Value <> DateTime.MinValue Then
             fieldValue = s_loanconfiguration.CreatedOn
         Else
             fieldValue = DBNull.Value
@@ -213,7 +213,7 @@ Public Class s_LoanConfigurationDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, fieldValue)
 
 
-        If s_loanconfiguration.LastModifiedOn.HasValue Then
+        If s_loanconfiguration.LastModifiedOn.HasValue AndAlso s_loanconfiguration.LastModifiedOn.Value <> DateTime.MinValue Then
             fieldValue = s_loanconfiguration.LastModifiedOn
         Else
             fieldValue = DBNull.Value
@@ -237,14 +237,14 @@ Public Class s_LoanConfigurationDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("accountHeadid"), DbType.Int32, fieldValue)
 
 
-        If s_loanconfiguration.WithEffectFrom.HasValue Then
+        If s_loanconfiguration.WithEffectFrom.HasValue AndAlso s_loanconfiguration.WithEffectFrom.Value <> DateTime.MinValue Then
             fieldValue = s_loanconfiguration.WithEffectFrom
         Else
             fieldValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("WithEffectFrom"), DbType.DateTime, fieldValue)
 
-        If s_loanconfiguration.EntryDate.HasValue Then
+        If s_loanconfiguration.EntryDate.HasValue AndAlso s_loanconfiguration.EntryDate.Value <> DateTime.MinValue Then
             fieldValue = s_loanconfiguration.EntryDate
         Else
             fieldValue = DBNull.Value

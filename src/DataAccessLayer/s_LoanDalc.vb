@@ -134,7 +134,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, dbParamValue)
 
-			If Not s_loan.CreatedOn Is Nothing Then
+			If Not s_loan.CreatedOn Is Nothing AndAlso s_loan.CreatedOn.Value <> DateTime.MinValue Then
 				dbParamValue = s_loan.CreatedOn
 			Else
 				dbParamValue = DBNull.Value
@@ -148,7 +148,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LastModifyBy"), DbType.Int32, dbParamValue)
 
-			If Not s_loan.LastModifiedOn Is Nothing Then
+			If Not s_loan.LastModifiedOn Is Nothing AndAlso s_loan.LastModifiedOn.Value <> DateTime.MinValue Then
 				dbParamValue = s_loan.LastModifiedOn
 			Else
 				dbParamValue = DBNull.Value

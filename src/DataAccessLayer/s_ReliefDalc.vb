@@ -113,7 +113,7 @@ Public Class s_ReliefDalc
             paramValue = DBNull.Value
         End If
 		database.AddInParameter(dbCommand, database.BuildParameterName("Description"), DbType.String, paramValue)
-		If Not (s_relief.WithEffectFrom Is Nothing) Then
+		If Not (s_relief.WithEffectFrom Is Nothing) AndAlso s_relief.WithEffectFrom.Value <> DateTime.MinValue Then
             paramValue = s_relief.WithEffectFrom
         Else
             paramValue = DBNull.Value
@@ -179,7 +179,7 @@ Public Class s_ReliefDalc
 			paramValue = DBNull.Value
 		End If
 		database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-		If Not (s_relief.CreatedOn Is Nothing) Then
+		If Not (s_relief.CreatedOn Is Nothing) AndAlso s_relief.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = s_relief.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -191,13 +191,13 @@ Public Class s_ReliefDalc
 			paramValue = DBNull.Value
 		End If
 		database.AddInParameter(dbCommand, database.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
-		If Not (s_relief.LastModifiedOn Is Nothing) Then
+		If Not (s_relief.LastModifiedOn Is Nothing) AndAlso s_relief.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = s_relief.LastModifiedOn
 		Else
 			paramValue = DBNull.Value
 		End If
 		database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedOn"), DbType.DateTime, paramValue)
-		If Not (s_relief.EntryDate Is Nothing) Then
+		If Not (s_relief.EntryDate Is Nothing) AndAlso s_relief.EntryDate.Value <> DateTime.MinValue Then
 			paramValue = s_relief.EntryDate
 		Else
 			paramValue = DBNull.Value

@@ -200,7 +200,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If s_reliefdetails.CreatedOn IsNot Nothing Then
+			If s_reliefdetails.CreatedOn IsNot Nothing AndAlso s_reliefdetails.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = s_reliefdetails.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -216,7 +216,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, paramValue)
 
-			If s_reliefdetails.LastModifiedOn IsNot Nothing Then
+			If s_reliefdetails.LastModifiedOn IsNot Nothing AndAlso s_reliefdetails.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = s_reliefdetails.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -84,7 +84,7 @@ Namespace DataAccessLayer
 
 			' A property that is Nothing is sent as DBNull.Value, which stores NULL in that
 			' column.
-			If (s_salary.SalaryDate IsNot Nothing) Then
+			If (s_salary.SalaryDate IsNot Nothing AndAlso s_salary.SalaryDate.Value <> DateTime.MinValue) Then
 				objValue = s_salary.SalaryDate
 			Else
 				objValue = DBNull.Value
@@ -112,7 +112,7 @@ Namespace DataAccessLayer
 			End If
 			dbHelper.AddInParameter(sqlCmd, dbHelper.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-			If (s_salary.CreatedOn IsNot Nothing) Then
+			If (s_salary.CreatedOn IsNot Nothing AndAlso s_salary.CreatedOn.Value <> DateTime.MinValue) Then
 				objValue = s_salary.CreatedOn
 			Else
 				objValue = DBNull.Value
@@ -126,7 +126,7 @@ Namespace DataAccessLayer
 			End If
 			dbHelper.AddInParameter(sqlCmd, dbHelper.BuildParameterName("LastModifyBy"), DbType.Int32, objValue)
 
-			If (s_salary.LastModifiedOn IsNot Nothing) Then
+			If (s_salary.LastModifiedOn IsNot Nothing AndAlso s_salary.LastModifiedOn.Value <> DateTime.MinValue) Then
 				objValue = s_salary.LastModifiedOn
 			Else
 				objValue = DBNull.Value

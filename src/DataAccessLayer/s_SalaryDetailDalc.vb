@@ -125,7 +125,7 @@ Public Class s_SalaryDetailDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpVal)
 
 		
-		If s_salarydetail.CreatedOn IsNot Nothing Then
+		If s_salarydetail.CreatedOn IsNot Nothing AndAlso s_salarydetail.CreatedOn.Value <> DateTime.MinValue Then
 			tmpVal = s_salarydetail.CreatedOn
 		Else
 			tmpVal = DBNull.Value
@@ -141,7 +141,7 @@ Public Class s_SalaryDetailDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, tmpVal)
 
 		
-		If s_salarydetail.LastModifiedOn IsNot Nothing Then
+		If s_salarydetail.LastModifiedOn IsNot Nothing AndAlso s_salarydetail.LastModifiedOn.Value <> DateTime.MinValue Then
 			tmpVal = s_salarydetail.LastModifiedOn
 		Else
 			tmpVal = DBNull.Value

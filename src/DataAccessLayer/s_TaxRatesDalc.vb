@@ -140,7 +140,7 @@ Namespace DataAccessLayer
             cmdInsert = db.GetSqlStringCommand(strSql.ToString())
 
             Dim parameterValue_withEffectFrom As Object
-            If s_taxrates.withEffectFrom.HasValue Then
+            If s_taxrates.withEffectFrom.HasValue AndAlso s_taxrates.withEffectFrom.Value <> DateTime.MinValue Then
                 parameterValue_withEffectFrom = s_taxrates.withEffectFrom
             Else
                 parameterValue_withEffectFrom = DBNull.Value
@@ -188,7 +188,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmdInsert, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue_CreatedBy)
 
             Dim parameterValue_CreatedOn As Object
-            If s_taxrates.CreatedOn.HasValue Then
+            If s_taxrates.CreatedOn.HasValue AndAlso s_taxrates.CreatedOn.Value <> DateTime.MinValue Then
                 parameterValue_CreatedOn = s_taxrates.CreatedOn
             Else
                 parameterValue_CreatedOn = DBNull.Value
@@ -204,7 +204,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmdInsert, db.BuildParameterName("LastModifyBy"), DbType.Int32, parameterValue_LastModifyBy)
 
             Dim parameterValue_LastModifiedOn As Object
-            If s_taxrates.LastModifiedOn.HasValue Then
+            If s_taxrates.LastModifiedOn.HasValue AndAlso s_taxrates.LastModifiedOn.Value <> DateTime.MinValue Then
                 parameterValue_LastModifiedOn = s_taxrates.LastModifiedOn
             Else
                 parameterValue_LastModifiedOn = DBNull.Value

@@ -153,7 +153,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-			If s_taxreliefs.CreatedOn.HasValue Then
+			If s_taxreliefs.CreatedOn.HasValue AndAlso s_taxreliefs.CreatedOn.Value <> DateTime.MinValue Then
 				o = s_taxreliefs.CreatedOn.Value
 			Else
 				o = DBNull.Value
@@ -167,7 +167,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifyBy"), DbType.Int32, o)
 
-			If s_taxreliefs.LastModifiedOn.HasValue Then
+			If s_taxreliefs.LastModifiedOn.HasValue AndAlso s_taxreliefs.LastModifiedOn.Value <> DateTime.MinValue Then
 				o = s_taxreliefs.LastModifiedOn.Value
 			Else
 				o = DBNull.Value

@@ -108,7 +108,7 @@ Public Class sh_CompanyProfileDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("Email"), DbType.String, val)
 
-        If (sh_companyprofile.OnlineDate.HasValue) Then
+        If (sh_companyprofile.OnlineDate.HasValue AndAlso sh_companyprofile.OnlineDate.Value <> DateTime.MinValue) Then
             val = sh_companyprofile.OnlineDate
         Else
             val = DBNull.Value

@@ -147,7 +147,7 @@ Namespace DataAccessLayer
                 objValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("Dividend"), DbType.String, objValue)
-            If sh_dividendcalculation.PaidOn.HasValue Then
+            If sh_dividendcalculation.PaidOn.HasValue AndAlso sh_dividendcalculation.PaidOn.Value <> DateTime.MinValue Then
                 objValue = sh_dividendcalculation.PaidOn
             Else
                 objValue = DBNull.Value

@@ -100,14 +100,14 @@ Public Class sh_FinancialYearDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("FinancialYear"), DbType.String, objectValue)
 
-        If sh_financialyear.StartDate.HasValue Then
+        If sh_financialyear.StartDate.HasValue AndAlso sh_financialyear.StartDate.Value <> DateTime.MinValue Then
             objectValue = sh_financialyear.StartDate
         Else
             objectValue = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("StartDate"), DbType.DateTime, objectValue)
 
-        If sh_financialyear.EndDate.HasValue Then
+        If sh_financialyear.EndDate.HasValue AndAlso sh_financialyear.EndDate.Value <> DateTime.MinValue Then
             objectValue = sh_financialyear.EndDate
         Else
             objectValue = DBNull.Value

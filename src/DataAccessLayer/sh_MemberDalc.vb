@@ -269,7 +269,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("Email"), DbType.String, param)
 
-            If sh_member.BirthDate IsNot Nothing Then
+            If sh_member.BirthDate IsNot Nothing AndAlso sh_member.BirthDate.Value <> DateTime.MinValue Then
                 param = sh_member.BirthDate
             Else
                 param = DBNull.Value
@@ -283,28 +283,28 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("ResolNo"), DbType.Int32, param)
 
-            If sh_member.ResolDate IsNot Nothing Then
+            If sh_member.ResolDate IsNot Nothing AndAlso sh_member.ResolDate.Value <> DateTime.MinValue Then
                 param = sh_member.ResolDate
             Else
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("ResolDate"), DbType.DateTime, param)
 
-            If sh_member.ApplicationDate IsNot Nothing Then
+            If sh_member.ApplicationDate IsNot Nothing AndAlso sh_member.ApplicationDate.Value <> DateTime.MinValue Then
                 param = sh_member.ApplicationDate
             Else
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("ApplicationDate"), DbType.DateTime, param)
 
-            If sh_member.RegistrationDate IsNot Nothing Then
+            If sh_member.RegistrationDate IsNot Nothing AndAlso sh_member.RegistrationDate.Value <> DateTime.MinValue Then
                 param = sh_member.RegistrationDate
             Else
                 param = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("RegistrationDate"), DbType.DateTime, param)
 
-            If sh_member.MembershipDate IsNot Nothing Then
+            If sh_member.MembershipDate IsNot Nothing AndAlso sh_member.MembershipDate.Value <> DateTime.MinValue Then
                 param = sh_member.MembershipDate
             Else
                 param = DBNull.Value

@@ -142,7 +142,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("message"), DbType.String, value)
 
-            If sms_log.entrytime.HasValue = True Then
+            If sms_log.entrytime.HasValue = True AndAlso sms_log.entrytime.Value <> DateTime.MinValue Then
                 value = sms_log.entrytime
             Else
                 value = DBNull.Value

@@ -139,7 +139,7 @@ Public Class sms_registeredAccountDalc
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-        If sms_registeredaccount.CreatedOn IsNot Nothing Then
+        If sms_registeredaccount.CreatedOn IsNot Nothing AndAlso sms_registeredaccount.CreatedOn.Value <> DateTime.MinValue Then
             parameterValue = sms_registeredaccount.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -153,7 +153,7 @@ Public Class sms_registeredAccountDalc
         End If
         database.AddInParameter(dbCommand, database.BuildParameterName("LastModifyBy"), DbType.Int32, parameterValue)
 
-        If sms_registeredaccount.LastModifiedOn IsNot Nothing Then
+        If sms_registeredaccount.LastModifiedOn IsNot Nothing AndAlso sms_registeredaccount.LastModifiedOn.Value <> DateTime.MinValue Then
             parameterValue = sms_registeredaccount.LastModifiedOn
         Else
             parameterValue = DBNull.Value

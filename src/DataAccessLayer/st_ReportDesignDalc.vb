@@ -162,7 +162,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If st_reportdesign.CreatedOn Is Nothing Then
+            If st_reportdesign.CreatedOn Is Nothing OrElse st_reportdesign.CreatedOn.Value = DateTime.MinValue Then
                 paramValue = DBNull.Value
             Else
                 paramValue = st_reportdesign.CreatedOn
@@ -176,7 +176,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If st_reportdesign.LastModifiedOn Is Nothing Then
+            If st_reportdesign.LastModifiedOn Is Nothing OrElse st_reportdesign.LastModifiedOn.Value = DateTime.MinValue Then
                 paramValue = DBNull.Value
             Else
                 paramValue = st_reportdesign.LastModifiedOn

@@ -85,7 +85,7 @@ Public Class sys_CurrencyFactorLogDalc
         db.AddInParameter(sqlCommand, db.BuildParameterName("CurrencyCode"), DbType.String, columnValue)
         
         
-        If Not sys_currencyfactorlog.FromDate Is Nothing Then
+        If Not sys_currencyfactorlog.FromDate Is Nothing AndAlso sys_currencyfactorlog.FromDate.Value <> DateTime.MinValue Then
             columnValue = sys_currencyfactorlog.FromDate
         Else
             columnValue = DBNull.Value
@@ -93,7 +93,7 @@ Public Class sys_CurrencyFactorLogDalc
         db.AddInParameter(sqlCommand, db.BuildParameterName("FromDate"), DbType.DateTime, columnValue)
         
         
-        If Not sys_currencyfactorlog.ToDate Is Nothing Then
+        If Not sys_currencyfactorlog.ToDate Is Nothing AndAlso sys_currencyfactorlog.ToDate.Value <> DateTime.MinValue Then
             columnValue = sys_currencyfactorlog.ToDate
         Else
             columnValue = DBNull.Value

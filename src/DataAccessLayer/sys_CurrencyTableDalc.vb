@@ -85,7 +85,7 @@ Namespace DataAccessLayer
 				objValue = DBNull.Value
 			End If
 				db.AddInParameter(cmd, db.BuildParameterName("UnicodeDecimal"), DbType.String, objValue)
-			If sys_currencytable.LastFactorUpdated IsNot Nothing Then
+			If sys_currencytable.LastFactorUpdated IsNot Nothing AndAlso sys_currencytable.LastFactorUpdated.Value <> DateTime.MinValue Then
 				objValue = sys_currencytable.LastFactorUpdated
 			Else
 				objValue = DBNull.Value

@@ -123,7 +123,7 @@ Public Class sys_MessagesDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-        If Not sys_messages.CreatedOn Is Nothing Then
+        If Not sys_messages.CreatedOn Is Nothing AndAlso sys_messages.CreatedOn.Value <> DateTime.MinValue Then
             param = sys_messages.CreatedOn
         Else
             param = DBNull.Value
@@ -137,7 +137,7 @@ Public Class sys_MessagesDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-        If Not sys_messages.LastModifiedOn Is Nothing Then
+        If Not sys_messages.LastModifiedOn Is Nothing AndAlso sys_messages.LastModifiedOn.Value <> DateTime.MinValue Then
             param = sys_messages.LastModifiedOn
         Else
             param = DBNull.Value

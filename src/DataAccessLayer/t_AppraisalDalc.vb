@@ -82,7 +82,7 @@ Public Class t_AppraisalDalc
             objParam = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objParam)
-        If t_appraisal.CreatedOn IsNot Nothing Then
+        If t_appraisal.CreatedOn IsNot Nothing AndAlso t_appraisal.CreatedOn.Value <> DateTime.MinValue Then
             objParam = t_appraisal.CreatedOn
         Else
             objParam = DBNull.Value
@@ -94,7 +94,7 @@ Public Class t_AppraisalDalc
             objParam = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objParam)
-        If t_appraisal.LastModifiedOn IsNot Nothing Then
+        If t_appraisal.LastModifiedOn IsNot Nothing AndAlso t_appraisal.LastModifiedOn.Value <> DateTime.MinValue Then
             objParam = t_appraisal.LastModifiedOn
         Else
             objParam = DBNull.Value

@@ -120,7 +120,7 @@ Public Class t_AppraisalDataDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("AppraisalParameterId"), DbType.Int32, _AppraisalParameterId)
         Dim _OnDate As Object
-        If t_appraisaldata.OnDate IsNot Nothing Then
+        If t_appraisaldata.OnDate IsNot Nothing AndAlso t_appraisaldata.OnDate.Value <> DateTime.MinValue Then
             _OnDate = t_appraisaldata.OnDate
         Else
             _OnDate = DBNull.Value
@@ -141,7 +141,7 @@ Public Class t_AppraisalDataDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, _CreatedBy)
         Dim _CreatedOn As Object
-        If t_appraisaldata.CreatedOn IsNot Nothing Then
+        If t_appraisaldata.CreatedOn IsNot Nothing AndAlso t_appraisaldata.CreatedOn.Value <> DateTime.MinValue Then
             _CreatedOn = t_appraisaldata.CreatedOn
         Else
             _CreatedOn = DBNull.Value
@@ -155,7 +155,7 @@ Public Class t_AppraisalDataDalc
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, _LastModifiedBy)
         Dim _LastModifiedOn As Object
-        If t_appraisaldata.LastModifiedOn IsNot Nothing Then
+        If t_appraisaldata.LastModifiedOn IsNot Nothing AndAlso t_appraisaldata.LastModifiedOn.Value <> DateTime.MinValue Then
             _LastModifiedOn = t_appraisaldata.LastModifiedOn
         Else
             _LastModifiedOn = DBNull.Value

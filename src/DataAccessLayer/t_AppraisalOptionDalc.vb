@@ -103,7 +103,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If Not t_appraisaloption.CreatedOn Is Nothing Then
+            If Not t_appraisaloption.CreatedOn Is Nothing AndAlso t_appraisaloption.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = t_appraisaloption.CreatedOn
             Else
                 paramValue = System.DBNull.Value
@@ -119,7 +119,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If Not t_appraisaloption.LastModifiedOn Is Nothing Then
+            If Not t_appraisaloption.LastModifiedOn Is Nothing AndAlso t_appraisaloption.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = t_appraisaloption.LastModifiedOn
             Else
                 paramValue = System.DBNull.Value

@@ -134,7 +134,7 @@ namespace DataAccessLayer
 			End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, auxt_AppraisalParameterCreatedBy)
             Dim auxt_AppraisalParameterCreatedOn As Object
-			If t_appraisalparameter.CreatedOn.HasValue then
+			If t_appraisalparameter.CreatedOn.HasValue AndAlso t_appraisalparameter.CreatedOn.Value <> DateTime.MinValue then
 				auxt_AppraisalParameterCreatedOn = t_appraisalparameter.CreatedOn
 			Else
 				auxt_AppraisalParameterCreatedOn = DBNull.Value
@@ -148,7 +148,7 @@ namespace DataAccessLayer
 			End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, auxt_AppraisalParameterLastModifiedBy)
             Dim auxt_AppraisalParameterLastModifiedOn As Object
-			If t_appraisalparameter.LastModifiedOn.HasValue then
+			If t_appraisalparameter.LastModifiedOn.HasValue AndAlso t_appraisalparameter.LastModifiedOn.Value <> DateTime.MinValue then
 				auxt_AppraisalParameterLastModifiedOn = t_appraisalparameter.LastModifiedOn
 			Else
 				auxt_AppraisalParameterLastModifiedOn = DBNull.Value

@@ -223,7 +223,7 @@ Namespace DataAccessLayer
                 objvalue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objvalue)
-            If t_budgethead.CreatedOn.HasValue Then
+            If t_budgethead.CreatedOn.HasValue AndAlso t_budgethead.CreatedOn.Value <> DateTime.MinValue Then
                 objvalue = t_budgethead.CreatedOn
             Else
                 objvalue = DBNull.Value
@@ -235,7 +235,7 @@ Namespace DataAccessLayer
                 objvalue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objvalue)
-            If t_budgethead.LastModifiedOn.HasValue Then
+            If t_budgethead.LastModifiedOn.HasValue AndAlso t_budgethead.LastModifiedOn.Value <> DateTime.MinValue Then
                 objvalue = t_budgethead.LastModifiedOn
             Else
                 objvalue = DBNull.Value

@@ -86,11 +86,11 @@ Namespace DataAccessLayer
                 db.AddInParameter(cmd, db.BuildParameterName("Status"), DbType.Int32, _Status_)
                 Dim _CreatedBy_ As Object = If(t_consultant.CreatedBy.HasValue, CType(t_consultant.CreatedBy, Object), DBNull.Value)
                 db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, _CreatedBy_)
-                Dim _CreatedOn_ As Object = If(t_consultant.CreatedOn.HasValue, CType(t_consultant.CreatedOn, Object), DBNull.Value)
+                Dim _CreatedOn_ As Object = If(t_consultant.CreatedOn.HasValue AndAlso t_consultant.CreatedOn.Value <> DateTime.MinValue, CType(t_consultant.CreatedOn, Object), DBNull.Value)
                 db.AddInParameter(cmd, db.BuildParameterName("CreatedOn"), DbType.DateTime, _CreatedOn_)
                 Dim _LastModifiedBy_ As Object = If(t_consultant.LastModifiedBy.HasValue, CType(t_consultant.LastModifiedBy, Object), DBNull.Value)
                 db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, _LastModifiedBy_)
-                Dim _LastModifiedOn_ As Object = If(t_consultant.LastModifiedOn.HasValue, CType(t_consultant.LastModifiedOn, Object), DBNull.Value)
+                Dim _LastModifiedOn_ As Object = If(t_consultant.LastModifiedOn.HasValue AndAlso t_consultant.LastModifiedOn.Value <> DateTime.MinValue, CType(t_consultant.LastModifiedOn, Object), DBNull.Value)
                 db.AddInParameter(cmd, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, _LastModifiedOn_)
 
                 Try

@@ -202,7 +202,7 @@ Namespace DataAccessLayer
             db_enterpriselibrary.AddInParameter(dbCMD_enterpriselibrary, db_enterpriselibrary.BuildParameterName("CourseApplicationId"), DbType.Int32, ps_CourseApplicationId)
 
             Dim ps_EffectiveDate As Object
-            If t_courseappdecision.EffectiveDate IsNot Nothing Then
+            If t_courseappdecision.EffectiveDate IsNot Nothing AndAlso t_courseappdecision.EffectiveDate.Value <> DateTime.MinValue Then
                 ps_EffectiveDate = t_courseappdecision.EffectiveDate
             Else
                 ps_EffectiveDate = DBNull.Value
@@ -226,7 +226,7 @@ Namespace DataAccessLayer
             db_enterpriselibrary.AddInParameter(dbCMD_enterpriselibrary, db_enterpriselibrary.BuildParameterName("CreatedBy"), DbType.Int32, ps_CreatedBy)
 
             Dim ps_CreatedOn As Object
-            If t_courseappdecision.CreatedOn IsNot Nothing Then
+            If t_courseappdecision.CreatedOn IsNot Nothing AndAlso t_courseappdecision.CreatedOn.Value <> DateTime.MinValue Then
                 ps_CreatedOn = t_courseappdecision.CreatedOn
             Else
                 ps_CreatedOn = DBNull.Value
@@ -242,7 +242,7 @@ Namespace DataAccessLayer
             db_enterpriselibrary.AddInParameter(dbCMD_enterpriselibrary, db_enterpriselibrary.BuildParameterName("LastModifiedBy"), DbType.Int32, ps_LastModifiedBy)
 
             Dim ps_LastModifiedOn As Object
-            If t_courseappdecision.LastModifiedOn IsNot Nothing Then
+            If t_courseappdecision.LastModifiedOn IsNot Nothing AndAlso t_courseappdecision.LastModifiedOn.Value <> DateTime.MinValue Then
                 ps_LastModifiedOn = t_courseappdecision.LastModifiedOn
             Else
                 ps_LastModifiedOn = DBNull.Value

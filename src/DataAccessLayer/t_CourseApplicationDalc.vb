@@ -120,7 +120,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CourseId"), DbType.Int32, param)
-            If t_courseapplication.ApplicationDate.HasValue Then
+            If t_courseapplication.ApplicationDate.HasValue AndAlso t_courseapplication.ApplicationDate.Value <> DateTime.MinValue Then
                 param = t_courseapplication.ApplicationDate
             Else
                 param = DBNull.Value
@@ -156,7 +156,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
-            If t_courseapplication.CreatedOn.HasValue Then
+            If t_courseapplication.CreatedOn.HasValue AndAlso t_courseapplication.CreatedOn.Value <> DateTime.MinValue Then
                 param = t_courseapplication.CreatedOn
             Else
                 param = DBNull.Value
@@ -168,7 +168,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
-            If t_courseapplication.LastModifiedOn.HasValue Then
+            If t_courseapplication.LastModifiedOn.HasValue AndAlso t_courseapplication.LastModifiedOn.Value <> DateTime.MinValue Then
                 param = t_courseapplication.LastModifiedOn
             Else
                 param = DBNull.Value

@@ -153,7 +153,7 @@ Public Class t_CourseBudgetDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-		If t_coursebudget.CreatedOn.HasValue Then
+		If t_coursebudget.CreatedOn.HasValue AndAlso t_coursebudget.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = t_coursebudget.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -165,7 +165,7 @@ Public Class t_CourseBudgetDalc
 			paramValue = DBNull.Value
 		End If
 		db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-		If t_coursebudget.LastModifiedOn.HasValue Then
+		If t_coursebudget.LastModifiedOn.HasValue AndAlso t_coursebudget.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = t_coursebudget.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

@@ -116,7 +116,7 @@ Public Class t_CourseDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("Status"), DbType.Int32, paramValue)
 
-        If (Not t_course.StatusDate Is Nothing) Then
+        If (Not t_course.StatusDate Is Nothing AndAlso t_course.StatusDate.Value <> DateTime.MinValue) Then
             paramValue = t_course.StatusDate
         Else
             paramValue = DBNull.Value
@@ -137,7 +137,7 @@ Public Class t_CourseDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If (Not t_course.CreatedOn Is Nothing) Then
+        If (Not t_course.CreatedOn Is Nothing AndAlso t_course.CreatedOn.Value <> DateTime.MinValue) Then
             paramValue = t_course.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -151,7 +151,7 @@ Public Class t_CourseDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If (Not t_course.LastModifiedOn Is Nothing) Then
+        If (Not t_course.LastModifiedOn Is Nothing AndAlso t_course.LastModifiedOn.Value <> DateTime.MinValue) Then
             paramValue = t_course.LastModifiedOn
         Else
             paramValue = DBNull.Value

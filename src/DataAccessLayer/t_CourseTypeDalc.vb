@@ -143,7 +143,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If (t_coursetype.CreatedOn.HasValue) Then
+            If (t_coursetype.CreatedOn.HasValue AndAlso t_coursetype.CreatedOn.Value <> DateTime.MinValue) Then
                 paramValue = t_coursetype.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -157,7 +157,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If (t_coursetype.LastModifiedOn.HasValue) Then
+            If (t_coursetype.LastModifiedOn.HasValue AndAlso t_coursetype.LastModifiedOn.Value <> DateTime.MinValue) Then
                 paramValue = t_coursetype.LastModifiedOn
             Else
                 paramValue = DBNull.Value

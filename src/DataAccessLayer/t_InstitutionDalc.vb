@@ -197,7 +197,7 @@ Public Class t_InstitutionDalc
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-            If t_institution.CreatedOn IsNot Nothing Then
+            If t_institution.CreatedOn IsNot Nothing AndAlso t_institution.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = t_institution.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -213,7 +213,7 @@ Public Class t_InstitutionDalc
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-            If t_institution.LastModifiedOn IsNot Nothing Then
+            If t_institution.LastModifiedOn IsNot Nothing AndAlso t_institution.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = t_institution.LastModifiedOn
             Else
                 objValue = DBNull.Value

@@ -134,7 +134,7 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-            If t_participantdesignation.CreatedOn IsNot Nothing Then
+            If t_participantdesignation.CreatedOn IsNot Nothing AndAlso t_participantdesignation.CreatedOn.Value <> DateTime.MinValue Then
                 value = t_participantdesignation.CreatedOn
             Else
                 value = DBNull.Value
@@ -146,7 +146,7 @@ Namespace DataAccessLayer
                 value = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-            If t_participantdesignation.LastModifiedOn IsNot Nothing Then
+            If t_participantdesignation.LastModifiedOn IsNot Nothing AndAlso t_participantdesignation.LastModifiedOn.Value <> DateTime.MinValue Then
                 value = t_participantdesignation.LastModifiedOn
             Else
                 value = DBNull.Value

@@ -124,7 +124,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("TrainingNominationId"), DbType.Int32, parameterValue)
 
-			If (t_trainingattendance.AttendanceDate IsNot Nothing) Then
+			If (t_trainingattendance.AttendanceDate IsNot Nothing AndAlso t_trainingattendance.AttendanceDate.Value <> DateTime.MinValue) Then
 				parameterValue = t_trainingattendance.AttendanceDate
 			Else
 				parameterValue = DBNull.Value
@@ -152,7 +152,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-			If (t_trainingattendance.CreatedOn IsNot Nothing) Then
+			If (t_trainingattendance.CreatedOn IsNot Nothing AndAlso t_trainingattendance.CreatedOn.Value <> DateTime.MinValue) Then
 				parameterValue = t_trainingattendance.CreatedOn
 			Else
 				parameterValue = DBNull.Value
@@ -166,7 +166,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-			If (t_trainingattendance.LastModifiedOn IsNot Nothing) Then
+			If (t_trainingattendance.LastModifiedOn IsNot Nothing AndAlso t_trainingattendance.LastModifiedOn.Value <> DateTime.MinValue) Then
 				parameterValue = t_trainingattendance.LastModifiedOn
 			Else
 				parameterValue = DBNull.Value

@@ -159,7 +159,7 @@ Namespace DataAccessLayer
                 objectValue = t_trainingNomination.CreatedBy
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-            If t_trainingNomination.CreatedOn Is Nothing Then
+            If t_trainingNomination.CreatedOn Is Nothing OrElse t_trainingNomination.CreatedOn.Value = DateTime.MinValue Then
                 objectValue = DBNull.Value
             Else
                 objectValue = t_trainingNomination.CreatedOn
@@ -171,7 +171,7 @@ Namespace DataAccessLayer
                 objectValue = t_trainingNomination.LastModifiedBy
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
-            If t_trainingNomination.LastModifiedOn Is Nothing Then
+            If t_trainingNomination.LastModifiedOn Is Nothing OrElse t_trainingNomination.LastModifiedOn.Value = DateTime.MinValue Then
                 objectValue = DBNull.Value
             Else
                 objectValue = t_trainingNomination.LastModifiedOn

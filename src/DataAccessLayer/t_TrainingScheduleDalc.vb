@@ -176,7 +176,7 @@ Public Class t_TrainingScheduleDalc
 
         db.AddInParameter(sqlCommand, db.BuildParameterName("CourseId"), DbType.Int32, param)
 
-        If t_trainingschedule.DateFrom IsNot Nothing Then
+        If t_trainingschedule.DateFrom IsNot Nothing AndAlso t_trainingschedule.DateFrom.Value <> DateTime.MinValue Then
             param = t_trainingschedule.DateFrom
         Else
             param = DBNull.Value
@@ -184,7 +184,7 @@ Public Class t_TrainingScheduleDalc
 
         db.AddInParameter(sqlCommand, db.BuildParameterName("DateFrom"), DbType.DateTime, param)
 
-        If t_trainingschedule.DateTo IsNot Nothing Then
+        If t_trainingschedule.DateTo IsNot Nothing AndAlso t_trainingschedule.DateTo.Value <> DateTime.MinValue Then
             param = t_trainingschedule.DateTo
         Else
             param = DBNull.Value
@@ -232,7 +232,7 @@ Public Class t_TrainingScheduleDalc
 
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-        If t_trainingschedule.CreatedOn IsNot Nothing Then
+        If t_trainingschedule.CreatedOn IsNot Nothing AndAlso t_trainingschedule.CreatedOn.Value <> DateTime.MinValue Then
             param = t_trainingschedule.CreatedOn
         Else
             param = DBNull.Value
@@ -248,7 +248,7 @@ Public Class t_TrainingScheduleDalc
 
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-        If t_trainingschedule.LastModifiedOn IsNot Nothing Then
+        If t_trainingschedule.LastModifiedOn IsNot Nothing AndAlso t_trainingschedule.LastModifiedOn.Value <> DateTime.MinValue Then
             param = t_trainingschedule.LastModifiedOn
         Else
             param = DBNull.Value

@@ -145,7 +145,7 @@ Public Class x_AcClosingTemplateDalc
 			objectValue = DBNull.Value
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-		If x_acclosingtemplate.CreatedOn.HasValue Then
+		If x_acclosingtemplate.CreatedOn.HasValue AndAlso x_acclosingtemplate.CreatedOn.Value <> DateTime.MinValue Then
 			objectValue = x_acclosingtemplate.CreatedOn
 		Else
 			objectValue = DBNull.Value
@@ -157,7 +157,7 @@ Public Class x_AcClosingTemplateDalc
 			objectValue = DBNull.Value
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifyBy"), DbType.Int32, objectValue)
-		If x_acclosingtemplate.LastModifiedOn.HasValue Then
+		If x_acclosingtemplate.LastModifiedOn.HasValue AndAlso x_acclosingtemplate.LastModifiedOn.Value <> DateTime.MinValue Then
 			objectValue = x_acclosingtemplate.LastModifiedOn
 		Else
 			objectValue = DBNull.Value

@@ -118,7 +118,7 @@ Public Class x_AccountBalancingDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("Balance"), DbType.Decimal, obj)
 
-        If x_accountbalancing.LastTransactionDate IsNot Nothing Then
+        If x_accountbalancing.LastTransactionDate IsNot Nothing AndAlso x_accountbalancing.LastTransactionDate.Value <> DateTime.MinValue Then
             obj = x_accountbalancing.LastTransactionDate
         Else
             obj = DBNull.Value
@@ -146,7 +146,7 @@ Public Class x_AccountBalancingDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
 
-        If x_accountbalancing.CreatedOn IsNot Nothing Then
+        If x_accountbalancing.CreatedOn IsNot Nothing AndAlso x_accountbalancing.CreatedOn.Value <> DateTime.MinValue Then
             obj = x_accountbalancing.CreatedOn
         Else
             obj = DBNull.Value
@@ -160,7 +160,7 @@ Public Class x_AccountBalancingDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
 
-        If x_accountbalancing.LastModifiedOn IsNot Nothing Then
+        If x_accountbalancing.LastModifiedOn IsNot Nothing AndAlso x_accountbalancing.LastModifiedOn.Value <> DateTime.MinValue Then
             obj = x_accountbalancing.LastModifiedOn
         Else
             obj = DBNull.Value

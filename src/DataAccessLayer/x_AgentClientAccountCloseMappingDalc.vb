@@ -164,7 +164,7 @@ Public Class x_AgentClientAccountCloseMappingDalc
 		End If
 		db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-		If x_agentclientaccountclosemapping.CreatedOn.HasValue Then
+		If x_agentclientaccountclosemapping.CreatedOn.HasValue AndAlso x_agentclientaccountclosemapping.CreatedOn.Value <> DateTime.MinValue Then
 			value = x_agentclientaccountclosemapping.CreatedOn
 		Else
 			value = DBNull.Value
@@ -178,14 +178,14 @@ Public Class x_AgentClientAccountCloseMappingDalc
 		End If
 		db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-		If x_agentclientaccountclosemapping.LastModifiedOn.HasValue Then
+		If x_agentclientaccountclosemapping.LastModifiedOn.HasValue AndAlso x_agentclientaccountclosemapping.LastModifiedOn.Value <> DateTime.MinValue Then
 			value = x_agentclientaccountclosemapping.LastModifiedOn
 		Else
 			value = DBNull.Value
 		End If
 		db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, value)
 
-		If x_agentclientaccountclosemapping.TransactionDate.HasValue Then
+		If x_agentclientaccountclosemapping.TransactionDate.HasValue AndAlso x_agentclientaccountclosemapping.TransactionDate.Value <> DateTime.MinValue Then
 			value = x_agentclientaccountclosemapping.TransactionDate
 		Else
 			value = DBNull.Value

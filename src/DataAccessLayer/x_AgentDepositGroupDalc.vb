@@ -155,7 +155,7 @@ Public Class x_AgentDepositGroupDalc
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("TransactionNo"), DbType.Int32, paramValue)
 
-			If x_agentdepositgroup.TransactionDate IsNot Nothing Then
+			If x_agentdepositgroup.TransactionDate IsNot Nothing AndAlso x_agentdepositgroup.TransactionDate.Value <> DateTime.MinValue Then
 				paramValue = x_agentdepositgroup.TransactionDate
 			Else
 				paramValue = DBNull.Value
@@ -187,7 +187,7 @@ Public Class x_AgentDepositGroupDalc
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If x_agentdepositgroup.CreatedOn IsNot Nothing Then
+			If x_agentdepositgroup.CreatedOn IsNot Nothing AndAlso x_agentdepositgroup.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = x_agentdepositgroup.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -203,7 +203,7 @@ Public Class x_AgentDepositGroupDalc
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If x_agentdepositgroup.LastModifiedOn IsNot Nothing Then
+			If x_agentdepositgroup.LastModifiedOn IsNot Nothing AndAlso x_agentdepositgroup.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = x_agentdepositgroup.LastModifiedOn
 			Else
 				paramValue = DBNull.Value
@@ -211,7 +211,7 @@ Public Class x_AgentDepositGroupDalc
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, paramValue)
 
-			If x_agentdepositgroup.TransactionFromdate IsNot Nothing Then
+			If x_agentdepositgroup.TransactionFromdate IsNot Nothing AndAlso x_agentdepositgroup.TransactionFromdate.Value <> DateTime.MinValue Then
 				paramValue = x_agentdepositgroup.TransactionFromdate
 			Else
 				paramValue = DBNull.Value
@@ -219,7 +219,7 @@ Public Class x_AgentDepositGroupDalc
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("TransactionFromdate"), DbType.DateTime, paramValue)
 
-			If x_agentdepositgroup.transactionTodate IsNot Nothing Then
+			If x_agentdepositgroup.transactionTodate IsNot Nothing AndAlso x_agentdepositgroup.transactionTodate.Value <> DateTime.MinValue Then
 				paramValue = x_agentdepositgroup.transactionTodate
 			Else
 				paramValue = DBNull.Value

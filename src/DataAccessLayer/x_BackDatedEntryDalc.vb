@@ -71,7 +71,7 @@ Namespace DataAccessLayer
             
             dbCommand = db.GetSqlStringCommand(sqlInsertCommand.ToString())
             
-            if x_backdatedentry.TransactionDate .HasValue Then
+            if x_backdatedentry.TransactionDate .HasValue AndAlso x_backdatedentry.TransactionDate.Value <> DateTime.MinValue Then
                 value = x_backdatedentry.TransactionDate 
             Else
                 value = System.DBNull.Value
@@ -127,7 +127,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-            if x_backdatedentry.CreatedOn .HasValue Then
+            if x_backdatedentry.CreatedOn .HasValue AndAlso x_backdatedentry.CreatedOn.Value <> DateTime.MinValue Then
                 value = x_backdatedentry.CreatedOn 
             Else
                 value = System.DBNull.Value
@@ -141,7 +141,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-            if x_backdatedentry.LastModifiedOn .HasValue Then
+            if x_backdatedentry.LastModifiedOn .HasValue AndAlso x_backdatedentry.LastModifiedOn.Value <> DateTime.MinValue Then
                 value = x_backdatedentry.LastModifiedOn 
             Else
                 value = System.DBNull.Value

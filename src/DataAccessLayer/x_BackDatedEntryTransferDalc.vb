@@ -122,7 +122,7 @@ Namespace DataAccessLayer
 
             Dim dbValue As Object
 
-            If x_backdatedentrytransfer.TransactionDate.HasValue Then
+            If x_backdatedentrytransfer.TransactionDate.HasValue AndAlso x_backdatedentrytransfer.TransactionDate.Value <> DateTime.MinValue Then
                 dbValue = x_backdatedentrytransfer.TransactionDate
             Else
                 dbValue = DBNull.Value
@@ -186,7 +186,7 @@ Namespace DataAccessLayer
             database.AddInParameter(command, database.BuildParameterName("CreatedBy"), DbType.Int32, dbValue)
 
 
-            If x_backdatedentrytransfer.CreatedOn.HasValue Then
+            If x_backdatedentrytransfer.CreatedOn.HasValue AndAlso x_backdatedentrytransfer.CreatedOn.Value <> DateTime.MinValue Then
                 dbValue = x_backdatedentrytransfer.CreatedOn
             Else
                 dbValue = DBNull.Value
@@ -201,7 +201,7 @@ Namespace DataAccessLayer
             database.AddInParameter(command, database.BuildParameterName("LastModifiedBy"), DbType.Int32, dbValue)
 
 
-            If x_backdatedentrytransfer.LastModifiedOn.HasValue Then
+            If x_backdatedentrytransfer.LastModifiedOn.HasValue AndAlso x_backdatedentrytransfer.LastModifiedOn.Value <> DateTime.MinValue Then
                 dbValue = x_backdatedentrytransfer.LastModifiedOn
             Else
                 dbValue = DBNull.Value

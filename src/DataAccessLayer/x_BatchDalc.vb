@@ -93,7 +93,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("BatchNumber"), DbType.Int32, val)
-            If x_batch.TransactionDate.HasValue = True Then
+            If x_batch.TransactionDate.HasValue = True AndAlso x_batch.TransactionDate.Value <> DateTime.MinValue Then
                 val = x_batch.TransactionDate.Value
             Else
                 val = DBNull.Value
@@ -105,7 +105,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-            If x_batch.CreatedOn.HasValue = True Then
+            If x_batch.CreatedOn.HasValue = True AndAlso x_batch.CreatedOn.Value <> DateTime.MinValue Then
                 val = x_batch.CreatedOn.Value
             Else
                 val = DBNull.Value
@@ -117,7 +117,7 @@ Namespace DataAccessLayer
                 val = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-            If x_batch.LastModifiedOn.HasValue = True Then
+            If x_batch.LastModifiedOn.HasValue = True AndAlso x_batch.LastModifiedOn.Value <> DateTime.MinValue Then
                 val = x_batch.LastModifiedOn.Value
             Else
                 val = DBNull.Value

@@ -134,7 +134,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
 
-            If x_batchtemplate.CreatedOn IsNot Nothing Then
+            If x_batchtemplate.CreatedOn IsNot Nothing AndAlso x_batchtemplate.CreatedOn.Value <> DateTime.MinValue Then
                 val = x_batchtemplate.CreatedOn
             Else
                 val = DBNull.Value
@@ -148,7 +148,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
 
-            If x_batchtemplate.LastModifiedOn IsNot Nothing Then
+            If x_batchtemplate.LastModifiedOn IsNot Nothing AndAlso x_batchtemplate.LastModifiedOn.Value <> DateTime.MinValue Then
                 val = x_batchtemplate.LastModifiedOn
             Else
                 val = DBNull.Value

@@ -181,7 +181,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("ChequeNumber"), DbType.String, Objectvalue)
 
-			If x_batchtransaction.ChequeDate.HasValue Then
+			If x_batchtransaction.ChequeDate.HasValue AndAlso x_batchtransaction.ChequeDate.Value <> DateTime.MinValue Then
 				objectValue = x_batchtransaction.ChequeDate
 			Else
 				objectValue = DBNull.Value
@@ -216,7 +216,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, Objectvalue)
 
-			If x_batchtransaction.CreatedOn.HasValue Then
+			If x_batchtransaction.CreatedOn.HasValue AndAlso x_batchtransaction.CreatedOn.Value <> DateTime.MinValue Then
 				objectValue = x_batchtransaction.CreatedOn
 			Else
 				objectValue = DBNull.Value
@@ -230,7 +230,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("LastModifiedBy"), DbType.Int32, Objectvalue)
 
-			If x_batchtransaction.LastModifiedOn.HasValue Then
+			If x_batchtransaction.LastModifiedOn.HasValue AndAlso x_batchtransaction.LastModifiedOn.Value <> DateTime.MinValue Then
 				objectValue = x_batchtransaction.LastModifiedOn
 			Else
 				objectValue = DBNull.Value

@@ -116,13 +116,13 @@ Namespace DataAccessLayer
 			If x_batchtransactiontemplate.CreatedBy.HasValue Then param = x_batchtransactiontemplate.CreatedBy Else param = DBNull.Value
 			dbInstance.AddInParameter(cmd, dbInstance.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-			If x_batchtransactiontemplate.CreatedOn.HasValue Then param = x_batchtransactiontemplate.CreatedOn Else param = DBNull.Value
+			If x_batchtransactiontemplate.CreatedOn.HasValue AndAlso x_batchtransactiontemplate.CreatedOn.Value <> DateTime.MinValue Then param = x_batchtransactiontemplate.CreatedOn Else param = DBNull.Value
 			dbInstance.AddInParameter(cmd, dbInstance.BuildParameterName("CreatedOn"), DbType.DateTime, param)
 
 			If x_batchtransactiontemplate.LastModifiedBy.HasValue Then param = x_batchtransactiontemplate.LastModifiedBy Else param = DBNull.Value
 			dbInstance.AddInParameter(cmd, dbInstance.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-			If x_batchtransactiontemplate.LastModifiedOn.HasValue Then param = x_batchtransactiontemplate.LastModifiedOn Else param = DBNull.Value
+			If x_batchtransactiontemplate.LastModifiedOn.HasValue AndAlso x_batchtransactiontemplate.LastModifiedOn.Value <> DateTime.MinValue Then param = x_batchtransactiontemplate.LastModifiedOn Else param = DBNull.Value
 			dbInstance.AddInParameter(cmd, dbInstance.BuildParameterName("LastModifiedOn"), DbType.DateTime, param)
 
 			If x_batchtransactiontemplate.isHostEntry.HasValue Then param = x_batchtransactiontemplate.isHostEntry Else param = DBNull.Value

@@ -190,7 +190,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("BillNo"), DbType.Int32, o)
-            If x_billcollection.DateOfReceipt IsNot Nothing Then
+            If x_billcollection.DateOfReceipt IsNot Nothing AndAlso x_billcollection.DateOfReceipt.Value <> DateTime.MinValue Then
                 o = x_billcollection.DateOfReceipt
             Else
                 o = DBNull.Value
@@ -202,7 +202,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("InstrumentTypeId"), DbType.Int32, o)
-            If x_billcollection.InstrumentDate IsNot Nothing Then
+            If x_billcollection.InstrumentDate IsNot Nothing AndAlso x_billcollection.InstrumentDate.Value <> DateTime.MinValue Then
                 o = x_billcollection.InstrumentDate
             Else
                 o = DBNull.Value
@@ -220,7 +220,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("AccountId"), DbType.Int32, o)
-            If x_billcollection.SentOn IsNot Nothing Then
+            If x_billcollection.SentOn IsNot Nothing AndAlso x_billcollection.SentOn.Value <> DateTime.MinValue Then
                 o = x_billcollection.SentOn
             Else
                 o = DBNull.Value
@@ -286,7 +286,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("IsRealised"), DbType.Boolean, o)
-            If x_billcollection.RealisationDate IsNot Nothing Then
+            If x_billcollection.RealisationDate IsNot Nothing AndAlso x_billcollection.RealisationDate.Value <> DateTime.MinValue Then
                 o = x_billcollection.RealisationDate
             Else
                 o = DBNull.Value
@@ -298,7 +298,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("IsReturned"), DbType.Boolean, o)
-            If x_billcollection.ReturnDate IsNot Nothing Then
+            If x_billcollection.ReturnDate IsNot Nothing AndAlso x_billcollection.ReturnDate.Value <> DateTime.MinValue Then
                 o = x_billcollection.ReturnDate
             Else
                 o = DBNull.Value
@@ -340,7 +340,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
-            If x_billcollection.CreatedOn IsNot Nothing Then
+            If x_billcollection.CreatedOn IsNot Nothing AndAlso x_billcollection.CreatedOn.Value <> DateTime.MinValue Then
                 o = x_billcollection.CreatedOn
             Else
                 o = DBNull.Value
@@ -352,7 +352,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
-            If x_billcollection.LastModifiedOn IsNot Nothing Then
+            If x_billcollection.LastModifiedOn IsNot Nothing AndAlso x_billcollection.LastModifiedOn.Value <> DateTime.MinValue Then
                 o = x_billcollection.LastModifiedOn
             Else
                 o = DBNull.Value

@@ -100,7 +100,7 @@ Namespace DataAccessLayer
 			End If
 			myDatabase.AddInParameter(dbCommand, myDatabase.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If x_billcollectiondetail.CreatedOn.HasValue Then
+			If x_billcollectiondetail.CreatedOn.HasValue AndAlso x_billcollectiondetail.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = x_billcollectiondetail.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -114,7 +114,7 @@ Namespace DataAccessLayer
 			End If
 			myDatabase.AddInParameter(dbCommand, myDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If x_billcollectiondetail.LastModifiedOn.HasValue Then
+			If x_billcollectiondetail.LastModifiedOn.HasValue AndAlso x_billcollectiondetail.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = x_billcollectiondetail.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

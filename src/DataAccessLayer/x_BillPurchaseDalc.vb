@@ -181,7 +181,7 @@ Public Class x_BillPurchaseDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-        If x_billpurchase.CreatedOn IsNot Nothing Then
+        If x_billpurchase.CreatedOn IsNot Nothing AndAlso x_billpurchase.CreatedOn.Value <> DateTime.MinValue Then
             value = x_billpurchase.CreatedOn
         Else
             value = DBNull.Value
@@ -195,7 +195,7 @@ Public Class x_BillPurchaseDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-        If x_billpurchase.LastModifiedOn IsNot Nothing Then
+        If x_billpurchase.LastModifiedOn IsNot Nothing AndAlso x_billpurchase.LastModifiedOn.Value <> DateTime.MinValue Then
             value = x_billpurchase.LastModifiedOn
         Else
             value = DBNull.Value
@@ -209,7 +209,7 @@ Public Class x_BillPurchaseDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LoanAccountId"), DbType.Int32, value)
 
-        If x_billpurchase.BillPurchaseDate IsNot Nothing Then
+        If x_billpurchase.BillPurchaseDate IsNot Nothing AndAlso x_billpurchase.BillPurchaseDate.Value <> DateTime.MinValue Then
             value = x_billpurchase.BillPurchaseDate
         Else
             value = DBNull.Value

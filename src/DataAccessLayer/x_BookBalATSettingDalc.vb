@@ -91,7 +91,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmdWithSppc, db.BuildParameterName("CreatedBy"), DbType.Int32, sqlParamValue)
 			
-			If (x_bookbalatsetting.CreatedOn.HasValue) Then
+			If (x_bookbalatsetting.CreatedOn.HasValue AndAlso x_bookbalatsetting.CreatedOn.Value <> DateTime.MinValue) Then
 				sqlParamValue = x_bookbalatsetting.CreatedOn
 			Else
 				sqlParamValue = DBNull.Value
@@ -105,7 +105,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmdWithSppc, db.BuildParameterName("LastModifiedBy"), DbType.Int32, sqlParamValue)
 			
-			If (x_bookbalatsetting.LastModifiedOn.HasValue) Then
+			If (x_bookbalatsetting.LastModifiedOn.HasValue AndAlso x_bookbalatsetting.LastModifiedOn.Value <> DateTime.MinValue) Then
 				sqlParamValue = x_bookbalatsetting.LastModifiedOn
 			Else
 				sqlParamValue = DBNull.Value

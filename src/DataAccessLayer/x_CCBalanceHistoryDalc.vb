@@ -148,7 +148,7 @@ Public Class x_CCBalanceHistoryDalc
             oValObj = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("Balance"), DbType.Decimal, oValObj)
-        If x_ccbalancehistory.BalanceDate.HasValue Then
+        If x_ccbalancehistory.BalanceDate.HasValue AndAlso x_ccbalancehistory.BalanceDate.Value <> DateTime.MinValue Then
             oValObj = x_ccbalancehistory.BalanceDate
         Else
             oValObj = DBNull.Value
@@ -184,7 +184,7 @@ Public Class x_CCBalanceHistoryDalc
             oValObj = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, oValObj)
-        If x_ccbalancehistory.CreatedOn.HasValue Then
+        If x_ccbalancehistory.CreatedOn.HasValue AndAlso x_ccbalancehistory.CreatedOn.Value <> DateTime.MinValue Then
             oValObj = x_ccbalancehistory.CreatedOn
         Else
             oValObj = DBNull.Value
@@ -196,7 +196,7 @@ Public Class x_CCBalanceHistoryDalc
             oValObj = DBNull.Value
         End If
         db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, oValObj)
-        If x_ccbalancehistory.LastModifiedOn.HasValue Then
+        If x_ccbalancehistory.LastModifiedOn.HasValue AndAlso x_ccbalancehistory.LastModifiedOn.Value <> DateTime.MinValue Then
             oValObj = x_ccbalancehistory.LastModifiedOn
         Else
             oValObj = DBNull.Value

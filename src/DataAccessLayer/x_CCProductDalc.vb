@@ -147,7 +147,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("InterestAmount"), DbType.Decimal, obj)
 
-            If x_ccproduct.FromDate IsNot Nothing Then
+            If x_ccproduct.FromDate IsNot Nothing AndAlso x_ccproduct.FromDate.Value <> DateTime.MinValue Then
 
                 obj = x_ccproduct.FromDate
             Else
@@ -155,7 +155,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("FromDate"), DbType.DateTime, obj)
 
-            If x_ccproduct.ToDate IsNot Nothing Then
+            If x_ccproduct.ToDate IsNot Nothing AndAlso x_ccproduct.ToDate.Value <> DateTime.MinValue Then
 
                 obj = x_ccproduct.ToDate
             Else
@@ -195,7 +195,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
 
-            If x_ccproduct.CreatedOn IsNot Nothing Then
+            If x_ccproduct.CreatedOn IsNot Nothing AndAlso x_ccproduct.CreatedOn.Value <> DateTime.MinValue Then
 
                 obj = x_ccproduct.CreatedOn
             Else
@@ -211,7 +211,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
 
-            If x_ccproduct.LastModifiedOn IsNot Nothing Then
+            If x_ccproduct.LastModifiedOn IsNot Nothing AndAlso x_ccproduct.LastModifiedOn.Value <> DateTime.MinValue Then
 
                 obj = x_ccproduct.LastModifiedOn
             Else
@@ -267,7 +267,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("doPostInterest"), DbType.Boolean, obj)
 
-            If x_ccproduct.CalculationFromDate IsNot Nothing Then
+            If x_ccproduct.CalculationFromDate IsNot Nothing AndAlso x_ccproduct.CalculationFromDate.Value <> DateTime.MinValue Then
 
                 obj = x_ccproduct.CalculationFromDate
             Else
@@ -275,7 +275,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CalculationFromDate"), DbType.DateTime, obj)
 
-            If x_ccproduct.CalculationToDate IsNot Nothing Then
+            If x_ccproduct.CalculationToDate IsNot Nothing AndAlso x_ccproduct.CalculationToDate.Value <> DateTime.MinValue Then
 
                 obj = x_ccproduct.CalculationToDate
             Else

@@ -111,7 +111,7 @@ Public Class x_CashExchangeDalc
 			value = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("AmountOfExchange"), DbType.[Decimal], value)
-		If x_cashexchange.ExchangeDateTime.HasValue Then
+		If x_cashexchange.ExchangeDateTime.HasValue AndAlso x_cashexchange.ExchangeDateTime.Value <> DateTime.MinValue Then
 			value = x_cashexchange.ExchangeDateTime
 		Else
 			value = DBNull.Value
@@ -123,7 +123,7 @@ Public Class x_CashExchangeDalc
 			value = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
-		If x_cashexchange.CreatedOn.HasValue Then
+		If x_cashexchange.CreatedOn.HasValue AndAlso x_cashexchange.CreatedOn.Value <> DateTime.MinValue Then
 			value = x_cashexchange.CreatedOn
 		Else
 			value = DBNull.Value
@@ -135,7 +135,7 @@ Public Class x_CashExchangeDalc
 			value = DBNull.Value
 		End If
 		db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
-		If x_cashexchange.LastModifiedOn.HasValue Then
+		If x_cashexchange.LastModifiedOn.HasValue AndAlso x_cashexchange.LastModifiedOn.Value <> DateTime.MinValue Then
 			value = x_cashexchange.LastModifiedOn
 		Else
 			value = DBNull.Value

@@ -133,7 +133,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("Createdby"), DbType.Int32, CreatedbyNewValue)
             Dim CreatedOnNewValue As Object
-            If x_cashexchangedetail.CreatedOn.HasValue Then
+            If x_cashexchangedetail.CreatedOn.HasValue AndAlso x_cashexchangedetail.CreatedOn.Value <> DateTime.MinValue Then
                 CreatedOnNewValue = x_cashexchangedetail.CreatedOn
             Else
                 CreatedOnNewValue = DBNull.Value
@@ -147,7 +147,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, LastModifiedByNewValue)
             Dim LastModifiedOnNewValue As Object
-            If x_cashexchangedetail.LastModifiedOn.HasValue Then
+            If x_cashexchangedetail.LastModifiedOn.HasValue AndAlso x_cashexchangedetail.LastModifiedOn.Value <> DateTime.MinValue Then
                 LastModifiedOnNewValue = x_cashexchangedetail.LastModifiedOn
             Else
                 LastModifiedOnNewValue = DBNull.Value

@@ -155,7 +155,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("OrgElementId"), DbType.Int32, primaryKeyValue)
 
 
-            If x_cashinhandledger.CashInHandLedgerDate.HasValue Then
+            If x_cashinhandledger.CashInHandLedgerDate.HasValue AndAlso x_cashinhandledger.CashInHandLedgerDate.Value <> DateTime.MinValue Then
                 primaryKeyValue = x_cashinhandledger.CashInHandLedgerDate
             Else
                 primaryKeyValue = System.DBNull.Value
@@ -195,7 +195,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, primaryKeyValue)
 
 
-            If x_cashinhandledger.CreatedOn.HasValue Then
+            If x_cashinhandledger.CreatedOn.HasValue AndAlso x_cashinhandledger.CreatedOn.Value <> DateTime.MinValue Then
                 primaryKeyValue = x_cashinhandledger.CreatedOn
             Else
                 primaryKeyValue = System.DBNull.Value
@@ -211,7 +211,7 @@ Namespace DataAccessLayer
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, primaryKeyValue)
 
 
-            If x_cashinhandledger.LastModifiedOn.HasValue Then
+            If x_cashinhandledger.LastModifiedOn.HasValue AndAlso x_cashinhandledger.LastModifiedOn.Value <> DateTime.MinValue Then
                 primaryKeyValue = x_cashinhandledger.LastModifiedOn
             Else
                 primaryKeyValue = System.DBNull.Value

@@ -164,7 +164,7 @@ Namespace DataAccessLayer
             End If
             genericDatabase.AddInParameter(cmd, genericDatabase.BuildParameterName("CreatedBy"), DbType.Int32, outVal)
 
-            If x_cashieropening.CreatedOn.HasValue Then
+            If x_cashieropening.CreatedOn.HasValue AndAlso x_cashieropening.CreatedOn.Value <> DateTime.MinValue Then
                 outVal = x_cashieropening.CreatedOn.Value
             Else
                 outVal = DBNull.Value
@@ -178,7 +178,7 @@ Namespace DataAccessLayer
             End If
             genericDatabase.AddInParameter(cmd, genericDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, outVal)
 
-            If x_cashieropening.LastModifiedOn.HasValue Then
+            If x_cashieropening.LastModifiedOn.HasValue AndAlso x_cashieropening.LastModifiedOn.Value <> DateTime.MinValue Then
                 outVal = x_cashieropening.LastModifiedOn.Value
             Else
                 outVal = DBNull.Value

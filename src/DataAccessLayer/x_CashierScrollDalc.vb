@@ -88,7 +88,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("TransactionNumber"), DbType.Int32, objParam)
 
-            If x_cashierscroll.TransactionDate.HasValue Then
+            If x_cashierscroll.TransactionDate.HasValue AndAlso x_cashierscroll.TransactionDate.Value <> DateTime.MinValue Then
                 objParam = x_cashierscroll.TransactionDate
             Else
                 objParam = DBNull.Value
@@ -104,7 +104,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objParam)
 
-            If x_cashierscroll.CreatedOn.HasValue Then
+            If x_cashierscroll.CreatedOn.HasValue AndAlso x_cashierscroll.CreatedOn.Value <> DateTime.MinValue Then
                 objParam = x_cashierscroll.CreatedOn
             Else
                 objParam = DBNull.Value
@@ -120,7 +120,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objParam)
 
-            If x_cashierscroll.LastModifiedOn.HasValue Then
+            If x_cashierscroll.LastModifiedOn.HasValue AndAlso x_cashierscroll.LastModifiedOn.Value <> DateTime.MinValue Then
                 objParam = x_cashierscroll.LastModifiedOn
             Else
                 objParam = DBNull.Value

@@ -74,11 +74,11 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("Quantity"), System.Data.DbType.Int32, val)
             val = IIf(x_cashierscrolldetail.CreatedBy Is Nothing, DBNull.Value, x_cashierscrolldetail.CreatedBy)
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), System.Data.DbType.Int32, val)
-            val = IIf(x_cashierscrolldetail.CreatedOn Is Nothing, DBNull.Value, x_cashierscrolldetail.CreatedOn)
+            val = IIf(x_cashierscrolldetail.CreatedOn Is Nothing OrElse x_cashierscrolldetail.CreatedOn.Value = DateTime.MinValue, DBNull.Value, x_cashierscrolldetail.CreatedOn)
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), System.Data.DbType.DateTime, val)
             val = IIf(x_cashierscrolldetail.LastModifiedBy Is Nothing, DBNull.Value, x_cashierscrolldetail.LastModifiedBy)
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), System.Data.DbType.Int32, val)
-            val = IIf(x_cashierscrolldetail.LastModifiedOn Is Nothing, DBNull.Value, x_cashierscrolldetail.LastModifiedOn)
+            val = IIf(x_cashierscrolldetail.LastModifiedOn Is Nothing OrElse x_cashierscrolldetail.LastModifiedOn.Value = DateTime.MinValue, DBNull.Value, x_cashierscrolldetail.LastModifiedOn)
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), System.Data.DbType.DateTime, val)
 
             Try

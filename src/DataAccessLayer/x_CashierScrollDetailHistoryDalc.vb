@@ -166,7 +166,7 @@ Namespace DataAccessLayer
 
                 db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, _value)
 
-                If x_cashierscrolldetailhistory.CreatedOn IsNot Nothing Then
+                If x_cashierscrolldetailhistory.CreatedOn IsNot Nothing AndAlso x_cashierscrolldetailhistory.CreatedOn.Value <> DateTime.MinValue Then
                     _value = x_cashierscrolldetailhistory.CreatedOn
                 Else
 
@@ -186,7 +186,7 @@ Namespace DataAccessLayer
 
                 db.AddInParameter(dbCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, _value)
 
-                If x_cashierscrolldetailhistory.LastModifiedOn IsNot Nothing Then
+                If x_cashierscrolldetailhistory.LastModifiedOn IsNot Nothing AndAlso x_cashierscrolldetailhistory.LastModifiedOn.Value <> DateTime.MinValue Then
                     _value = x_cashierscrolldetailhistory.LastModifiedOn
                 Else
 

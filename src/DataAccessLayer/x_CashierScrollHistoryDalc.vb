@@ -148,7 +148,7 @@ Public Class x_CashierScrollHistoryDalc
             obj = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("TransactionNumber"), DbType.Int32, obj)
-        If x_cashierscrollhistory.TransactionDate.HasValue Then
+        If x_cashierscrollhistory.TransactionDate.HasValue AndAlso x_cashierscrollhistory.TransactionDate.Value <> DateTime.MinValue Then
             obj = x_cashierscrollhistory.TransactionDate
         Else
             obj = DBNull.Value
@@ -160,7 +160,7 @@ Public Class x_CashierScrollHistoryDalc
             obj = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-        If x_cashierscrollhistory.CreatedOn.HasValue Then
+        If x_cashierscrollhistory.CreatedOn.HasValue AndAlso x_cashierscrollhistory.CreatedOn.Value <> DateTime.MinValue Then
             obj = x_cashierscrollhistory.CreatedOn
         Else
             obj = DBNull.Value
@@ -172,7 +172,7 @@ Public Class x_CashierScrollHistoryDalc
             obj = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
-        If x_cashierscrollhistory.LastModifiedOn.HasValue Then
+        If x_cashierscrollhistory.LastModifiedOn.HasValue AndAlso x_cashierscrollhistory.LastModifiedOn.Value <> DateTime.MinValue Then
             obj = x_cashierscrollhistory.LastModifiedOn
         Else
             obj = DBNull.Value

@@ -187,7 +187,7 @@ Namespace DataAccessLayer
             End If
             dbn.AddInParameter(cmd, dbn.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-            If x_chargeforaverageminimumbalance.CreatedOn IsNot Nothing Then
+            If x_chargeforaverageminimumbalance.CreatedOn IsNot Nothing AndAlso x_chargeforaverageminimumbalance.CreatedOn.Value <> DateTime.MinValue Then
                 o = x_chargeforaverageminimumbalance.CreatedOn
             Else
                 o = DBNull.Value
@@ -201,7 +201,7 @@ Namespace DataAccessLayer
             End If
             dbn.AddInParameter(cmd, dbn.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-            If x_chargeforaverageminimumbalance.LastModifiedOn IsNot Nothing Then
+            If x_chargeforaverageminimumbalance.LastModifiedOn IsNot Nothing AndAlso x_chargeforaverageminimumbalance.LastModifiedOn.Value <> DateTime.MinValue Then
                 o = x_chargeforaverageminimumbalance.LastModifiedOn
             Else
                 o = DBNull.Value

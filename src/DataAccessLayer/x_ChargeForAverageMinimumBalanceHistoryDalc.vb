@@ -90,13 +90,13 @@ Public Class x_ChargeForAverageMinimumBalanceHistoryDalc
             paramValue = DBNull.Value
         End If
         genericDatabase.AddInParameter(genericDbCommand, genericDatabase.BuildParameterName("Charge"), DbType.Decimal, paramValue)
-        If (x_chargeforaverageminimumbalancehistory.FromDate IsNot Nothing) Then
+        If (x_chargeforaverageminimumbalancehistory.FromDate IsNot Nothing AndAlso x_chargeforaverageminimumbalancehistory.FromDate.Value <> DateTime.MinValue) Then
             paramValue = x_chargeforaverageminimumbalancehistory.FromDate
         Else
             paramValue = DBNull.Value
         End If
         genericDatabase.AddInParameter(genericDbCommand, genericDatabase.BuildParameterName("FromDate"), DbType.DateTime, paramValue)
-        If (x_chargeforaverageminimumbalancehistory.ToDate IsNot Nothing) Then
+        If (x_chargeforaverageminimumbalancehistory.ToDate IsNot Nothing AndAlso x_chargeforaverageminimumbalancehistory.ToDate.Value <> DateTime.MinValue) Then
             paramValue = x_chargeforaverageminimumbalancehistory.ToDate
         Else
             paramValue = DBNull.Value
@@ -108,7 +108,7 @@ Public Class x_ChargeForAverageMinimumBalanceHistoryDalc
             paramValue = DBNull.Value
         End If
         genericDatabase.AddInParameter(genericDbCommand, genericDatabase.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-        If (x_chargeforaverageminimumbalancehistory.CreatedOn IsNot Nothing) Then
+        If (x_chargeforaverageminimumbalancehistory.CreatedOn IsNot Nothing AndAlso x_chargeforaverageminimumbalancehistory.CreatedOn.Value <> DateTime.MinValue) Then
             paramValue = x_chargeforaverageminimumbalancehistory.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -120,7 +120,7 @@ Public Class x_ChargeForAverageMinimumBalanceHistoryDalc
             paramValue = DBNull.Value
         End If
         genericDatabase.AddInParameter(genericDbCommand, genericDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-        If (x_chargeforaverageminimumbalancehistory.LastModifiedOn IsNot Nothing) Then
+        If (x_chargeforaverageminimumbalancehistory.LastModifiedOn IsNot Nothing AndAlso x_chargeforaverageminimumbalancehistory.LastModifiedOn.Value <> DateTime.MinValue) Then
             paramValue = x_chargeforaverageminimumbalancehistory.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -180,14 +180,14 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("Charge"), DbType.Decimal, fieldValue)
 
-			If x_chargeforminimumbalanceprovision.FromDate.HasValue Then
+			If x_chargeforminimumbalanceprovision.FromDate.HasValue AndAlso x_chargeforminimumbalanceprovision.FromDate.Value <> DateTime.MinValue Then
 				fieldValue = x_chargeforminimumbalanceprovision.FromDate
 			Else
 				fieldValue = DBNull.Value
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("FromDate"), DbType.DateTime, fieldValue)
 
-			If x_chargeforminimumbalanceprovision.TODate.HasValue Then
+			If x_chargeforminimumbalanceprovision.TODate.HasValue AndAlso x_chargeforminimumbalanceprovision.TODate.Value <> DateTime.MinValue Then
 				fieldValue = x_chargeforminimumbalanceprovision.TODate
 			Else
 				fieldValue = DBNull.Value
@@ -208,7 +208,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, fieldValue)
 
-			If x_chargeforminimumbalanceprovision.CreatedOn.HasValue Then
+			If x_chargeforminimumbalanceprovision.CreatedOn.HasValue AndAlso x_chargeforminimumbalanceprovision.CreatedOn.Value <> DateTime.MinValue Then
 				fieldValue = x_chargeforminimumbalanceprovision.CreatedOn
 			Else
 				fieldValue = DBNull.Value
@@ -222,7 +222,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, fieldValue)
 
-			If x_chargeforminimumbalanceprovision.LastModifiedOn.HasValue Then
+			If x_chargeforminimumbalanceprovision.LastModifiedOn.HasValue AndAlso x_chargeforminimumbalanceprovision.LastModifiedOn.Value <> DateTime.MinValue Then
 				fieldValue = x_chargeforminimumbalanceprovision.LastModifiedOn
 			Else
 				fieldValue = DBNull.Value

@@ -142,7 +142,7 @@ Public Class x_ChargesProvisionDalc
 
         Dim prmFromDate As Object
 
-        If x_chargesprovision.FromDate.HasValue Then
+        If x_chargesprovision.FromDate.HasValue AndAlso x_chargesprovision.FromDate.Value <> DateTime.MinValue Then
             prmFromDate = x_chargesprovision.FromDate
         Else
             prmFromDate = DBNull.Value
@@ -152,7 +152,7 @@ Public Class x_ChargesProvisionDalc
 
         Dim prmToDate As Object
 
-        If x_chargesprovision.ToDate.HasValue Then
+        If x_chargesprovision.ToDate.HasValue AndAlso x_chargesprovision.ToDate.Value <> DateTime.MinValue Then
             prmToDate = x_chargesprovision.ToDate
         Else
             prmToDate = DBNull.Value
@@ -232,7 +232,7 @@ Public Class x_ChargesProvisionDalc
 
         Dim prmCreatedOn As Object
 
-        If x_chargesprovision.CreatedOn.HasValue Then
+        If x_chargesprovision.CreatedOn.HasValue AndAlso x_chargesprovision.CreatedOn.Value <> DateTime.MinValue Then
             prmCreatedOn = x_chargesprovision.CreatedOn
         Else
             prmCreatedOn = DBNull.Value
@@ -252,7 +252,7 @@ Public Class x_ChargesProvisionDalc
 
         Dim prmLastModifiedOn As Object
 
-        If x_chargesprovision.LastModifiedOn.HasValue Then
+        If x_chargesprovision.LastModifiedOn.HasValue AndAlso x_chargesprovision.LastModifiedOn.Value <> DateTime.MinValue Then
             prmLastModifiedOn = x_chargesprovision.LastModifiedOn
         Else
             prmLastModifiedOn = DBNull.Value

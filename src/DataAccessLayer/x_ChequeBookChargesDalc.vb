@@ -103,7 +103,7 @@ Namespace DataAccessLayer
                 objValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
-            If x_chequebookcharges.CreatedOn.HasValue Then
+            If x_chequebookcharges.CreatedOn.HasValue AndAlso x_chequebookcharges.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = x_chequebookcharges.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -115,7 +115,7 @@ Namespace DataAccessLayer
                 objValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
-            If x_chequebookcharges.LastModifiedOn.HasValue Then
+            If x_chequebookcharges.LastModifiedOn.HasValue AndAlso x_chequebookcharges.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = x_chequebookcharges.LastModifiedOn
             Else
                 objValue = DBNull.Value

@@ -131,7 +131,7 @@ Public Class x_ChequeBookDalc
             oParam = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("StartingNumber"), DbType.Int32, oParam)
-        If x_chequebook.IssueDate.HasValue Then
+        If x_chequebook.IssueDate.HasValue AndAlso x_chequebook.IssueDate.Value <> DateTime.MinValue Then
             oParam = x_chequebook.IssueDate
         Else
             oParam = DBNull.Value
@@ -155,7 +155,7 @@ Public Class x_ChequeBookDalc
             oParam = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, oParam)
-        If x_chequebook.CreatedOn.HasValue Then
+        If x_chequebook.CreatedOn.HasValue AndAlso x_chequebook.CreatedOn.Value <> DateTime.MinValue Then
             oParam = x_chequebook.CreatedOn
         Else
             oParam = DBNull.Value
@@ -167,7 +167,7 @@ Public Class x_ChequeBookDalc
             oParam = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, oParam)
-        If x_chequebook.LastModifiedOn.HasValue Then
+        If x_chequebook.LastModifiedOn.HasValue AndAlso x_chequebook.LastModifiedOn.Value <> DateTime.MinValue Then
             oParam = x_chequebook.LastModifiedOn
         Else
             oParam = DBNull.Value

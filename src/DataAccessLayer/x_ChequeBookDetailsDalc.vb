@@ -138,13 +138,13 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("ChequeNumber"), DbType.Int32, o)
-            If (x_chequebookdetails.TransactionDate.HasValue) Then
+            If (x_chequebookdetails.TransactionDate.HasValue AndAlso x_chequebookdetails.TransactionDate.Value <> DateTime.MinValue) Then
                 o = x_chequebookdetails.TransactionDate
             Else
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("TransactionDate"), DbType.DateTime, o)
-            If (x_chequebookdetails.ChequeDate.HasValue) Then
+            If (x_chequebookdetails.ChequeDate.HasValue AndAlso x_chequebookdetails.ChequeDate.Value <> DateTime.MinValue) Then
                 o = x_chequebookdetails.ChequeDate
             Else
                 o = DBNull.Value
@@ -180,7 +180,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
-            If (x_chequebookdetails.CreatedOn.HasValue) Then
+            If (x_chequebookdetails.CreatedOn.HasValue AndAlso x_chequebookdetails.CreatedOn.Value <> DateTime.MinValue) Then
                 o = x_chequebookdetails.CreatedOn
             Else
                 o = DBNull.Value
@@ -192,7 +192,7 @@ Namespace DataAccessLayer
                 o = DBNull.Value
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
-            If (x_chequebookdetails.LastModifiedOn.HasValue) Then
+            If (x_chequebookdetails.LastModifiedOn.HasValue AndAlso x_chequebookdetails.LastModifiedOn.Value <> DateTime.MinValue) Then
                 o = x_chequebookdetails.LastModifiedOn
             Else
                 o = DBNull.Value

@@ -108,7 +108,7 @@ Public Class x_ChequeReturnReasonDalc
 			dbParam = DBNull.Value
 		End If
 		database.AddInParameter(dbCommand, database.BuildParameterName("CreatedBy"), DbType.Int32, dbParam)
-		If x_chequereturnreason.CreatedOn.HasValue Then
+		If x_chequereturnreason.CreatedOn.HasValue AndAlso x_chequereturnreason.CreatedOn.Value <> DateTime.MinValue Then
 			dbParam = x_chequereturnreason.CreatedOn
 		Else
 			dbParam = DBNull.Value
@@ -120,7 +120,7 @@ Public Class x_ChequeReturnReasonDalc
 			dbParam = DBNull.Value
 		End If
 		database.AddInParameter(dbCommand, database.BuildParameterName("LastModifiedBy"), DbType.Int32, dbParam)
-		If x_chequereturnreason.LastModifiedOn.HasValue Then
+		If x_chequereturnreason.LastModifiedOn.HasValue AndAlso x_chequereturnreason.LastModifiedOn.Value <> DateTime.MinValue Then
 			dbParam = x_chequereturnreason.LastModifiedOn
 		Else
 			dbParam = DBNull.Value

@@ -140,14 +140,14 @@ Namespace DataAccessLayer
             End If
             _db.AddInParameter(_dbCommand, _db.BuildParameterName("ChequeBookDetailId"), DbType.Int32, _val)
 
-            If (x_chequestoppaymentdetails.StopDate.HasValue) Then
+            If (x_chequestoppaymentdetails.StopDate.HasValue AndAlso x_chequestoppaymentdetails.StopDate.Value <> DateTime.MinValue) Then
                 _val = x_chequestoppaymentdetails.StopDate
             Else
                 _val = DBNull.Value
             End If
             _db.AddInParameter(_dbCommand, _db.BuildParameterName("StopDate"), DbType.DateTime, _val)
 
-            If (x_chequestoppaymentdetails.RevertDate.HasValue) Then
+            If (x_chequestoppaymentdetails.RevertDate.HasValue AndAlso x_chequestoppaymentdetails.RevertDate.Value <> DateTime.MinValue) Then
                 _val = x_chequestoppaymentdetails.RevertDate
             Else
                 _val = DBNull.Value
@@ -175,7 +175,7 @@ Namespace DataAccessLayer
             End If
             _db.AddInParameter(_dbCommand, _db.BuildParameterName("CreatedBy"), DbType.Int32, _val)
 
-            If (x_chequestoppaymentdetails.CreatedOn.HasValue) Then
+            If (x_chequestoppaymentdetails.CreatedOn.HasValue AndAlso x_chequestoppaymentdetails.CreatedOn.Value <> DateTime.MinValue) Then
                 _val = x_chequestoppaymentdetails.CreatedOn
             Else
                 _val = DBNull.Value
@@ -189,7 +189,7 @@ Namespace DataAccessLayer
             End If
             _db.AddInParameter(_dbCommand, _db.BuildParameterName("LastModifiedBy"), DbType.Int32, _val)
 
-            If (x_chequestoppaymentdetails.LastModifiedOn.HasValue) Then
+            If (x_chequestoppaymentdetails.LastModifiedOn.HasValue AndAlso x_chequestoppaymentdetails.LastModifiedOn.Value <> DateTime.MinValue) Then
                 _val = x_chequestoppaymentdetails.LastModifiedOn
             Else
                 _val = DBNull.Value
@@ -203,7 +203,7 @@ Namespace DataAccessLayer
             End If
             _db.AddInParameter(_dbCommand, _db.BuildParameterName("RevertPassedBy"), DbType.Int32, _val)
 
-            If (x_chequestoppaymentdetails.ChequeDate.HasValue) Then
+            If (x_chequestoppaymentdetails.ChequeDate.HasValue AndAlso x_chequestoppaymentdetails.ChequeDate.Value <> DateTime.MinValue) Then
                 _val = x_chequestoppaymentdetails.ChequeDate
             Else
                 _val = DBNull.Value

@@ -144,7 +144,7 @@ Namespace DataAccessLayer
 
 			database.AddInParameter(cmd, database.BuildParameterName("TransactionNumber"), DbType.Int32, objValue)
 
-			If x_chestcashierledger.TransactionDate isnot Nothing Then
+			If x_chestcashierledger.TransactionDate isnot Nothing AndAlso x_chestcashierledger.TransactionDate.Value <> DateTime.MinValue Then
 				objValue = x_chestcashierledger.TransactionDate
 			Else
 				objValue = DBNull.Value
@@ -192,7 +192,7 @@ Namespace DataAccessLayer
 
 			database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-			If x_chestcashierledger.CreatedOn isnot Nothing Then
+			If x_chestcashierledger.CreatedOn isnot Nothing AndAlso x_chestcashierledger.CreatedOn.Value <> DateTime.MinValue Then
 				objValue = x_chestcashierledger.CreatedOn
 			Else
 				objValue = DBNull.Value
@@ -208,7 +208,7 @@ Namespace DataAccessLayer
 
 			database.AddInParameter(cmd, database.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-			If x_chestcashierledger.LastModifiedOn isnot Nothing Then
+			If x_chestcashierledger.LastModifiedOn isnot Nothing AndAlso x_chestcashierledger.LastModifiedOn.Value <> DateTime.MinValue Then
 				objValue = x_chestcashierledger.LastModifiedOn
 			Else
 				objValue = DBNull.Value

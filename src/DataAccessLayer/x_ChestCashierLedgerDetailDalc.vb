@@ -172,7 +172,7 @@ Public Class x_ChestCashierLedgerDetailDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o_CreatedBy)
 
         Dim o_CreatedOn As Object
-        If x_chestcashierledgerdetail.CreatedOn.HasValue Then
+        If x_chestcashierledgerdetail.CreatedOn.HasValue AndAlso x_chestcashierledgerdetail.CreatedOn.Value <> DateTime.MinValue Then
             o_CreatedOn = x_chestcashierledgerdetail.CreatedOn
         Else
             o_CreatedOn = System.DBNull.Value
@@ -188,7 +188,7 @@ Public Class x_ChestCashierLedgerDetailDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o_LastModifiedBy)
 
         Dim o_LastModifedOn As Object
-        If x_chestcashierledgerdetail.LastModifedOn.HasValue Then
+        If x_chestcashierledgerdetail.LastModifedOn.HasValue AndAlso x_chestcashierledgerdetail.LastModifedOn.Value <> DateTime.MinValue Then
             o_LastModifedOn = x_chestcashierledgerdetail.LastModifedOn
         Else
             o_LastModifedOn = System.DBNull.Value

@@ -96,7 +96,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-			If x_chestopening.CreatedOn.HasValue Then
+			If x_chestopening.CreatedOn.HasValue AndAlso x_chestopening.CreatedOn.Value <> DateTime.MinValue Then
 				objValue = x_chestopening.CreatedOn
 			Else
 				objValue = DBNull.Value
@@ -110,7 +110,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-			If x_chestopening.LastModifiedOn.HasValue Then
+			If x_chestopening.LastModifiedOn.HasValue AndAlso x_chestopening.LastModifiedOn.Value <> DateTime.MinValue Then
 				objValue = x_chestopening.LastModifiedOn
 			Else
 				objValue = DBNull.Value

@@ -75,9 +75,9 @@ Public Class x_ClearingLotDalc
         sqlCommand.Append(" select scope_identity()")
         dbCommand = db.GetSqlStringCommand(sqlCommand.ToString())
         Dim val As Object
-        If x_clearinglot.LotCreationdate.HasValue Then val = x_clearinglot.LotCreationdate Else val = DBNull.Value
+        If x_clearinglot.LotCreationdate.HasValue AndAlso x_clearinglot.LotCreationdate.Value <> DateTime.MinValue Then val = x_clearinglot.LotCreationdate Else val = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("LotCreationdate"), DbType.DateTime, val)
-        If x_clearinglot.LotCreditDate.HasValue Then val = x_clearinglot.LotCreditDate Else val = DBNull.Value
+        If x_clearinglot.LotCreditDate.HasValue AndAlso x_clearinglot.LotCreditDate.Value <> DateTime.MinValue Then val = x_clearinglot.LotCreditDate Else val = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("LotCreditDate"), DbType.DateTime, val)
         If x_clearinglot.ClearingType.HasValue Then val = x_clearinglot.ClearingType Else val = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("ClearingType"), DbType.Int32, val)
@@ -85,11 +85,11 @@ Public Class x_ClearingLotDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("EnteredBy"), DbType.Int32, val)
         If x_clearinglot.CreatedBy.HasValue Then val = x_clearinglot.CreatedBy Else val = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
-        If x_clearinglot.CreatedOn.HasValue Then val = x_clearinglot.CreatedOn Else val = DBNull.Value
+        If x_clearinglot.CreatedOn.HasValue AndAlso x_clearinglot.CreatedOn.Value <> DateTime.MinValue Then val = x_clearinglot.CreatedOn Else val = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, val)
         If x_clearinglot.LastModifiedBy.HasValue Then val = x_clearinglot.LastModifiedBy Else val = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
-        If x_clearinglot.LastModifiedOn.HasValue Then val = x_clearinglot.LastModifiedOn Else val = DBNull.Value
+        If x_clearinglot.LastModifiedOn.HasValue AndAlso x_clearinglot.LastModifiedOn.Value <> DateTime.MinValue Then val = x_clearinglot.LastModifiedOn Else val = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, val)
 
         Try

@@ -261,7 +261,7 @@ Public Class x_ClearingTransactionDalc
         End If
         dbInstance.AddInParameter(dbCommand, dbInstance.BuildParameterName("InstrumentNumber"), DbType.String, objectValue)
 
-        If (x_clearingtransaction.InstrumentDate.HasValue) Then
+        If (x_clearingtransaction.InstrumentDate.HasValue AndAlso x_clearingtransaction.InstrumentDate.Value <> DateTime.MinValue) Then
             objectValue = x_clearingtransaction.InstrumentDate
         Else
             objectValue = DBNull.Value
@@ -317,7 +317,7 @@ Public Class x_ClearingTransactionDalc
         End If
         dbInstance.AddInParameter(dbCommand, dbInstance.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-        If (x_clearingtransaction.CreatedOn.HasValue) Then
+        If (x_clearingtransaction.CreatedOn.HasValue AndAlso x_clearingtransaction.CreatedOn.Value <> DateTime.MinValue) Then
             objectValue = x_clearingtransaction.CreatedOn
         Else
             objectValue = DBNull.Value
@@ -331,14 +331,14 @@ Public Class x_ClearingTransactionDalc
         End If
         dbInstance.AddInParameter(dbCommand, dbInstance.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-        If (x_clearingtransaction.LastModifiedOn.HasValue) Then
+        If (x_clearingtransaction.LastModifiedOn.HasValue AndAlso x_clearingtransaction.LastModifiedOn.Value <> DateTime.MinValue) Then
             objectValue = x_clearingtransaction.LastModifiedOn
         Else
             objectValue = DBNull.Value
         End If
         dbInstance.AddInParameter(dbCommand, dbInstance.BuildParameterName("LastModifiedOn"), DbType.DateTime, objectValue)
 
-        If (x_clearingtransaction.TransactionDate.HasValue) Then
+        If (x_clearingtransaction.TransactionDate.HasValue AndAlso x_clearingtransaction.TransactionDate.Value <> DateTime.MinValue) Then
             objectValue = x_clearingtransaction.TransactionDate
         Else
             objectValue = DBNull.Value

@@ -170,7 +170,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("PassedBy"), DbType.Int32, o)
             
             
-            If (x_clienttrfloanactran.PassedOn.HasValue) Then
+            If (x_clienttrfloanactran.PassedOn.HasValue AndAlso x_clienttrfloanactran.PassedOn.Value <> DateTime.MinValue) Then
                 o = x_clienttrfloanactran.PassedOn
             Else
                 o = DBNull.Value
@@ -197,7 +197,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
             
             
-            If (x_clienttrfloanactran.CreatedOn.HasValue) Then
+            If (x_clienttrfloanactran.CreatedOn.HasValue AndAlso x_clienttrfloanactran.CreatedOn.Value <> DateTime.MinValue) Then
                 o = x_clienttrfloanactran.CreatedOn
             Else
                 o = DBNull.Value
@@ -215,7 +215,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
             
             
-            If (x_clienttrfloanactran.LastModifiedOn.HasValue) Then
+            If (x_clienttrfloanactran.LastModifiedOn.HasValue AndAlso x_clienttrfloanactran.LastModifiedOn.Value <> DateTime.MinValue) Then
                 o = x_clienttrfloanactran.LastModifiedOn
             Else
                 o = DBNull.Value

@@ -99,7 +99,7 @@ Public Class x_CutOffLnCcOdRecoveryDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, o)
 
-        If x_cutofflnccodrecovery.CutOffDate.HasValue Then
+        If x_cutofflnccodrecovery.CutOffDate.HasValue AndAlso x_cutofflnccodrecovery.CutOffDate.Value <> DateTime.MinValue Then
             o = x_cutofflnccodrecovery.CutOffDate
         Else
             o = System.DBNull.Value
@@ -120,7 +120,7 @@ Public Class x_CutOffLnCcOdRecoveryDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-        If x_cutofflnccodrecovery.CreatedOn.HasValue Then
+        If x_cutofflnccodrecovery.CreatedOn.HasValue AndAlso x_cutofflnccodrecovery.CreatedOn.Value <> DateTime.MinValue Then
             o = x_cutofflnccodrecovery.CreatedOn
         Else
             o = System.DBNull.Value
@@ -134,7 +134,7 @@ Public Class x_CutOffLnCcOdRecoveryDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-        If x_cutofflnccodrecovery.LastModifiedOn.HasValue Then
+        If x_cutofflnccodrecovery.LastModifiedOn.HasValue AndAlso x_cutofflnccodrecovery.LastModifiedOn.Value <> DateTime.MinValue Then
             o = x_cutofflnccodrecovery.LastModifiedOn
         Else
             o = System.DBNull.Value

@@ -127,7 +127,7 @@ Public Class x_DDCommissionSlabDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-        If x_ddcommissionslab.CreatedOn.HasValue Then
+        If x_ddcommissionslab.CreatedOn.HasValue AndAlso x_ddcommissionslab.CreatedOn.Value <> DateTime.MinValue Then
             value = x_ddcommissionslab.CreatedOn
         Else
             value = DBNull.Value
@@ -141,7 +141,7 @@ Public Class x_DDCommissionSlabDalc
         End If
         db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-        If x_ddcommissionslab.LastModifiedOn.HasValue Then
+        If x_ddcommissionslab.LastModifiedOn.HasValue AndAlso x_ddcommissionslab.LastModifiedOn.Value <> DateTime.MinValue Then
             value = x_ddcommissionslab.LastModifiedOn
         Else
             value = DBNull.Value

@@ -98,7 +98,7 @@ Public Class x_DailyClientBatchTransDalc
             executeScalar = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("AccountHeadId"), DbType.Int32, executeScalar)
-        If x_dailyclientbatchtrans.TransactionDate.HasValue Then
+        If x_dailyclientbatchtrans.TransactionDate.HasValue AndAlso x_dailyclientbatchtrans.TransactionDate.Value <> DateTime.MinValue Then
             executeScalar = x_dailyclientbatchtrans.TransactionDate
         Else
             executeScalar = DBNull.Value
@@ -164,7 +164,7 @@ Public Class x_DailyClientBatchTransDalc
             executeScalar = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, executeScalar)
-        If x_dailyclientbatchtrans.CreatedOn.HasValue Then
+        If x_dailyclientbatchtrans.CreatedOn.HasValue AndAlso x_dailyclientbatchtrans.CreatedOn.Value <> DateTime.MinValue Then
             executeScalar = x_dailyclientbatchtrans.CreatedOn
         Else
             executeScalar = DBNull.Value
@@ -176,7 +176,7 @@ Public Class x_DailyClientBatchTransDalc
             executeScalar = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, executeScalar)
-        If x_dailyclientbatchtrans.LastModifiedOn.HasValue Then
+        If x_dailyclientbatchtrans.LastModifiedOn.HasValue AndAlso x_dailyclientbatchtrans.LastModifiedOn.Value <> DateTime.MinValue Then
             executeScalar = x_dailyclientbatchtrans.LastModifiedOn
         Else
             executeScalar = DBNull.Value

@@ -124,7 +124,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("DailyAgentAccountId"), DbType.Int32, paramValue)
 
-            If x_dailydepositledger.TransactionDate.HasValue Then
+            If x_dailydepositledger.TransactionDate.HasValue AndAlso x_dailydepositledger.TransactionDate.Value <> DateTime.MinValue Then
                 paramValue = x_dailydepositledger.TransactionDate
             Else
                 paramValue = DBNull.Value
@@ -194,7 +194,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If x_dailydepositledger.CreatedOn.HasValue Then
+            If x_dailydepositledger.CreatedOn.HasValue AndAlso x_dailydepositledger.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = x_dailydepositledger.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -208,7 +208,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If x_dailydepositledger.LastModifiedOn.HasValue Then
+            If x_dailydepositledger.LastModifiedOn.HasValue AndAlso x_dailydepositledger.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = x_dailydepositledger.LastModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -195,7 +195,7 @@ Public Class x_DailyDepositProductDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("MinimumInterestAmount"), DbType.Decimal, parameterValue)
 
-        If x_dailydepositproduct.FromDate.HasValue Then
+        If x_dailydepositproduct.FromDate.HasValue AndAlso x_dailydepositproduct.FromDate.Value <> DateTime.MinValue Then
             parameterValue = x_dailydepositproduct.FromDate
         Else
             parameterValue = DBNull.Value
@@ -203,7 +203,7 @@ Public Class x_DailyDepositProductDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("FromDate"), DbType.DateTime, parameterValue)
 
-        If x_dailydepositproduct.ToDate.HasValue Then
+        If x_dailydepositproduct.ToDate.HasValue AndAlso x_dailydepositproduct.ToDate.Value <> DateTime.MinValue Then
             parameterValue = x_dailydepositproduct.ToDate
         Else
             parameterValue = DBNull.Value
@@ -243,7 +243,7 @@ Public Class x_DailyDepositProductDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-        If x_dailydepositproduct.CreatedOn.HasValue Then
+        If x_dailydepositproduct.CreatedOn.HasValue AndAlso x_dailydepositproduct.CreatedOn.Value <> DateTime.MinValue Then
             parameterValue = x_dailydepositproduct.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -259,7 +259,7 @@ Public Class x_DailyDepositProductDalc
 
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-        If x_dailydepositproduct.LastModifiedOn.HasValue Then
+        If x_dailydepositproduct.LastModifiedOn.HasValue AndAlso x_dailydepositproduct.LastModifiedOn.Value <> DateTime.MinValue Then
             parameterValue = x_dailydepositproduct.LastModifiedOn
         Else
             parameterValue = DBNull.Value

@@ -98,7 +98,7 @@ Public Class x_DailyDepositTransactionDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("TransactionAmount"), DbType.Decimal, value)
 
-        If x_dailydeposittransaction.TransactionDate IsNot Nothing Then
+        If x_dailydeposittransaction.TransactionDate IsNot Nothing AndAlso x_dailydeposittransaction.TransactionDate.Value <> DateTime.MinValue Then
             value = x_dailydeposittransaction.TransactionDate
         Else
             value = DBNull.Value
@@ -133,7 +133,7 @@ Public Class x_DailyDepositTransactionDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-        If x_dailydeposittransaction.CreatedOn IsNot Nothing Then
+        If x_dailydeposittransaction.CreatedOn IsNot Nothing AndAlso x_dailydeposittransaction.CreatedOn.Value <> DateTime.MinValue Then
             value = x_dailydeposittransaction.CreatedOn
         Else
             value = DBNull.Value
@@ -147,7 +147,7 @@ Public Class x_DailyDepositTransactionDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-        If x_dailydeposittransaction.LastModifiedOn IsNot Nothing Then
+        If x_dailydeposittransaction.LastModifiedOn IsNot Nothing AndAlso x_dailydeposittransaction.LastModifiedOn.Value <> DateTime.MinValue Then
             value = x_dailydeposittransaction.LastModifiedOn
         Else
             value = DBNull.Value

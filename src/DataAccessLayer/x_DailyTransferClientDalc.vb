@@ -116,7 +116,7 @@ Namespace DataAccessLayer
                 objValue = DBNull.Value
             End If
             genericDatabase.AddInParameter(dbCommand, genericDatabase.BuildParameterName("ModeOfTransaction"), DbType.Int32, objValue)
-            If (x_dailytransferclient.TransactionDate IsNot Nothing) Then
+            If (x_dailytransferclient.TransactionDate IsNot Nothing AndAlso x_dailytransferclient.TransactionDate.Value <> DateTime.MinValue) Then
                 objValue = x_dailytransferclient.TransactionDate
             Else
                 objValue = DBNull.Value
@@ -146,7 +146,7 @@ Namespace DataAccessLayer
                 objValue = DBNull.Value
             End If
             genericDatabase.AddInParameter(dbCommand, genericDatabase.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
-            If (x_dailytransferclient.CreatedOn IsNot Nothing) Then
+            If (x_dailytransferclient.CreatedOn IsNot Nothing AndAlso x_dailytransferclient.CreatedOn.Value <> DateTime.MinValue) Then
                 objValue = x_dailytransferclient.CreatedOn
             Else
                 objValue = DBNull.Value
@@ -158,7 +158,7 @@ Namespace DataAccessLayer
                 objValue = DBNull.Value
             End If
             genericDatabase.AddInParameter(dbCommand, genericDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
-            If (x_dailytransferclient.LastModifiedOn IsNot Nothing) Then
+            If (x_dailytransferclient.LastModifiedOn IsNot Nothing AndAlso x_dailytransferclient.LastModifiedOn.Value <> DateTime.MinValue) Then
                 objValue = x_dailytransferclient.LastModifiedOn
             Else
                 objValue = DBNull.Value

@@ -145,7 +145,7 @@ Public Class x_DeletedTransactionDalc
             params = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("TokenNumber"), DbType.Int32, params)
-        If (x_deletedtransaction.TransactionDate.HasValue) Then
+        If (x_deletedtransaction.TransactionDate.HasValue AndAlso x_deletedtransaction.TransactionDate.Value <> DateTime.MinValue) Then
             params = x_deletedtransaction.TransactionDate
         Else
             params = DBNull.Value
@@ -211,7 +211,7 @@ Public Class x_DeletedTransactionDalc
             params = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("ChequeNumber"), DbType.String, params)
-        If (x_deletedtransaction.ChequeDate.HasValue) Then
+        If (x_deletedtransaction.ChequeDate.HasValue AndAlso x_deletedtransaction.ChequeDate.Value <> DateTime.MinValue) Then
             params = x_deletedtransaction.ChequeDate
         Else
             params = DBNull.Value
@@ -247,7 +247,7 @@ Public Class x_DeletedTransactionDalc
             params = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, params)
-        If (x_deletedtransaction.CreatedOn.HasValue) Then
+        If (x_deletedtransaction.CreatedOn.HasValue AndAlso x_deletedtransaction.CreatedOn.Value <> DateTime.MinValue) Then
             params = x_deletedtransaction.CreatedOn
         Else
             params = DBNull.Value
@@ -259,7 +259,7 @@ Public Class x_DeletedTransactionDalc
             params = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, params)
-        If (x_deletedtransaction.LastModifiedOn.HasValue) Then
+        If (x_deletedtransaction.LastModifiedOn.HasValue AndAlso x_deletedtransaction.LastModifiedOn.Value <> DateTime.MinValue) Then
             params = x_deletedtransaction.LastModifiedOn
         Else
             params = DBNull.Value

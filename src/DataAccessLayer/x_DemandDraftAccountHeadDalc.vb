@@ -88,7 +88,7 @@ Public Class x_DemandDraftAccountHeadDalc
                     obj = System.DBNull.Value
                 End If
                 db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, obj)
-                If x_demanddraftaccounthead.CreatedOn.HasValue Then
+                If x_demanddraftaccounthead.CreatedOn.HasValue AndAlso x_demanddraftaccounthead.CreatedOn.Value <> DateTime.MinValue Then
                     obj = x_demanddraftaccounthead.CreatedOn
                 Else
                     obj = System.DBNull.Value
@@ -100,7 +100,7 @@ Public Class x_DemandDraftAccountHeadDalc
                     obj = System.DBNull.Value
                 End If
                 db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, obj)
-                If x_demanddraftaccounthead.LastModifiedOn.HasValue Then
+                If x_demanddraftaccounthead.LastModifiedOn.HasValue AndAlso x_demanddraftaccounthead.LastModifiedOn.Value <> DateTime.MinValue Then
                     obj = x_demanddraftaccounthead.LastModifiedOn
                 Else
                     obj = System.DBNull.Value

@@ -107,7 +107,7 @@ Namespace DataAccessLayer
 
             Dim objectValue As Object
 
-            If x_demanddraft.TransactionDate IsNot Nothing Then
+            If x_demanddraft.TransactionDate IsNot Nothing AndAlso x_demanddraft.TransactionDate.Value <> DateTime.MinValue Then
                 objectValue = x_demanddraft.TransactionDate
             Else
                 objectValue = DBNull.Value
@@ -247,7 +247,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-            If x_demanddraft.CreatedOn IsNot Nothing Then
+            If x_demanddraft.CreatedOn IsNot Nothing AndAlso x_demanddraft.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = x_demanddraft.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -261,7 +261,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-            If x_demanddraft.LastModifiedOn IsNot Nothing Then
+            If x_demanddraft.LastModifiedOn IsNot Nothing AndAlso x_demanddraft.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = x_demanddraft.LastModifiedOn
             Else
                 objectValue = DBNull.Value

@@ -127,7 +127,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, dbValue)
 
-            If x_demanddraftdetail.CreatedOn.HasValue Then
+            If x_demanddraftdetail.CreatedOn.HasValue AndAlso x_demanddraftdetail.CreatedOn.Value <> DateTime.MinValue Then
                 dbValue = x_demanddraftdetail.CreatedOn
             Else
                 dbValue = DBNull.Value
@@ -141,7 +141,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbValue)
 
-            If x_demanddraftdetail.LastModifiedOn.HasValue Then
+            If x_demanddraftdetail.LastModifiedOn.HasValue AndAlso x_demanddraftdetail.LastModifiedOn.Value <> DateTime.MinValue Then
                 dbValue = x_demanddraftdetail.LastModifiedOn
             Else
                 dbValue = DBNull.Value

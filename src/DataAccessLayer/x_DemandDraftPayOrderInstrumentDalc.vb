@@ -209,7 +209,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("IsStopPayment"), DbType.Boolean, value)
 
-            If x_demanddraftpayorderinstrument.ReconciledDate IsNot Nothing Then
+            If x_demanddraftpayorderinstrument.ReconciledDate IsNot Nothing AndAlso x_demanddraftpayorderinstrument.ReconciledDate.Value <> DateTime.MinValue Then
                 value = x_demanddraftpayorderinstrument.ReconciledDate
             Else
                 value = DBNull.Value
@@ -223,7 +223,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-            If x_demanddraftpayorderinstrument.CreatedOn IsNot Nothing Then
+            If x_demanddraftpayorderinstrument.CreatedOn IsNot Nothing AndAlso x_demanddraftpayorderinstrument.CreatedOn.Value <> DateTime.MinValue Then
                 value = x_demanddraftpayorderinstrument.CreatedOn
             Else
                 value = DBNull.Value
@@ -237,7 +237,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-            If x_demanddraftpayorderinstrument.LastModifiedOn IsNot Nothing Then
+            If x_demanddraftpayorderinstrument.LastModifiedOn IsNot Nothing AndAlso x_demanddraftpayorderinstrument.LastModifiedOn.Value <> DateTime.MinValue Then
                 value = x_demanddraftpayorderinstrument.LastModifiedOn
             Else
                 value = DBNull.Value

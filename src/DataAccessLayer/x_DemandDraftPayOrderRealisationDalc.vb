@@ -185,7 +185,7 @@ Namespace DataAccessLayer
             End If
             databaseInstance.AddInParameter(sqlCommand, databaseInstance.BuildParameterName("InstrumentNumber"), DbType.Int32, paramValue)
 
-            If x_demanddraftpayorderrealisation.InstrumentDate.HasValue Then
+            If x_demanddraftpayorderrealisation.InstrumentDate.HasValue AndAlso x_demanddraftpayorderrealisation.InstrumentDate.Value <> DateTime.MinValue Then
                 paramValue = x_demanddraftpayorderrealisation.InstrumentDate
             Else
                 paramValue = DBNull.Value
@@ -227,7 +227,7 @@ Namespace DataAccessLayer
             End If
             databaseInstance.AddInParameter(sqlCommand, databaseInstance.BuildParameterName("EnteredBy"), DbType.Int32, paramValue)
 
-            If x_demanddraftpayorderrealisation.EnteredOn.HasValue Then
+            If x_demanddraftpayorderrealisation.EnteredOn.HasValue AndAlso x_demanddraftpayorderrealisation.EnteredOn.Value <> DateTime.MinValue Then
                 paramValue = x_demanddraftpayorderrealisation.EnteredOn
             Else
                 paramValue = DBNull.Value
@@ -241,7 +241,7 @@ Namespace DataAccessLayer
             End If
             databaseInstance.AddInParameter(sqlCommand, databaseInstance.BuildParameterName("PassedBy"), DbType.Int32, paramValue)
 
-            If x_demanddraftpayorderrealisation.PassedOn.HasValue Then
+            If x_demanddraftpayorderrealisation.PassedOn.HasValue AndAlso x_demanddraftpayorderrealisation.PassedOn.Value <> DateTime.MinValue Then
                 paramValue = x_demanddraftpayorderrealisation.PassedOn
             Else
                 paramValue = DBNull.Value
@@ -255,7 +255,7 @@ Namespace DataAccessLayer
             End If
             databaseInstance.AddInParameter(sqlCommand, databaseInstance.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If x_demanddraftpayorderrealisation.CreatedOn.HasValue Then
+            If x_demanddraftpayorderrealisation.CreatedOn.HasValue AndAlso x_demanddraftpayorderrealisation.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = x_demanddraftpayorderrealisation.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -269,7 +269,7 @@ Namespace DataAccessLayer
             End If
             databaseInstance.AddInParameter(sqlCommand, databaseInstance.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If x_demanddraftpayorderrealisation.LastModifiedOn.HasValue Then
+            If x_demanddraftpayorderrealisation.LastModifiedOn.HasValue AndAlso x_demanddraftpayorderrealisation.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = x_demanddraftpayorderrealisation.LastModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -86,21 +86,21 @@ Namespace DataAccessLayer
 
             dbCommand = databaseInstance.GetSqlStringCommand(commandText.ToString())
 
-            If x_demanddraftpayable.DemandDraftDate IsNot Nothing Then
+            If x_demanddraftpayable.DemandDraftDate IsNot Nothing AndAlso x_demanddraftpayable.DemandDraftDate.Value <> DateTime.MinValue Then
                 val = x_demanddraftpayable.DemandDraftDate
             Else
                 val = DBNull.Value
             End If
             databaseInstance.AddInParameter(dbCommand, databaseInstance.BuildParameterName("DemandDraftDate"), DbType.DateTime, val)
 
-            If x_demanddraftpayable.CreditTransactionDate IsNot Nothing Then
+            If x_demanddraftpayable.CreditTransactionDate IsNot Nothing AndAlso x_demanddraftpayable.CreditTransactionDate.Value <> DateTime.MinValue Then
                 val = x_demanddraftpayable.CreditTransactionDate
             Else
                 val = DBNull.Value
             End If
             databaseInstance.AddInParameter(dbCommand, databaseInstance.BuildParameterName("CreditTransactionDate"), DbType.DateTime, val)
 
-            If x_demanddraftpayable.DebitTransactionDate IsNot Nothing Then
+            If x_demanddraftpayable.DebitTransactionDate IsNot Nothing AndAlso x_demanddraftpayable.DebitTransactionDate.Value <> DateTime.MinValue Then
                 val = x_demanddraftpayable.DebitTransactionDate
             Else
                 val = DBNull.Value
@@ -205,7 +205,7 @@ Namespace DataAccessLayer
             End If
             databaseInstance.AddInParameter(dbCommand, databaseInstance.BuildParameterName("CreatedBy"), DbType.Int32, val)
 
-            If x_demanddraftpayable.CreatedOn IsNot Nothing Then
+            If x_demanddraftpayable.CreatedOn IsNot Nothing AndAlso x_demanddraftpayable.CreatedOn.Value <> DateTime.MinValue Then
                 val = x_demanddraftpayable.CreatedOn
             Else
                 val = DBNull.Value
@@ -219,7 +219,7 @@ Namespace DataAccessLayer
             End If
             databaseInstance.AddInParameter(dbCommand, databaseInstance.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
 
-            If x_demanddraftpayable.LastModifiedOn IsNot Nothing Then
+            If x_demanddraftpayable.LastModifiedOn IsNot Nothing AndAlso x_demanddraftpayable.LastModifiedOn.Value <> DateTime.MinValue Then
                 val = x_demanddraftpayable.LastModifiedOn
             Else
                 val = DBNull.Value

@@ -113,7 +113,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, returnValue)
 
-            If x_denomination.CreatedOn IsNot Nothing Then
+            If x_denomination.CreatedOn IsNot Nothing AndAlso x_denomination.CreatedOn.Value <> DateTime.MinValue Then
                 returnValue = x_denomination.CreatedOn
             Else
                 returnValue = DBNull.Value
@@ -129,7 +129,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, returnValue)
 
-            If x_denomination.LastModifiedOn IsNot Nothing Then
+            If x_denomination.LastModifiedOn IsNot Nothing AndAlso x_denomination.LastModifiedOn.Value <> DateTime.MinValue Then
                 returnValue = x_denomination.LastModifiedOn
             Else
                 returnValue = DBNull.Value

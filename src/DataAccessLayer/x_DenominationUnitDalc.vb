@@ -99,7 +99,7 @@ Public Class x_DenominationUnitDalc
 			param = DBNull.Value
 		End If
         database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, param)
-		If x_denominationunit.CreatedOn IsNot Nothing Then
+		If x_denominationunit.CreatedOn IsNot Nothing AndAlso x_denominationunit.CreatedOn.Value <> DateTime.MinValue Then
 			param = x_denominationunit.CreatedOn
 		Else
 			param = DBNull.Value
@@ -111,7 +111,7 @@ Public Class x_DenominationUnitDalc
 			param = DBNull.Value
 		End If
         database.AddInParameter(cmd, database.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
-		If x_denominationunit.LastModifiedOn IsNot Nothing Then
+		If x_denominationunit.LastModifiedOn IsNot Nothing AndAlso x_denominationunit.LastModifiedOn.Value <> DateTime.MinValue Then
 			param = x_denominationunit.LastModifiedOn
 		Else
 			param = DBNull.Value

@@ -121,7 +121,7 @@ Public Class x_DormantTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, parameterValue)
 
         If x_dormanttransaction.UpToDate IsNot Nothing _
-                AndAlso x_dormanttransaction.UpToDate.HasValue Then
+                AndAlso x_dormanttransaction.UpToDate.HasValue AndAlso x_dormanttransaction.UpToDate.Value <> DateTime.MinValue Then
             parameterValue = x_dormanttransaction.UpToDate
         Else
             parameterValue = DBNull.Value
@@ -145,7 +145,7 @@ Public Class x_DormantTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("ContraAccountHeadId"), DbType.Int32, parameterValue)
 
         If x_dormanttransaction.ExecutionDate IsNot Nothing _
-                AndAlso x_dormanttransaction.ExecutionDate.HasValue Then
+                AndAlso x_dormanttransaction.ExecutionDate.HasValue AndAlso x_dormanttransaction.ExecutionDate.Value <> DateTime.MinValue Then
             parameterValue = x_dormanttransaction.ExecutionDate
         Else
             parameterValue = DBNull.Value
@@ -153,7 +153,7 @@ Public Class x_DormantTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("ExecutionDate"), DbType.DateTime, parameterValue)
 
         If x_dormanttransaction.LastTransactionDate IsNot Nothing _
-                AndAlso x_dormanttransaction.LastTransactionDate.HasValue Then
+                AndAlso x_dormanttransaction.LastTransactionDate.HasValue AndAlso x_dormanttransaction.LastTransactionDate.Value <> DateTime.MinValue Then
             parameterValue = x_dormanttransaction.LastTransactionDate
         Else
             parameterValue = DBNull.Value
@@ -216,7 +216,7 @@ Public Class x_DormantTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
         If x_dormanttransaction.CreatedOn IsNot Nothing _
-                AndAlso x_dormanttransaction.CreatedOn.HasValue Then
+                AndAlso x_dormanttransaction.CreatedOn.HasValue AndAlso x_dormanttransaction.CreatedOn.Value <> DateTime.MinValue Then
             parameterValue = x_dormanttransaction.CreatedOn
         Else
             parameterValue = DBNull.Value
@@ -232,7 +232,7 @@ Public Class x_DormantTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
         If x_dormanttransaction.LastModifiedOn IsNot Nothing _
-                AndAlso x_dormanttransaction.LastModifiedOn.HasValue Then
+                AndAlso x_dormanttransaction.LastModifiedOn.HasValue AndAlso x_dormanttransaction.LastModifiedOn.Value <> DateTime.MinValue Then
             parameterValue = x_dormanttransaction.LastModifiedOn
         Else
             parameterValue = DBNull.Value

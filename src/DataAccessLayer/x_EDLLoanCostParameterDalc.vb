@@ -171,7 +171,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-			If (x_edlloancostparameter.CreatedOn.HasValue) Then
+			If (x_edlloancostparameter.CreatedOn.HasValue AndAlso x_edlloancostparameter.CreatedOn.Value <> DateTime.MinValue) Then
 				parameterValue = x_edlloancostparameter.CreatedOn
 			Else
 				parameterValue = DBNull.Value
@@ -187,7 +187,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-			If (x_edlloancostparameter.LastModifiedOn.HasValue) Then
+			If (x_edlloancostparameter.LastModifiedOn.HasValue AndAlso x_edlloancostparameter.LastModifiedOn.Value <> DateTime.MinValue) Then
 				parameterValue = x_edlloancostparameter.LastModifiedOn
 			Else
 				parameterValue = DBNull.Value

@@ -108,7 +108,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If x_edlloancosting.CreatedOn IsNot Nothing Then
+			If x_edlloancosting.CreatedOn IsNot Nothing AndAlso x_edlloancosting.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = x_edlloancosting.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -122,7 +122,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If x_edlloancosting.LastModifiedOn IsNot Nothing Then
+			If x_edlloancosting.LastModifiedOn IsNot Nothing AndAlso x_edlloancosting.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = x_edlloancosting.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

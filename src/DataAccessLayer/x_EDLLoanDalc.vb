@@ -101,7 +101,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("PMIId"), DbType.Int32, value)
 
-			If x_edlloan.ApplicationDate IsNot Nothing Then
+			If x_edlloan.ApplicationDate IsNot Nothing AndAlso x_edlloan.ApplicationDate.Value <> DateTime.MinValue Then
 				value = x_edlloan.ApplicationDate
 			Else
 				value = DBNull.Value
@@ -181,7 +181,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 
-			If x_edlloan.CreatedOn IsNot Nothing Then
+			If x_edlloan.CreatedOn IsNot Nothing AndAlso x_edlloan.CreatedOn.Value <> DateTime.MinValue Then
 				value = x_edlloan.CreatedOn
 			Else
 				value = DBNull.Value
@@ -197,7 +197,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 
-			If x_edlloan.LastModifiedOn IsNot Nothing Then
+			If x_edlloan.LastModifiedOn IsNot Nothing AndAlso x_edlloan.LastModifiedOn.Value <> DateTime.MinValue Then
 				value = x_edlloan.LastModifiedOn
 			Else
 				value = DBNull.Value

@@ -218,7 +218,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-			If x_edlloandetailcolumn.CreatedOn IsNot Nothing Then
+			If x_edlloandetailcolumn.CreatedOn IsNot Nothing AndAlso x_edlloandetailcolumn.CreatedOn.Value <> DateTime.MinValue Then
 				parameterValue = x_edlloandetailcolumn.CreatedOn
 			Else
 				parameterValue = DBNull.Value
@@ -232,7 +232,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-			If x_edlloandetailcolumn.LastModifiedOn IsNot Nothing Then
+			If x_edlloandetailcolumn.LastModifiedOn IsNot Nothing AndAlso x_edlloandetailcolumn.LastModifiedOn.Value <> DateTime.MinValue Then
 				parameterValue = x_edlloandetailcolumn.LastModifiedOn
 			Else
 				parameterValue = DBNull.Value

@@ -108,7 +108,7 @@ Public Class x_EDLLoanDetailDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If x_edlloandetail.CreatedOn IsNot Nothing Then
+        If x_edlloandetail.CreatedOn IsNot Nothing AndAlso x_edlloandetail.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = x_edlloandetail.CreatedOn
         Else
             paramValue = System.DBNull.Value
@@ -122,7 +122,7 @@ Public Class x_EDLLoanDetailDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If x_edlloandetail.LastModifiedOn IsNot Nothing Then
+        If x_edlloandetail.LastModifiedOn IsNot Nothing AndAlso x_edlloandetail.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = x_edlloandetail.LastModifiedOn
         Else
             paramValue = System.DBNull.Value

@@ -183,7 +183,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If Not x_edlloandetailrow.CreatedOn.HasValue Then
+            If Not x_edlloandetailrow.CreatedOn.HasValue OrElse x_edlloandetailrow.CreatedOn.Value = DateTime.MinValue Then
                 paramValue = DBNull.Value
             Else
                 paramValue = x_edlloandetailrow.CreatedOn
@@ -199,7 +199,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If Not x_edlloandetailrow.LastModifiedOn.HasValue Then
+            If Not x_edlloandetailrow.LastModifiedOn.HasValue OrElse x_edlloandetailrow.LastModifiedOn.Value = DateTime.MinValue Then
                 paramValue = DBNull.Value
             Else
                 paramValue = x_edlloandetailrow.LastModifiedOn

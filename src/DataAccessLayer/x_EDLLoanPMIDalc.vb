@@ -122,7 +122,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If(x_edlloanpmi.CreatedOn.HasValue) Then
+            If(x_edlloanpmi.CreatedOn.HasValue AndAlso x_edlloanpmi.CreatedOn.Value <> DateTime.MinValue) Then
                 paramValue = x_edlloanpmi.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -134,7 +134,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-            If(x_edlloanpmi.LastModifiedOn.HasValue) Then
+            If(x_edlloanpmi.LastModifiedOn.HasValue AndAlso x_edlloanpmi.LastModifiedOn.Value <> DateTime.MinValue) Then
                 paramValue = x_edlloanpmi.LastModifiedOn
             Else
                 paramValue = DBNull.Value

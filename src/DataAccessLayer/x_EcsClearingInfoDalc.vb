@@ -108,7 +108,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("Amount"), DbType.Decimal, paramValue)
 
-			If x_ecsclearinginfo.LotCreditDate.HasValue Then
+			If x_ecsclearinginfo.LotCreditDate.HasValue AndAlso x_ecsclearinginfo.LotCreditDate.Value <> DateTime.MinValue Then
 				paramValue = x_ecsclearinginfo.LotCreditDate
 			Else
 				paramValue = DBNull.Value
@@ -140,7 +140,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If x_ecsclearinginfo.CreatedOn.HasValue Then
+			If x_ecsclearinginfo.CreatedOn.HasValue AndAlso x_ecsclearinginfo.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = x_ecsclearinginfo.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -156,7 +156,7 @@ Namespace DataAccessLayer
 
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If x_ecsclearinginfo.LastModifiedOn.HasValue Then
+			If x_ecsclearinginfo.LastModifiedOn.HasValue AndAlso x_ecsclearinginfo.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = x_ecsclearinginfo.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

@@ -139,7 +139,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(command, db.BuildParameterName("IsDebitCredit"), DbType.Int32, paramValue)
 
-            If x_ecsmandate.TransactionDate IsNot Nothing Then
+            If x_ecsmandate.TransactionDate IsNot Nothing AndAlso x_ecsmandate.TransactionDate.Value <> DateTime.MinValue Then
                 paramValue = x_ecsmandate.TransactionDate
             Else
                 paramValue = DBNull.Value
@@ -174,14 +174,14 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(command, db.BuildParameterName("EcsCompanyId"), DbType.Int32, paramValue)
 
-            If x_ecsmandate.FromDate IsNot Nothing Then
+            If x_ecsmandate.FromDate IsNot Nothing AndAlso x_ecsmandate.FromDate.Value <> DateTime.MinValue Then
                 paramValue = x_ecsmandate.FromDate
             Else
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(command, db.BuildParameterName("FromDate"), DbType.DateTime, paramValue)
 
-            If x_ecsmandate.ToDate IsNot Nothing Then
+            If x_ecsmandate.ToDate IsNot Nothing AndAlso x_ecsmandate.ToDate.Value <> DateTime.MinValue Then
                 paramValue = x_ecsmandate.ToDate
             Else
                 paramValue = DBNull.Value
@@ -230,7 +230,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If x_ecsmandate.CreatedOn IsNot Nothing Then
+            If x_ecsmandate.CreatedOn IsNot Nothing AndAlso x_ecsmandate.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = x_ecsmandate.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -244,7 +244,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-            If x_ecsmandate.LastModifiedOn IsNot Nothing Then
+            If x_ecsmandate.LastModifiedOn IsNot Nothing AndAlso x_ecsmandate.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = x_ecsmandate.LastModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -166,7 +166,7 @@ Public Shared Sub Insert(ByVal x_ecsschedule As x_EcsSchedule, ByVal transaction
 
     db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, objectValue)
     
-    If x_ecsschedule.ExpectedDate IsNot Nothing   Then
+    If x_ecsschedule.ExpectedDate IsNot Nothing AndAlso x_ecsschedule.ExpectedDate.Value <> DateTime.MinValue   Then
     objectValue = x_ecsschedule.ExpectedDate
     Else
     objectValue = DBNull.Value
@@ -230,7 +230,7 @@ Public Shared Sub Insert(ByVal x_ecsschedule As x_EcsSchedule, ByVal transaction
 
     db.AddInParameter(dbCommand, db.BuildParameterName("Status"), DbType.String, objectValue)
     
-    If x_ecsschedule.StatusDate IsNot Nothing   Then
+    If x_ecsschedule.StatusDate IsNot Nothing AndAlso x_ecsschedule.StatusDate.Value <> DateTime.MinValue   Then
     objectValue = x_ecsschedule.StatusDate
     Else
     objectValue = DBNull.Value
@@ -262,7 +262,7 @@ Public Shared Sub Insert(ByVal x_ecsschedule As x_EcsSchedule, ByVal transaction
 
     db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
     
-    If x_ecsschedule.CreatedOn IsNot Nothing   Then
+    If x_ecsschedule.CreatedOn IsNot Nothing AndAlso x_ecsschedule.CreatedOn.Value <> DateTime.MinValue   Then
     objectValue = x_ecsschedule.CreatedOn
     Else
     objectValue = DBNull.Value
@@ -278,7 +278,7 @@ Public Shared Sub Insert(ByVal x_ecsschedule As x_EcsSchedule, ByVal transaction
 
     db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
     
-    If x_ecsschedule.LastModifiedOn IsNot Nothing   Then
+    If x_ecsschedule.LastModifiedOn IsNot Nothing AndAlso x_ecsschedule.LastModifiedOn.Value <> DateTime.MinValue   Then
     objectValue = x_ecsschedule.LastModifiedOn
     Else
     objectValue = DBNull.Value

@@ -113,7 +113,7 @@ Public Class x_EcsTransactionDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("EcsScheduleId"), DbType.Int32, paramValue)
 
-        If x_ecstransaction.EcsTransactionDate.HasValue Then
+        If x_ecstransaction.EcsTransactionDate.HasValue AndAlso x_ecstransaction.EcsTransactionDate.Value <> DateTime.MinValue Then
             paramValue = x_ecstransaction.EcsTransactionDate
         Else
             paramValue = DBNull.Value
@@ -177,7 +177,7 @@ Public Class x_EcsTransactionDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If x_ecstransaction.CreatedOn.HasValue Then
+        If x_ecstransaction.CreatedOn.HasValue AndAlso x_ecstransaction.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = x_ecstransaction.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -193,7 +193,7 @@ Public Class x_EcsTransactionDalc
 
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.String, paramValue)
 
-        If x_ecstransaction.LastModifiedOn.HasValue Then
+        If x_ecstransaction.LastModifiedOn.HasValue AndAlso x_ecstransaction.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = x_ecstransaction.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -78,7 +78,7 @@ Namespace DataAccessLayer
 
             '/// Create Parameters for the Insert command and Add the parameters.
             Dim dbParam_ExceptionDate As Object
-            If (x_exception.ExceptionDate.HasValue) Then
+            If (x_exception.ExceptionDate.HasValue AndAlso x_exception.ExceptionDate.Value <> DateTime.MinValue) Then
                 dbParam_ExceptionDate = x_exception.ExceptionDate
             Else
                 dbParam_ExceptionDate = System.DBNull.Value
@@ -106,7 +106,7 @@ Namespace DataAccessLayer
             End If
             currentDatabase.AddInParameter(dbCommand, currentDatabase.BuildParameterName("CreatedBy"), DbType.Int32, dbParam_CreatedBy)
             Dim dbParam_CreatedOn As Object
-            If (x_exception.CreatedOn.HasValue) Then
+            If (x_exception.CreatedOn.HasValue AndAlso x_exception.CreatedOn.Value <> DateTime.MinValue) Then
                 dbParam_CreatedOn = x_exception.CreatedOn
             Else
                 dbParam_CreatedOn = System.DBNull.Value
@@ -120,7 +120,7 @@ Namespace DataAccessLayer
             End If
             currentDatabase.AddInParameter(dbCommand, currentDatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, dbParam_LastModifiedBy)
             Dim dbParam_LastModifiedOn As Object
-            If (x_exception.LastModifiedOn.HasValue) Then
+            If (x_exception.LastModifiedOn.HasValue AndAlso x_exception.LastModifiedOn.Value <> DateTime.MinValue) Then
                 dbParam_LastModifiedOn = x_exception.LastModifiedOn
             Else
                 dbParam_LastModifiedOn = System.DBNull.Value

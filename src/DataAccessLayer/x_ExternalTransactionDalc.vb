@@ -190,7 +190,7 @@ Namespace DataAccessLayer
 				param = DBNull.Value
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("EnteredBy"), DbType.Int32, param)
-			If x_externaltransaction.EnteredOn.HasValue Then
+			If x_externaltransaction.EnteredOn.HasValue AndAlso x_externaltransaction.EnteredOn.Value <> DateTime.MinValue Then
 				param = x_externaltransaction.EnteredOn
 			Else
 				param = DBNull.Value
@@ -214,7 +214,7 @@ Namespace DataAccessLayer
 				param = DBNull.Value
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("TransactionId"), DbType.Int32, param)
-			If x_externaltransaction.TransactionDate.HasValue Then
+			If x_externaltransaction.TransactionDate.HasValue AndAlso x_externaltransaction.TransactionDate.Value <> DateTime.MinValue Then
 				param = x_externaltransaction.TransactionDate
 			Else
 				param = DBNull.Value
@@ -232,7 +232,7 @@ Namespace DataAccessLayer
 				param = DBNull.Value
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, param)
-			If x_externaltransaction.CreatedOn.HasValue Then
+			If x_externaltransaction.CreatedOn.HasValue AndAlso x_externaltransaction.CreatedOn.Value <> DateTime.MinValue Then
 				param = x_externaltransaction.CreatedOn
 			Else
 				param = DBNull.Value
@@ -244,7 +244,7 @@ Namespace DataAccessLayer
 				param = DBNull.Value
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
-			If x_externaltransaction.LastModifiedOn.HasValue Then
+			If x_externaltransaction.LastModifiedOn.HasValue AndAlso x_externaltransaction.LastModifiedOn.Value <> DateTime.MinValue Then
 				param = x_externaltransaction.LastModifiedOn
 			Else
 				param = DBNull.Value

@@ -102,7 +102,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("AccountHeadId"), DbType.Int32, tmpObj)
 
 
-			If x_fdinterestpostinghistory.FromDate  IsNot Nothing Then
+			If x_fdinterestpostinghistory.FromDate  IsNot Nothing AndAlso x_fdinterestpostinghistory.FromDate.Value <> DateTime.MinValue Then
 				tmpObj = x_fdinterestpostinghistory.FromDate
 			Else
 				tmpObj = (DBNull.Value)
@@ -111,7 +111,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, tmpObj)
 
 
-			If x_fdinterestpostinghistory.ToDate  IsNot Nothing Then
+			If x_fdinterestpostinghistory.ToDate  IsNot Nothing AndAlso x_fdinterestpostinghistory.ToDate.Value <> DateTime.MinValue Then
 				tmpObj = x_fdinterestpostinghistory.ToDate
 			Else
 				tmpObj = (DBNull.Value)
@@ -120,7 +120,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("ToDate"), DbType.DateTime, tmpObj)
 
 
-			If x_fdinterestpostinghistory.CalculationDate  IsNot Nothing Then
+			If x_fdinterestpostinghistory.CalculationDate  IsNot Nothing AndAlso x_fdinterestpostinghistory.CalculationDate.Value <> DateTime.MinValue Then
 				tmpObj = x_fdinterestpostinghistory.CalculationDate
 			Else
 				tmpObj = (DBNull.Value)
@@ -129,7 +129,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("CalculationDate"), DbType.DateTime, tmpObj)
 
 
-			If x_fdinterestpostinghistory.PostingDate  IsNot Nothing Then
+			If x_fdinterestpostinghistory.PostingDate  IsNot Nothing AndAlso x_fdinterestpostinghistory.PostingDate.Value <> DateTime.MinValue Then
 				tmpObj = x_fdinterestpostinghistory.PostingDate
 			Else
 				tmpObj = (DBNull.Value)
@@ -156,7 +156,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tmpObj)
 
 
-			If x_fdinterestpostinghistory.CreatedOn  IsNot Nothing Then
+			If x_fdinterestpostinghistory.CreatedOn  IsNot Nothing AndAlso x_fdinterestpostinghistory.CreatedOn.Value <> DateTime.MinValue Then
 				tmpObj = x_fdinterestpostinghistory.CreatedOn
 			Else
 				tmpObj = (DBNull.Value)
@@ -174,7 +174,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tmpObj)
 
 
-			If x_fdinterestpostinghistory.LastModifiedOn  IsNot Nothing Then
+			If x_fdinterestpostinghistory.LastModifiedOn  IsNot Nothing AndAlso x_fdinterestpostinghistory.LastModifiedOn.Value <> DateTime.MinValue Then
 				tmpObj = x_fdinterestpostinghistory.LastModifiedOn
 			Else
 				tmpObj = (DBNull.Value)

@@ -136,7 +136,7 @@ Namespace DataAccessLayer
 				End If
 				db.AddInParameter(sqlCommand, db.BuildParameterName("CertificateNumber"), DbType.Int32, value)
 			
-				If (x_fdtransfer.TransactionDate.HasValue()) Then
+				If (x_fdtransfer.TransactionDate.HasValue() AndAlso x_fdtransfer.TransactionDate.Value <> DateTime.MinValue) Then
 					value = x_fdtransfer.TransactionDate
 				Else
 					value = DBNull.Value
@@ -150,7 +150,7 @@ Namespace DataAccessLayer
 				End If
 				db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, value)
 			
-				If (x_fdtransfer.CreatedOn.HasValue()) Then
+				If (x_fdtransfer.CreatedOn.HasValue() AndAlso x_fdtransfer.CreatedOn.Value <> DateTime.MinValue) Then
 					value = x_fdtransfer.CreatedOn
 				Else
 					value = DBNull.Value
@@ -164,7 +164,7 @@ Namespace DataAccessLayer
 				End If
 				db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 			
-				If (x_fdtransfer.LastModifiedOn.HasValue()) Then
+				If (x_fdtransfer.LastModifiedOn.HasValue() AndAlso x_fdtransfer.LastModifiedOn.Value <> DateTime.MinValue) Then
 					value = x_fdtransfer.LastModifiedOn
 				Else
 					value = DBNull.Value

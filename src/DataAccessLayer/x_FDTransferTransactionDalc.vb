@@ -178,7 +178,7 @@ Public Class x_FDTransferTransactionDalc
 
     db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-    If x_fdtransfertransaction.CreatedOn.HasValue Then
+    If x_fdtransfertransaction.CreatedOn.HasValue AndAlso x_fdtransfertransaction.CreatedOn.Value <> DateTime.MinValue Then
       parameterValue = x_fdtransfertransaction.CreatedOn
     Else
       parameterValue = DBNull.Value
@@ -194,7 +194,7 @@ Public Class x_FDTransferTransactionDalc
 
     db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-    If x_fdtransfertransaction.LastModifiedOn.HasValue Then
+    If x_fdtransfertransaction.LastModifiedOn.HasValue AndAlso x_fdtransfertransaction.LastModifiedOn.Value <> DateTime.MinValue Then
       parameterValue = x_fdtransfertransaction.LastModifiedOn
     Else
       parameterValue = DBNull.Value

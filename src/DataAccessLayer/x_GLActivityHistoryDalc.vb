@@ -172,19 +172,19 @@ namespace DataAccessLayer
 				o = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("ActivityCode"), DbType.Int32, o)
-			If x_glactivityhistory.ActivityFromDate IsNot Nothing Then
+			If x_glactivityhistory.ActivityFromDate IsNot Nothing AndAlso x_glactivityhistory.ActivityFromDate.Value <> DateTime.MinValue Then
 				o = x_glactivityhistory.ActivityFromDate
 			Else
 				o = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("ActivityFromDate"), DbType.DateTime, o)
-			If x_glactivityhistory.ActivityUptoDate IsNot Nothing Then
+			If x_glactivityhistory.ActivityUptoDate IsNot Nothing AndAlso x_glactivityhistory.ActivityUptoDate.Value <> DateTime.MinValue Then
 				o = x_glactivityhistory.ActivityUptoDate
 			Else
 				o = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("ActivityUptoDate"), DbType.DateTime, o)
-			If x_glactivityhistory.ActivityDate IsNot Nothing Then
+			If x_glactivityhistory.ActivityDate IsNot Nothing AndAlso x_glactivityhistory.ActivityDate.Value <> DateTime.MinValue Then
 				o = x_glactivityhistory.ActivityDate
 			Else
 				o = DBNull.Value
@@ -196,7 +196,7 @@ namespace DataAccessLayer
 				o = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
-			If x_glactivityhistory.CreatedOn IsNot Nothing Then
+			If x_glactivityhistory.CreatedOn IsNot Nothing AndAlso x_glactivityhistory.CreatedOn.Value <> DateTime.MinValue Then
 				o = x_glactivityhistory.CreatedOn
 			Else
 				o = DBNull.Value
@@ -208,7 +208,7 @@ namespace DataAccessLayer
 				o = DBNull.Value
 			End If
 			db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
-			If x_glactivityhistory.LastModifiedOn IsNot Nothing Then
+			If x_glactivityhistory.LastModifiedOn IsNot Nothing AndAlso x_glactivityhistory.LastModifiedOn.Value <> DateTime.MinValue Then
 				o = x_glactivityhistory.LastModifiedOn
 			Else
 				o = DBNull.Value

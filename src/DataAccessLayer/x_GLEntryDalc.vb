@@ -62,7 +62,7 @@ Public Class x_GLEntryDalc
 		dbCommand = db.GetSqlStringCommand(sqlQuery.ToString())
 
 		Dim param As Object
-		If x_glentry.TransactionDate.HasValue Then
+		If x_glentry.TransactionDate.HasValue AndAlso x_glentry.TransactionDate.Value <> DateTime.MinValue Then
 			param = x_glentry.TransactionDate
 		Else
 			param = System.DBNull.Value
@@ -118,7 +118,7 @@ Public Class x_GLEntryDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), System.Data.DbType.Int32, param)
 
-		If x_glentry.CreatedOn.HasValue Then
+		If x_glentry.CreatedOn.HasValue AndAlso x_glentry.CreatedOn.Value <> DateTime.MinValue Then
 			param = x_glentry.CreatedOn
 		Else
 			param = System.DBNull.Value
@@ -132,7 +132,7 @@ Public Class x_GLEntryDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), System.Data.DbType.Int32, param)
 
-		If x_glentry.LastModifiedOn.HasValue Then
+		If x_glentry.LastModifiedOn.HasValue AndAlso x_glentry.LastModifiedOn.Value <> DateTime.MinValue Then
 			param = x_glentry.LastModifiedOn
 		Else
 			param = System.DBNull.Value

@@ -132,7 +132,7 @@ Public Class x_GlobalEcsMandateDalc
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("IsDebitCredit"), DbType.Int32, param)
-        If x_globalecsmandate.TransactionDate.HasValue Then
+        If x_globalecsmandate.TransactionDate.HasValue AndAlso x_globalecsmandate.TransactionDate.Value <> DateTime.MinValue Then
             param = x_globalecsmandate.TransactionDate
         Else
             param = DBNull.Value
@@ -180,13 +180,13 @@ Public Class x_GlobalEcsMandateDalc
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("EcsCompanyId"), DbType.Int32, param)
-        If x_globalecsmandate.FromDate.HasValue Then
+        If x_globalecsmandate.FromDate.HasValue AndAlso x_globalecsmandate.FromDate.Value <> DateTime.MinValue Then
             param = x_globalecsmandate.FromDate
         Else
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, param)
-        If x_globalecsmandate.ToDate.HasValue Then
+        If x_globalecsmandate.ToDate.HasValue AndAlso x_globalecsmandate.ToDate.Value <> DateTime.MinValue Then
             param = x_globalecsmandate.ToDate
         Else
             param = DBNull.Value
@@ -228,7 +228,7 @@ Public Class x_GlobalEcsMandateDalc
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
-        If x_globalecsmandate.CreatedOn.HasValue Then
+        If x_globalecsmandate.CreatedOn.HasValue AndAlso x_globalecsmandate.CreatedOn.Value <> DateTime.MinValue Then
             param = x_globalecsmandate.CreatedOn
         Else
             param = DBNull.Value
@@ -240,7 +240,7 @@ Public Class x_GlobalEcsMandateDalc
             param = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
-        If x_globalecsmandate.LastModifiedOn.HasValue Then
+        If x_globalecsmandate.LastModifiedOn.HasValue AndAlso x_globalecsmandate.LastModifiedOn.Value <> DateTime.MinValue Then
             param = x_globalecsmandate.LastModifiedOn
         Else
             param = DBNull.Value

@@ -166,7 +166,7 @@ Namespace DataAccessLayer
 				objValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, objValue)
-			If x_globalecsschedule.ExpectedDate IsNot Nothing Then
+			If x_globalecsschedule.ExpectedDate IsNot Nothing AndAlso x_globalecsschedule.ExpectedDate.Value <> DateTime.MinValue Then
 				objValue = x_globalecsschedule.ExpectedDate
 			Else
 				objValue = DBNull.Value
@@ -214,7 +214,7 @@ Namespace DataAccessLayer
 				objValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("Status"), DbType.String, objValue)
-			If x_globalecsschedule.StatusDate IsNot Nothing Then
+			If x_globalecsschedule.StatusDate IsNot Nothing AndAlso x_globalecsschedule.StatusDate.Value <> DateTime.MinValue Then
 				objValue = x_globalecsschedule.StatusDate
 			Else
 				objValue = DBNull.Value
@@ -244,7 +244,7 @@ Namespace DataAccessLayer
 				objValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
-			If x_globalecsschedule.CreatedOn IsNot Nothing Then
+			If x_globalecsschedule.CreatedOn IsNot Nothing AndAlso x_globalecsschedule.CreatedOn.Value <> DateTime.MinValue Then
 				objValue = x_globalecsschedule.CreatedOn
 			Else
 				objValue = DBNull.Value
@@ -256,7 +256,7 @@ Namespace DataAccessLayer
 				objValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
-			If x_globalecsschedule.LastModifiedOn IsNot Nothing Then
+			If x_globalecsschedule.LastModifiedOn IsNot Nothing AndAlso x_globalecsschedule.LastModifiedOn.Value <> DateTime.MinValue Then
 				objValue = x_globalecsschedule.LastModifiedOn
 			Else
 				objValue = DBNull.Value

@@ -138,7 +138,7 @@ Public Class x_GlobalEcsTransactionDalc
             parametervalue = DBNull.Value
         End If
         database.AddInParameter(command, database.BuildParameterName("SourceOrgElementId"), DbType.Int32, parametervalue)
-        If x_globalecstransaction.EcsTransactionDate IsNot Nothing Then
+        If x_globalecstransaction.EcsTransactionDate IsNot Nothing AndAlso x_globalecstransaction.EcsTransactionDate.Value <> DateTime.MinValue Then
             parametervalue = x_globalecstransaction.EcsTransactionDate
         Else
             parametervalue = DBNull.Value
@@ -186,7 +186,7 @@ Public Class x_GlobalEcsTransactionDalc
             parametervalue = DBNull.Value
         End If
         database.AddInParameter(command, database.BuildParameterName("CreatedBy"), DbType.Int32, parametervalue)
-        If x_globalecstransaction.CreatedOn IsNot Nothing Then
+        If x_globalecstransaction.CreatedOn IsNot Nothing AndAlso x_globalecstransaction.CreatedOn.Value <> DateTime.MinValue Then
             parametervalue = x_globalecstransaction.CreatedOn
         Else
             parametervalue = DBNull.Value
@@ -198,7 +198,7 @@ Public Class x_GlobalEcsTransactionDalc
             parametervalue = DBNull.Value
         End If
         database.AddInParameter(command, database.BuildParameterName("LastModifiedBy"), DbType.Int32, parametervalue)
-        If x_globalecstransaction.LastModifiedOn IsNot Nothing Then
+        If x_globalecstransaction.LastModifiedOn IsNot Nothing AndAlso x_globalecstransaction.LastModifiedOn.Value <> DateTime.MinValue Then
             parametervalue = x_globalecstransaction.LastModifiedOn
         Else
             parametervalue = DBNull.Value

@@ -113,7 +113,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LorryNumber"), DbType.Int32, paramValue)
 
-			If x_hundibilldetails.LRDate IsNot Nothing Then
+			If x_hundibilldetails.LRDate IsNot Nothing AndAlso x_hundibilldetails.LRDate.Value <> DateTime.MinValue Then
 				paramValue = x_hundibilldetails.LRDate
 			Else
 				paramValue = System.DBNull.Value
@@ -127,7 +127,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("InvoiceNumber"), DbType.Int32, paramValue)
 
-			If x_hundibilldetails.InvoiceDate IsNot Nothing Then
+			If x_hundibilldetails.InvoiceDate IsNot Nothing AndAlso x_hundibilldetails.InvoiceDate.Value <> DateTime.MinValue Then
 				paramValue = x_hundibilldetails.InvoiceDate
 			Else
 				paramValue = System.DBNull.Value
@@ -141,7 +141,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("OtherInfo"), DbType.String, paramValue)
 
-			If x_hundibilldetails.DueDate IsNot Nothing Then
+			If x_hundibilldetails.DueDate IsNot Nothing AndAlso x_hundibilldetails.DueDate.Value <> DateTime.MinValue Then
 				paramValue = x_hundibilldetails.DueDate
 			Else
 				paramValue = System.DBNull.Value
@@ -162,7 +162,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("InterestRate"), DbType.Decimal, paramValue)
 
-			If x_hundibilldetails.InterestChargedFromDate IsNot Nothing Then
+			If x_hundibilldetails.InterestChargedFromDate IsNot Nothing AndAlso x_hundibilldetails.InterestChargedFromDate.Value <> DateTime.MinValue Then
 				paramValue = x_hundibilldetails.InterestChargedFromDate
 			Else
 				paramValue = System.DBNull.Value
@@ -183,7 +183,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If x_hundibilldetails.CreatedOn IsNot Nothing Then
+			If x_hundibilldetails.CreatedOn IsNot Nothing AndAlso x_hundibilldetails.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = x_hundibilldetails.CreatedOn
 			Else
 				paramValue = System.DBNull.Value
@@ -197,7 +197,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If x_hundibilldetails.LastModifiedOn IsNot Nothing Then
+			If x_hundibilldetails.LastModifiedOn IsNot Nothing AndAlso x_hundibilldetails.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = x_hundibilldetails.LastModifiedOn
 			Else
 				paramValue = System.DBNull.Value

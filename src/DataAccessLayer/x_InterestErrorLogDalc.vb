@@ -101,7 +101,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, val_AccountId)
 
             Dim val_OnDate As Object
-            If x_interesterrorlog.OnDate.HasValue Then
+            If x_interesterrorlog.OnDate.HasValue AndAlso x_interesterrorlog.OnDate.Value <> DateTime.MinValue Then
                 val_OnDate = x_interesterrorlog.OnDate
             Else
                 val_OnDate = DBNull.Value
@@ -125,7 +125,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, val_CreatedBy)
 
             Dim val_CreatedOn As Object
-            If x_interesterrorlog.CreatedOn.HasValue Then
+            If x_interesterrorlog.CreatedOn.HasValue AndAlso x_interesterrorlog.CreatedOn.Value <> DateTime.MinValue Then
                 val_CreatedOn = x_interesterrorlog.CreatedOn
             Else
                 val_CreatedOn = DBNull.Value
@@ -141,7 +141,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val_LastModifiedBy)
 
             Dim val_LastModifiedOn As Object
-            If x_interesterrorlog.LastModifiedOn.HasValue Then
+            If x_interesterrorlog.LastModifiedOn.HasValue AndAlso x_interesterrorlog.LastModifiedOn.Value <> DateTime.MinValue Then
                 val_LastModifiedOn = x_interesterrorlog.LastModifiedOn
             Else
                 val_LastModifiedOn = DBNull.Value

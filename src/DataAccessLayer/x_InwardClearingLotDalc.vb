@@ -117,7 +117,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LotNumber"), DbType.Int32, param)
 
-            If x_inwardclearinglot.TransactionDate.HasValue Then
+            If x_inwardclearinglot.TransactionDate.HasValue AndAlso x_inwardclearinglot.TransactionDate.Value <> DateTime.MinValue Then
                 param = x_inwardclearinglot.TransactionDate
             Else
                 param = DBNull.Value
@@ -173,7 +173,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("InstrumentNumber"), DbType.String, param)
 
-            If x_inwardclearinglot.InstrumentDate.HasValue Then
+            If x_inwardclearinglot.InstrumentDate.HasValue AndAlso x_inwardclearinglot.InstrumentDate.Value <> DateTime.MinValue Then
                 param = x_inwardclearinglot.InstrumentDate
             Else
                 param = DBNull.Value
@@ -194,7 +194,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-            If x_inwardclearinglot.CreatedOn.HasValue Then
+            If x_inwardclearinglot.CreatedOn.HasValue AndAlso x_inwardclearinglot.CreatedOn.Value <> DateTime.MinValue Then
                 param = x_inwardclearinglot.CreatedOn
             Else
                 param = DBNull.Value
@@ -208,7 +208,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-            If x_inwardclearinglot.LastModifiedOn.HasValue Then
+            If x_inwardclearinglot.LastModifiedOn.HasValue AndAlso x_inwardclearinglot.LastModifiedOn.Value <> DateTime.MinValue Then
                 param = x_inwardclearinglot.LastModifiedOn
             Else
                 param = DBNull.Value

@@ -107,7 +107,7 @@ Public Class x_InwardReturnTransactionDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("InstrumentNumber"), DbType.String, o)
 
-        If x_inwardreturntransaction.InstrumentDate.HasValue = True Then
+        If x_inwardreturntransaction.InstrumentDate.HasValue = True AndAlso x_inwardreturntransaction.InstrumentDate.Value <> DateTime.MinValue Then
             o = x_inwardreturntransaction.InstrumentDate
         Else
             o = DBNull.Value
@@ -156,7 +156,7 @@ Public Class x_InwardReturnTransactionDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, o)
 
-        If x_inwardreturntransaction.CreatedOn.HasValue = True Then
+        If x_inwardreturntransaction.CreatedOn.HasValue = True AndAlso x_inwardreturntransaction.CreatedOn.Value <> DateTime.MinValue Then
             o = x_inwardreturntransaction.CreatedOn
         Else
             o = DBNull.Value
@@ -170,7 +170,7 @@ Public Class x_InwardReturnTransactionDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, o)
 
-        If x_inwardreturntransaction.LastModifiedOn.HasValue = True Then
+        If x_inwardreturntransaction.LastModifiedOn.HasValue = True AndAlso x_inwardreturntransaction.LastModifiedOn.Value <> DateTime.MinValue Then
             o = x_inwardreturntransaction.LastModifiedOn
         Else
             o = DBNull.Value
@@ -191,7 +191,7 @@ Public Class x_InwardReturnTransactionDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("TransactionId"), DbType.Int32, o)
 
-        If x_inwardreturntransaction.TransactionDate.HasValue = True Then
+        If x_inwardreturntransaction.TransactionDate.HasValue = True AndAlso x_inwardreturntransaction.TransactionDate.Value <> DateTime.MinValue Then
             o = x_inwardreturntransaction.TransactionDate
         Else
             o = DBNull.Value

@@ -118,7 +118,7 @@ Namespace DataAccessLayer
 
       db.AddInParameter(dbCommand, db.BuildParameterName("AgentClientId"), System.Data.DbType.Int32, objectValue)
 
-      If (x_ledgeragentclient.TransactionDate.HasValue) Then
+      If (x_ledgeragentclient.TransactionDate.HasValue AndAlso x_ledgeragentclient.TransactionDate.Value <> DateTime.MinValue) Then
 
         objectValue = x_ledgeragentclient.TransactionDate
 
@@ -202,7 +202,7 @@ Namespace DataAccessLayer
 
       db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), System.Data.DbType.Int32, objectValue)
 
-      If (x_ledgeragentclient.CreatedOn.HasValue) Then
+      If (x_ledgeragentclient.CreatedOn.HasValue AndAlso x_ledgeragentclient.CreatedOn.Value <> DateTime.MinValue) Then
 
         objectValue = x_ledgeragentclient.CreatedOn
 
@@ -226,7 +226,7 @@ Namespace DataAccessLayer
 
       db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), System.Data.DbType.Int32, objectValue)
 
-      If (x_ledgeragentclient.LastModifiedOn.HasValue) Then
+      If (x_ledgeragentclient.LastModifiedOn.HasValue AndAlso x_ledgeragentclient.LastModifiedOn.Value <> DateTime.MinValue) Then
 
         objectValue = x_ledgeragentclient.LastModifiedOn
 

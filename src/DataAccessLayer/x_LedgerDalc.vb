@@ -192,7 +192,7 @@ Namespace DataAccessLayer
             End If
             dbSCF.AddInParameter(dbCommand, dbSCF.BuildParameterName("ContraTransactionNumber"), DbType.Int32, objValue)
 
-            If x_ledger.TransactionDate IsNot Nothing Then
+            If x_ledger.TransactionDate IsNot Nothing AndAlso x_ledger.TransactionDate.Value <> DateTime.MinValue Then
                 objValue = x_ledger.TransactionDate
             Else
                 objValue = System.DBNull.Value
@@ -234,7 +234,7 @@ Namespace DataAccessLayer
             End If
             dbSCF.AddInParameter(dbCommand, dbSCF.BuildParameterName("ChequeNumber"), DbType.String, objValue)
 
-            If x_ledger.ChequeDate IsNot Nothing Then
+            If x_ledger.ChequeDate IsNot Nothing AndAlso x_ledger.ChequeDate.Value <> DateTime.MinValue Then
                 objValue = x_ledger.ChequeDate
             Else
                 objValue = System.DBNull.Value
@@ -318,7 +318,7 @@ Namespace DataAccessLayer
             End If
             dbSCF.AddInParameter(dbCommand, dbSCF.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
 
-            If x_ledger.CreatedOn IsNot Nothing Then
+            If x_ledger.CreatedOn IsNot Nothing AndAlso x_ledger.CreatedOn.Value <> DateTime.MinValue Then
                 objValue = x_ledger.CreatedOn
             Else
                 objValue = System.DBNull.Value
@@ -332,7 +332,7 @@ Namespace DataAccessLayer
             End If
             dbSCF.AddInParameter(dbCommand, dbSCF.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
 
-            If x_ledger.LastModifiedOn IsNot Nothing Then
+            If x_ledger.LastModifiedOn IsNot Nothing AndAlso x_ledger.LastModifiedOn.Value <> DateTime.MinValue Then
                 objValue = x_ledger.LastModifiedOn
             Else
                 objValue = System.DBNull.Value

@@ -147,7 +147,7 @@ Public Class x_LitigationDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("Amount"), DbType.Decimal, paramValue)
 
-        If x_litigation.ClosedOn IsNot Nothing Then
+        If x_litigation.ClosedOn IsNot Nothing AndAlso x_litigation.ClosedOn.Value <> DateTime.MinValue Then
             paramValue = x_litigation.ClosedOn
         Else
             paramValue = DBNull.Value
@@ -175,7 +175,7 @@ Public Class x_LitigationDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If x_litigation.CreatedOn IsNot Nothing Then
+        If x_litigation.CreatedOn IsNot Nothing AndAlso x_litigation.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = x_litigation.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -189,7 +189,7 @@ Public Class x_LitigationDalc
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If x_litigation.LastModifiedOn IsNot Nothing Then
+        If x_litigation.LastModifiedOn IsNot Nothing AndAlso x_litigation.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = x_litigation.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -76,7 +76,7 @@ Namespace DataAccessLayer
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("CaseSuitId"), DbType.Int32, __CaseSuitId)
 
 			Dim __HearingDate As Object
-			If x_litigationhearing.HearingDate.HasValue Then
+			If x_litigationhearing.HearingDate.HasValue AndAlso x_litigationhearing.HearingDate.Value <> DateTime.MinValue Then
 			   __HearingDate = x_litigationhearing.HearingDate
 			Else
 			   __HearingDate = DBNull.Value
@@ -92,7 +92,7 @@ Namespace DataAccessLayer
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("Remarks"), DbType.String, __Remarks)
 
 			Dim __NextHearingDate As Object
-			If x_litigationhearing.NextHearingDate.HasValue Then
+			If x_litigationhearing.NextHearingDate.HasValue AndAlso x_litigationhearing.NextHearingDate.Value <> DateTime.MinValue Then
 			   __NextHearingDate = x_litigationhearing.NextHearingDate
 			Else
 			   __NextHearingDate = DBNull.Value
@@ -108,7 +108,7 @@ Namespace DataAccessLayer
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("CreatedBy"), DbType.Int32, __CreatedBy)
 
 			Dim __CreatedOn As Object
-			If x_litigationhearing.CreatedOn.HasValue Then
+			If x_litigationhearing.CreatedOn.HasValue AndAlso x_litigationhearing.CreatedOn.Value <> DateTime.MinValue Then
 			   __CreatedOn = x_litigationhearing.CreatedOn
 			Else
 			   __CreatedOn = DBNull.Value
@@ -124,7 +124,7 @@ Namespace DataAccessLayer
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("LastModifiedBy"), DbType.Int32, __LastModifiedBy)
 
 			Dim __LastModifiedOn As Object
-			If x_litigationhearing.LastModifiedOn.HasValue Then
+			If x_litigationhearing.LastModifiedOn.HasValue AndAlso x_litigationhearing.LastModifiedOn.Value <> DateTime.MinValue Then
 			   __LastModifiedOn = x_litigationhearing.LastModifiedOn
 			Else
 			   __LastModifiedOn = DBNull.Value

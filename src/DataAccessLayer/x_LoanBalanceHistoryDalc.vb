@@ -99,7 +99,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("Balance"), DbType.Decimal, keyValue)
 
-            If (x_loanbalancehistory.BalanceDate.HasValue) Then
+            If (x_loanbalancehistory.BalanceDate.HasValue AndAlso x_loanbalancehistory.BalanceDate.Value <> DateTime.MinValue) Then
                 keyValue = x_loanbalancehistory.BalanceDate
             Else
                 keyValue = DBNull.Value
@@ -127,7 +127,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("createdby"), DbType.Int32, keyValue)
 
-            If (x_loanbalancehistory.createdon.HasValue) Then
+            If (x_loanbalancehistory.createdon.HasValue AndAlso x_loanbalancehistory.createdon.Value <> DateTime.MinValue) Then
                 keyValue = x_loanbalancehistory.createdon
             Else
                 keyValue = DBNull.Value
@@ -141,7 +141,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, keyValue)
 
-            If (x_loanbalancehistory.LastModifiedOn.HasValue) Then
+            If (x_loanbalancehistory.LastModifiedOn.HasValue AndAlso x_loanbalancehistory.LastModifiedOn.Value <> DateTime.MinValue) Then
                 keyValue = x_loanbalancehistory.LastModifiedOn
             Else
                 keyValue = DBNull.Value

@@ -159,7 +159,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-			If x_loosechequedetail.CreatedOn IsNot Nothing Then
+			If x_loosechequedetail.CreatedOn IsNot Nothing AndAlso x_loosechequedetail.CreatedOn.Value <> DateTime.MinValue Then
 				paramValue = x_loosechequedetail.CreatedOn
 			Else
 				paramValue = DBNull.Value
@@ -173,7 +173,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-			If x_loosechequedetail.LastModifiedOn IsNot Nothing Then
+			If x_loosechequedetail.LastModifiedOn IsNot Nothing AndAlso x_loosechequedetail.LastModifiedOn.Value <> DateTime.MinValue Then
 				paramValue = x_loosechequedetail.LastModifiedOn
 			Else
 				paramValue = DBNull.Value

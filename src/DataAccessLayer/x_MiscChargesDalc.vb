@@ -179,21 +179,21 @@ Public Class x_MiscChargesDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("ContraAccountHeadId"), DbType.Int32, objectValue)
 
-        If x_misccharges.OnDate.HasValue Then
+        If x_misccharges.OnDate.HasValue AndAlso x_misccharges.OnDate.Value <> DateTime.MinValue Then
             objectValue = x_misccharges.OnDate
         Else
             objectValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("OnDate"), DbType.DateTime, objectValue)
 
-        If x_misccharges.FromDate.HasValue Then
+        If x_misccharges.FromDate.HasValue AndAlso x_misccharges.FromDate.Value <> DateTime.MinValue Then
             objectValue = x_misccharges.FromDate
         Else
             objectValue = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, objectValue)
 
-        If x_misccharges.ToDate.HasValue Then
+        If x_misccharges.ToDate.HasValue AndAlso x_misccharges.ToDate.Value <> DateTime.MinValue Then
             objectValue = x_misccharges.ToDate
         Else
             objectValue = DBNull.Value
@@ -235,7 +235,7 @@ Public Class x_MiscChargesDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-        If x_misccharges.CreatedOn.HasValue Then
+        If x_misccharges.CreatedOn.HasValue AndAlso x_misccharges.CreatedOn.Value <> DateTime.MinValue Then
             objectValue = x_misccharges.CreatedOn
         Else
             objectValue = DBNull.Value
@@ -249,7 +249,7 @@ Public Class x_MiscChargesDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-        If x_misccharges.LastModifiedOn.HasValue Then
+        If x_misccharges.LastModifiedOn.HasValue AndAlso x_misccharges.LastModifiedOn.Value <> DateTime.MinValue Then
             objectValue = x_misccharges.LastModifiedOn
         Else
             objectValue = DBNull.Value

@@ -132,7 +132,7 @@ Namespace DataAccessLayer
 			End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-			If (x_miscchargesdetail.CreatedOn.HasValue) Then
+			If (x_miscchargesdetail.CreatedOn.HasValue AndAlso x_miscchargesdetail.CreatedOn.Value <> DateTime.MinValue) Then
 				param = x_miscchargesdetail.CreatedOn
 			Else
 				param = DBNull.Value
@@ -146,7 +146,7 @@ Namespace DataAccessLayer
 			End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-			If (x_miscchargesdetail.LastModifiedOn.HasValue) Then
+			If (x_miscchargesdetail.LastModifiedOn.HasValue AndAlso x_miscchargesdetail.LastModifiedOn.Value <> DateTime.MinValue) Then
 				param = x_miscchargesdetail.LastModifiedOn
 			Else
 				param = DBNull.Value

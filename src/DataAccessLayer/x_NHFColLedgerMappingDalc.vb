@@ -115,7 +115,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, columnValue)
 
-            If x_nhfcolledgermapping.CreatedOn.HasValue Then
+            If x_nhfcolledgermapping.CreatedOn.HasValue AndAlso x_nhfcolledgermapping.CreatedOn.Value <> DateTime.MinValue Then
                 columnValue = x_nhfcolledgermapping.CreatedOn
             Else
                 columnValue = DBNull.Value
@@ -131,7 +131,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, columnValue)
 
-            If x_nhfcolledgermapping.LastModifiedOn.HasValue Then
+            If x_nhfcolledgermapping.LastModifiedOn.HasValue AndAlso x_nhfcolledgermapping.LastModifiedOn.Value <> DateTime.MinValue Then
                 columnValue = x_nhfcolledgermapping.LastModifiedOn
             Else
                 columnValue = DBNull.Value

@@ -134,7 +134,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCommand, db.BuildParameterName("BatchNumber"), DbType.String, paramValue)
       
-       If x_nhfcollection.SheetDate IsNot Nothing Then
+       If x_nhfcollection.SheetDate IsNot Nothing AndAlso x_nhfcollection.SheetDate.Value <> DateTime.MinValue Then
        paramValue = x_nhfcollection.SheetDate
       Else
        paramValue = DBNull.Value
@@ -155,7 +155,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCommand, db.BuildParameterName("NoOfMonths"), DbType.Int32, paramValue)
       
-       If x_nhfcollection.ValueDate IsNot Nothing Then
+       If x_nhfcollection.ValueDate IsNot Nothing AndAlso x_nhfcollection.ValueDate.Value <> DateTime.MinValue Then
        paramValue = x_nhfcollection.ValueDate
       Else
        paramValue = DBNull.Value
@@ -176,7 +176,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
       
-       If x_nhfcollection.CreatedOn IsNot Nothing Then
+       If x_nhfcollection.CreatedOn IsNot Nothing AndAlso x_nhfcollection.CreatedOn.Value <> DateTime.MinValue Then
        paramValue = x_nhfcollection.CreatedOn
       Else
        paramValue = DBNull.Value
@@ -190,7 +190,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
       
-       If x_nhfcollection.LastModifiedOn IsNot Nothing Then
+       If x_nhfcollection.LastModifiedOn IsNot Nothing AndAlso x_nhfcollection.LastModifiedOn.Value <> DateTime.MinValue Then
        paramValue = x_nhfcollection.LastModifiedOn
       Else
        paramValue = DBNull.Value

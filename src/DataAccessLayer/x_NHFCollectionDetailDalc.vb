@@ -112,7 +112,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempValue)
 			
-			If x_nhfcollectiondetail.CreatedOn.HasValue Then
+			If x_nhfcollectiondetail.CreatedOn.HasValue AndAlso x_nhfcollectiondetail.CreatedOn.Value <> DateTime.MinValue Then
 			  tempValue = x_nhfcollectiondetail.CreatedOn
 			Else
 				tempValue = DBNull.Value
@@ -126,7 +126,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempValue)
 			
-			If x_nhfcollectiondetail.LastModifiedOn.HasValue Then
+			If x_nhfcollectiondetail.LastModifiedOn.HasValue AndAlso x_nhfcollectiondetail.LastModifiedOn.Value <> DateTime.MinValue Then
 			  tempValue = x_nhfcollectiondetail.LastModifiedOn
 			Else
 				tempValue = DBNull.Value

@@ -145,7 +145,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
 
-            If x_nhfdatafilelog.CreatedOn IsNot Nothing Then
+            If x_nhfdatafilelog.CreatedOn IsNot Nothing AndAlso x_nhfdatafilelog.CreatedOn.Value <> DateTime.MinValue Then
                 parameterValue = x_nhfdatafilelog.CreatedOn
             Else
                 parameterValue = DBNull.Value
@@ -159,7 +159,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
 
-            If x_nhfdatafilelog.LastModifiedOn IsNot Nothing Then
+            If x_nhfdatafilelog.LastModifiedOn IsNot Nothing AndAlso x_nhfdatafilelog.LastModifiedOn.Value <> DateTime.MinValue Then
                 parameterValue = x_nhfdatafilelog.LastModifiedOn
             Else
                 parameterValue = DBNull.Value

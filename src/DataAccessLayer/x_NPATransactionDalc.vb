@@ -98,7 +98,7 @@ Namespace DataAccessLayer
 			Db.AddInParameter(dbCommand, Db.BuildParameterName("AccountId"), DbType.Int32, tempAccountId)
 
 			Dim tempNPACalculationDate As Object = Nothing
-			If x_npatransaction.NPACalculationDate.HasValue Then
+			If x_npatransaction.NPACalculationDate.HasValue AndAlso x_npatransaction.NPACalculationDate.Value <> DateTime.MinValue Then
 				tempNPACalculationDate = x_npatransaction.NPACalculationDate
 			Else
 				tempNPACalculationDate = DBNull.Value
@@ -114,7 +114,7 @@ Namespace DataAccessLayer
 			Db.AddInParameter(dbCommand, Db.BuildParameterName("NoOfInstallmentsOverdue"), DbType.Int32, tempNoOfInstallmentsOverdue)
 
 			Dim tempDefaultDate As Object = Nothing
-			If x_npatransaction.DefaultDate.HasValue Then
+			If x_npatransaction.DefaultDate.HasValue AndAlso x_npatransaction.DefaultDate.Value <> DateTime.MinValue Then
 				tempDefaultDate = x_npatransaction.DefaultDate
 			Else
 				tempDefaultDate = DBNull.Value
@@ -170,7 +170,7 @@ Namespace DataAccessLayer
 			Db.AddInParameter(dbCommand, Db.BuildParameterName("CreatedBy"), DbType.Int32, tempCreatedBy)
 
 			Dim tempCreatedOn As Object = Nothing
-			If x_npatransaction.CreatedOn.HasValue Then
+			If x_npatransaction.CreatedOn.HasValue AndAlso x_npatransaction.CreatedOn.Value <> DateTime.MinValue Then
 				tempCreatedOn = x_npatransaction.CreatedOn
 			Else
 				tempCreatedOn = DBNull.Value
@@ -186,7 +186,7 @@ Namespace DataAccessLayer
 			Db.AddInParameter(dbCommand, Db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempLastModifiedBy)
 
 			Dim tempLastModifiedOn As Object = Nothing
-			If x_npatransaction.LastModifiedOn.HasValue Then
+			If x_npatransaction.LastModifiedOn.HasValue AndAlso x_npatransaction.LastModifiedOn.Value <> DateTime.MinValue Then
 				tempLastModifiedOn = x_npatransaction.LastModifiedOn
 			Else
 				tempLastModifiedOn = DBNull.Value

@@ -148,7 +148,7 @@ Namespace DataAccessLayer
             End If
 
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If x_noticelettertemplate.CreatedOn IsNot Nothing Then
+            If x_noticelettertemplate.CreatedOn IsNot Nothing AndAlso x_noticelettertemplate.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = x_noticelettertemplate.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -162,7 +162,7 @@ Namespace DataAccessLayer
             End If
 
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-            If x_noticelettertemplate.LastModifiedOn IsNot Nothing Then
+            If x_noticelettertemplate.LastModifiedOn IsNot Nothing AndAlso x_noticelettertemplate.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = x_noticelettertemplate.LastModifiedOn
             Else
                 paramValue = DBNull.Value

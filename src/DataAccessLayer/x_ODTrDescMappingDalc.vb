@@ -115,7 +115,7 @@ Public Class x_ODTrDescMappingDalc
         End If
         _db.AddInParameter(cmd, _db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-        If x_odtrdescmapping.CreatedOn.HasValue Then
+        If x_odtrdescmapping.CreatedOn.HasValue AndAlso x_odtrdescmapping.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = x_odtrdescmapping.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -129,7 +129,7 @@ Public Class x_ODTrDescMappingDalc
         End If
         _db.AddInParameter(cmd, _db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
-        If x_odtrdescmapping.LastModifiedOn.HasValue Then
+        If x_odtrdescmapping.LastModifiedOn.HasValue AndAlso x_odtrdescmapping.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = x_odtrdescmapping.LastModifiedOn
         Else
             paramValue = DBNull.Value

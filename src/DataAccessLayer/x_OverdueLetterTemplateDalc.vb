@@ -79,7 +79,7 @@ Namespace DataAccessLayer
 				objecttobeinsert = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objecttobeinsert)
-			If Not (x_overduelettertemplate.CreatedOn Is Nothing) Then
+			If Not (x_overduelettertemplate.CreatedOn Is Nothing) AndAlso x_overduelettertemplate.CreatedOn.Value <> DateTime.MinValue Then
 				objecttobeinsert = x_overduelettertemplate.CreatedOn
 			Else
 				objecttobeinsert = DBNull.Value
@@ -91,7 +91,7 @@ Namespace DataAccessLayer
 				objecttobeinsert = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objecttobeinsert)
-			If Not (x_overduelettertemplate.LastModifiedOn Is Nothing) Then
+			If Not (x_overduelettertemplate.LastModifiedOn Is Nothing) AndAlso x_overduelettertemplate.LastModifiedOn.Value <> DateTime.MinValue Then
 				objecttobeinsert = x_overduelettertemplate.LastModifiedOn
 			Else
 				objecttobeinsert = DBNull.Value

@@ -93,14 +93,14 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("OrgElementId"), DbType.Int32, param)
 
-			If x_plr.FromDate.HasValue Then
+			If x_plr.FromDate.HasValue AndAlso x_plr.FromDate.Value <> DateTime.MinValue Then
 				param = x_plr.FromDate
 			Else
 				param = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, param)
 
-			If x_plr.ToDate.HasValue Then
+			If x_plr.ToDate.HasValue AndAlso x_plr.ToDate.Value <> DateTime.MinValue Then
 				param = x_plr.ToDate
 			Else
 				param = DBNull.Value
@@ -135,7 +135,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, param)
 
-			If x_plr.CreatedOn.HasValue Then
+			If x_plr.CreatedOn.HasValue AndAlso x_plr.CreatedOn.Value <> DateTime.MinValue Then
 				param = x_plr.CreatedOn
 			Else
 				param = DBNull.Value
@@ -149,7 +149,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, param)
 
-			If x_plr.LastModifiedOn.HasValue Then
+			If x_plr.LastModifiedOn.HasValue AndAlso x_plr.LastModifiedOn.Value <> DateTime.MinValue Then
 				param = x_plr.LastModifiedOn
 			Else
 				param = DBNull.Value

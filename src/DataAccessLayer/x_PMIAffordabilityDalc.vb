@@ -178,7 +178,7 @@ Public Class x_PMIAffordabilityDalc
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, DBNull.Value)
 		End If
 		'CreatedOn
-		If x_pmiaffordability.CreatedOn.HasValue Then
+		If x_pmiaffordability.CreatedOn.HasValue AndAlso x_pmiaffordability.CreatedOn.Value <> DateTime.MinValue Then
 			db.AddInParameter(command, db.BuildParameterName("CreatedOn"), DbType.DateTime, x_pmiaffordability.CreatedOn)
 		Else
 			db.AddInParameter(command, db.BuildParameterName("CreatedOn"), DbType.DateTime, DBNull.Value)
@@ -190,7 +190,7 @@ Public Class x_PMIAffordabilityDalc
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, DBNull.Value)
 		End If
 		'LastModifiedOn
-		If x_pmiaffordability.LastModifiedOn.HasValue Then
+		If x_pmiaffordability.LastModifiedOn.HasValue AndAlso x_pmiaffordability.LastModifiedOn.Value <> DateTime.MinValue Then
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, x_pmiaffordability.LastModifiedOn)
 		Else
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, DBNull.Value)

@@ -148,7 +148,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("EDLId"), DbType.Int32, value)
 			
-			If x_pmibatch.ApplicationDate IsNot Nothing Then
+			If x_pmibatch.ApplicationDate IsNot Nothing AndAlso x_pmibatch.ApplicationDate.Value <> DateTime.MinValue Then
 				value = x_pmibatch.ApplicationDate			
 			Else
 				value = DBNull.Value
@@ -183,7 +183,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("CreatedBy"), DbType.Int32, value)
 			
-			If x_pmibatch.CreatedOn IsNot Nothing Then
+			If x_pmibatch.CreatedOn IsNot Nothing AndAlso x_pmibatch.CreatedOn.Value <> DateTime.MinValue Then
 				value = x_pmibatch.CreatedOn			
 			Else
 				value = DBNull.Value
@@ -197,7 +197,7 @@ Namespace DataAccessLayer
 			End If
 			database.AddInParameter(cmd, database.BuildParameterName("LastModifiedBy"), DbType.Int32, value)
 			
-			If x_pmibatch.LastModifiedOn IsNot Nothing Then
+			If x_pmibatch.LastModifiedOn IsNot Nothing AndAlso x_pmibatch.LastModifiedOn.Value <> DateTime.MinValue Then
 				value = x_pmibatch.LastModifiedOn			
 			Else
 				value = DBNull.Value

@@ -88,7 +88,7 @@ Public Class x_PayOrderStopPaymentDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("DemandDraftPayOrderInstrumentId"), DbType.Int32, paramValue)
-        If x_payorderstoppayment.StopPaymentDate.HasValue Then
+        If x_payorderstoppayment.StopPaymentDate.HasValue AndAlso x_payorderstoppayment.StopPaymentDate.Value <> DateTime.MinValue Then
             paramValue = x_payorderstoppayment.StopPaymentDate
         Else
             paramValue = DBNull.Value
@@ -106,7 +106,7 @@ Public Class x_PayOrderStopPaymentDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("StopPaymentPassedBy"), DbType.Int32, paramValue)
-        If x_payorderstoppayment.ReleasePaymentDate.HasValue Then
+        If x_payorderstoppayment.ReleasePaymentDate.HasValue AndAlso x_payorderstoppayment.ReleasePaymentDate.Value <> DateTime.MinValue Then
             paramValue = x_payorderstoppayment.ReleasePaymentDate
         Else
             paramValue = DBNull.Value
@@ -136,7 +136,7 @@ Public Class x_PayOrderStopPaymentDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-        If x_payorderstoppayment.CreatedOn.HasValue Then
+        If x_payorderstoppayment.CreatedOn.HasValue AndAlso x_payorderstoppayment.CreatedOn.Value <> DateTime.MinValue Then
             paramValue = x_payorderstoppayment.CreatedOn
         Else
             paramValue = DBNull.Value
@@ -148,7 +148,7 @@ Public Class x_PayOrderStopPaymentDalc
             paramValue = DBNull.Value
         End If
         db.AddInParameter(sqlCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-        If x_payorderstoppayment.LastModifiedOn.HasValue Then
+        If x_payorderstoppayment.LastModifiedOn.HasValue AndAlso x_payorderstoppayment.LastModifiedOn.Value <> DateTime.MinValue Then
             paramValue = x_payorderstoppayment.LastModifiedOn
         Else
             paramValue = DBNull.Value

@@ -73,13 +73,13 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("AccountHeadId"), DbType.Int32, param)
-            If x_rdintcalhistory.ToDate IsNot Nothing Then
+            If x_rdintcalhistory.ToDate IsNot Nothing AndAlso x_rdintcalhistory.ToDate.Value <> DateTime.MinValue Then
                 param = x_rdintcalhistory.ToDate
             Else
                 param = DBNull.Value
             End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("ToDate"), DbType.DateTime, param)
-            If x_rdintcalhistory.CalculationDate IsNot Nothing Then
+            If x_rdintcalhistory.CalculationDate IsNot Nothing AndAlso x_rdintcalhistory.CalculationDate.Value <> DateTime.MinValue Then
                 param = x_rdintcalhistory.CalculationDate
             Else
                 param = DBNull.Value
@@ -97,7 +97,7 @@ Namespace DataAccessLayer
                 param = DBNull.Value
             End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("PostingType"), DbType.String, param)
-            If x_rdintcalhistory.PostDate IsNot Nothing Then
+            If x_rdintcalhistory.PostDate IsNot Nothing AndAlso x_rdintcalhistory.PostDate.Value <> DateTime.MinValue Then
                 param = x_rdintcalhistory.PostDate
             Else
                 param = DBNull.Value

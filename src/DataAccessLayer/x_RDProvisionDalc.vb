@@ -96,7 +96,7 @@ Public Class x_RDProvisionDalc
     End If
     db.AddInParameter(cmd, db.BuildParameterName("Interest"), DbType.Decimal, val)
 
-    If x_rdprovision.ToDate.HasValue Then
+    If x_rdprovision.ToDate.HasValue AndAlso x_rdprovision.ToDate.Value <> DateTime.MinValue Then
       val = x_rdprovision.ToDate
     Else
       val = System.DBNull.Value

@@ -141,7 +141,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommandWrapper, db.BuildParameterName("Interest"), DbType.Decimal, objInterest)
 			Dim objToDate As Object
-			If x_rdprovision_reconsidered.ToDate.HasValue Then
+			If x_rdprovision_reconsidered.ToDate.HasValue AndAlso x_rdprovision_reconsidered.ToDate.Value <> DateTime.MinValue Then
 				objToDate = x_rdprovision_reconsidered.ToDate
 			Else 
 				objToDate = DBNull.Value
@@ -176,7 +176,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommandWrapper, db.BuildParameterName("CreatedBy"), DbType.Int32, objCreatedBy)
 			Dim objCreatedOn As Object
-			If x_rdprovision_reconsidered.CreatedOn.HasValue Then
+			If x_rdprovision_reconsidered.CreatedOn.HasValue AndAlso x_rdprovision_reconsidered.CreatedOn.Value <> DateTime.MinValue Then
 				objCreatedOn = x_rdprovision_reconsidered.CreatedOn
 			Else 
 				objCreatedOn = DBNull.Value
@@ -190,7 +190,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommandWrapper, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objLastModifiedBy)
 			Dim objLastModifiedOn As Object
-			If x_rdprovision_reconsidered.LastModifiedOn.HasValue Then
+			If x_rdprovision_reconsidered.LastModifiedOn.HasValue AndAlso x_rdprovision_reconsidered.LastModifiedOn.Value <> DateTime.MinValue Then
 				objLastModifiedOn = x_rdprovision_reconsidered.LastModifiedOn
 			Else 
 				objLastModifiedOn = DBNull.Value

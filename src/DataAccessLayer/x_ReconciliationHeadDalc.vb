@@ -118,7 +118,7 @@ Namespace DataAccessLayer
 			End If
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("CreatedBy"), DbType.Int32, dbParam_createdby)
 
-			If x_reconciliationhead.CreatedOn IsNot Nothing Then
+			If x_reconciliationhead.CreatedOn IsNot Nothing AndAlso x_reconciliationhead.CreatedOn.Value <> DateTime.MinValue Then
 				dbParam_createdon = x_reconciliationhead.CreatedOn
 			Else
 				dbParam_createdon = DBNull.Value
@@ -132,7 +132,7 @@ Namespace DataAccessLayer
 			End If
 			dbHelper.AddInParameter(dbCommand, dbHelper.BuildParameterName("LastModifiedBy"), DbType.Int32, dbParam_lastmodifiedby)
 
-			If x_reconciliationhead.LastModifiedOn IsNot Nothing Then
+			If x_reconciliationhead.LastModifiedOn IsNot Nothing AndAlso x_reconciliationhead.LastModifiedOn.Value <> DateTime.MinValue Then
 				dbParam_lastmodifiedon = x_reconciliationhead.LastModifiedOn
 			Else
 				dbParam_lastmodifiedon = DBNull.Value

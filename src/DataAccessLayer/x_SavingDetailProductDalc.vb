@@ -82,7 +82,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, AccountId)
 			Dim ProductDate As Object
-			If (x_savingdetailproduct.ProductDate.HasValue) Then
+			If (x_savingdetailproduct.ProductDate.HasValue AndAlso x_savingdetailproduct.ProductDate.Value <> DateTime.MinValue) Then
 				ProductDate = x_savingdetailproduct.ProductDate
 			Else
 				ProductDate = DBNull.Value
@@ -117,7 +117,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, CreatedBy)
 			Dim CreatedOn As Object
-			If (x_savingdetailproduct.CreatedOn.HasValue) Then
+			If (x_savingdetailproduct.CreatedOn.HasValue AndAlso x_savingdetailproduct.CreatedOn.Value <> DateTime.MinValue) Then
 				CreatedOn = x_savingdetailproduct.CreatedOn
 			Else
 				CreatedOn = DBNull.Value
@@ -131,7 +131,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, LastModifiedBy)
 			Dim LastModifiedOn As Object
-			If (x_savingdetailproduct.LastModifiedOn.HasValue) Then
+			If (x_savingdetailproduct.LastModifiedOn.HasValue AndAlso x_savingdetailproduct.LastModifiedOn.Value <> DateTime.MinValue) Then
 				LastModifiedOn = x_savingdetailproduct.LastModifiedOn
 			Else
 				LastModifiedOn = DBNull.Value

@@ -81,14 +81,14 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("AccountId"), DbType.Int32, tempParameter)
 			
-			If x_savinginterestverification.FromDate IsNot Nothing Then
+			If x_savinginterestverification.FromDate IsNot Nothing AndAlso x_savinginterestverification.FromDate.Value <> DateTime.MinValue Then
 				tempParameter = x_savinginterestverification.FromDate
 			Else
 				tempParameter = DBNull.Value
 			End If
 			db.AddInParameter(command, db.BuildParameterName("FromDate"), DbType.DateTime, tempParameter)
 			
-			If x_savinginterestverification.ToDate IsNot Nothing Then
+			If x_savinginterestverification.ToDate IsNot Nothing AndAlso x_savinginterestverification.ToDate.Value <> DateTime.MinValue Then
 				tempParameter = x_savinginterestverification.ToDate
 			Else
 				tempParameter = DBNull.Value
@@ -102,7 +102,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("AccountHeadId"), DbType.Int32, tempParameter)
 			
-			If x_savinginterestverification.CalculateDate IsNot Nothing Then
+			If x_savinginterestverification.CalculateDate IsNot Nothing AndAlso x_savinginterestverification.CalculateDate.Value <> DateTime.MinValue Then
 				tempParameter = x_savinginterestverification.CalculateDate
 			Else
 				tempParameter = DBNull.Value
@@ -137,7 +137,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("CreatedBy"), DbType.Int32, tempParameter)
 			
-			If x_savinginterestverification.CreatedOn IsNot Nothing Then
+			If x_savinginterestverification.CreatedOn IsNot Nothing AndAlso x_savinginterestverification.CreatedOn.Value <> DateTime.MinValue Then
 				tempParameter = x_savinginterestverification.CreatedOn
 			Else
 				tempParameter = DBNull.Value
@@ -151,7 +151,7 @@ Namespace DataAccessLayer
 			End If
 			db.AddInParameter(command, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempParameter)
 			
-			If x_savinginterestverification.LastModifiedOn IsNot Nothing Then
+			If x_savinginterestverification.LastModifiedOn IsNot Nothing AndAlso x_savinginterestverification.LastModifiedOn.Value <> DateTime.MinValue Then
 				tempParameter = x_savinginterestverification.LastModifiedOn
 			Else
 				tempParameter = DBNull.Value

@@ -127,13 +127,13 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(sqlCmd, db.BuildParameterName("AccountId"), DbType.Int32, paramValue)
-            If x_savingproduct.FromDate IsNot Nothing Then
+            If x_savingproduct.FromDate IsNot Nothing AndAlso x_savingproduct.FromDate.Value <> DateTime.MinValue Then
                 paramValue = x_savingproduct.FromDate
             Else
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(sqlCmd, db.BuildParameterName("FromDate"), DbType.DateTime, paramValue)
-            If x_savingproduct.ToDate IsNot Nothing Then
+            If x_savingproduct.ToDate IsNot Nothing AndAlso x_savingproduct.ToDate.Value <> DateTime.MinValue Then
                 paramValue = x_savingproduct.ToDate
             Else
                 paramValue = DBNull.Value
@@ -175,7 +175,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(sqlCmd, db.BuildParameterName("InterestRate"), DbType.Decimal, paramValue)
-            If x_savingproduct.LastInterestCreditDate IsNot Nothing Then
+            If x_savingproduct.LastInterestCreditDate IsNot Nothing AndAlso x_savingproduct.LastInterestCreditDate.Value <> DateTime.MinValue Then
                 paramValue = x_savingproduct.LastInterestCreditDate
             Else
                 paramValue = DBNull.Value
@@ -187,7 +187,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(sqlCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
-            If x_savingproduct.CreatedOn IsNot Nothing Then
+            If x_savingproduct.CreatedOn IsNot Nothing AndAlso x_savingproduct.CreatedOn.Value <> DateTime.MinValue Then
                 paramValue = x_savingproduct.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -199,7 +199,7 @@ Namespace DataAccessLayer
                 paramValue = DBNull.Value
             End If
             db.AddInParameter(sqlCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
-            If x_savingproduct.LastModifiedOn IsNot Nothing Then
+            If x_savingproduct.LastModifiedOn IsNot Nothing AndAlso x_savingproduct.LastModifiedOn.Value <> DateTime.MinValue Then
                 paramValue = x_savingproduct.LastModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -88,7 +88,7 @@ Namespace DataAccessLayer
 				objValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, objValue)
-			If x_savingproductdetail.ProductDate IsNot Nothing Then
+			If x_savingproductdetail.ProductDate IsNot Nothing AndAlso x_savingproductdetail.ProductDate.Value <> DateTime.MinValue Then
 				objValue = x_savingproductdetail.ProductDate
 			Else
 				objValue = DBNull.Value
@@ -118,7 +118,7 @@ Namespace DataAccessLayer
 				objValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, objValue)
-			If x_savingproductdetail.CreatedOn IsNot Nothing Then
+			If x_savingproductdetail.CreatedOn IsNot Nothing AndAlso x_savingproductdetail.CreatedOn.Value <> DateTime.MinValue Then
 				objValue = x_savingproductdetail.CreatedOn
 			Else
 				objValue = DBNull.Value
@@ -130,7 +130,7 @@ Namespace DataAccessLayer
 				objValue = DBNull.Value
 			End If
 			db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objValue)
-			If x_savingproductdetail.LastModifiedOn IsNot Nothing Then
+			If x_savingproductdetail.LastModifiedOn IsNot Nothing AndAlso x_savingproductdetail.LastModifiedOn.Value <> DateTime.MinValue Then
 				objValue = x_savingproductdetail.LastModifiedOn
 			Else
 				objValue = DBNull.Value

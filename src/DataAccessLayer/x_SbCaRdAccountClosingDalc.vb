@@ -164,7 +164,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(cmd, db.BuildParameterName("InterestAmount"), DbType.[Decimal], paramValue)
 
-            If (x_sbcardaccountclosing.LastIntChargeOn IsNot Nothing) Then
+            If (x_sbcardaccountclosing.LastIntChargeOn IsNot Nothing AndAlso x_sbcardaccountclosing.LastIntChargeOn.Value <> DateTime.MinValue) Then
                 paramValue = x_sbcardaccountclosing.LastIntChargeOn
             Else
                 paramValue = DBNull.Value
@@ -276,7 +276,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
-            If (x_sbcardaccountclosing.CreatedOn IsNot Nothing) Then
+            If (x_sbcardaccountclosing.CreatedOn IsNot Nothing AndAlso x_sbcardaccountclosing.CreatedOn.Value <> DateTime.MinValue) Then
                 paramValue = x_sbcardaccountclosing.CreatedOn
             Else
                 paramValue = DBNull.Value
@@ -292,7 +292,7 @@ Namespace DataAccessLayer
 
             db.AddInParameter(cmd, db.BuildParameterName("ModifiedBy"), DbType.Int32, paramValue)
 
-            If (x_sbcardaccountclosing.ModifiedOn IsNot Nothing) Then
+            If (x_sbcardaccountclosing.ModifiedOn IsNot Nothing AndAlso x_sbcardaccountclosing.ModifiedOn.Value <> DateTime.MinValue) Then
                 paramValue = x_sbcardaccountclosing.ModifiedOn
             Else
                 paramValue = DBNull.Value

@@ -193,7 +193,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, p)
 
 
-            If x_servicetaxaccountheadmapping.CreatedOn.HasValue Then
+            If x_servicetaxaccountheadmapping.CreatedOn.HasValue AndAlso x_servicetaxaccountheadmapping.CreatedOn.Value <> DateTime.MinValue Then
                 p = x_servicetaxaccountheadmapping.CreatedOn
             Else
                 p = DBNull.Value
@@ -209,7 +209,7 @@ Namespace DataAccessLayer
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, p)
 
 
-            If x_servicetaxaccountheadmapping.LastModifiedOn.HasValue Then
+            If x_servicetaxaccountheadmapping.LastModifiedOn.HasValue AndAlso x_servicetaxaccountheadmapping.LastModifiedOn.Value <> DateTime.MinValue Then
                 p = x_servicetaxaccountheadmapping.LastModifiedOn
             Else
                 p = DBNull.Value

@@ -134,7 +134,7 @@ Public Class x_StandingInstructionDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("TransferAmount"), DbType.Decimal, tempObj)
 
-        If x_standinginstruction.FirstExecutionDate IsNot Nothing Then
+        If x_standinginstruction.FirstExecutionDate IsNot Nothing AndAlso x_standinginstruction.FirstExecutionDate.Value <> DateTime.MinValue Then
             tempObj = x_standinginstruction.FirstExecutionDate
         Else
             tempObj = DBNull.Value
@@ -183,7 +183,7 @@ Public Class x_StandingInstructionDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempObj)
 
-        If x_standinginstruction.CreatedOn IsNot Nothing Then
+        If x_standinginstruction.CreatedOn IsNot Nothing AndAlso x_standinginstruction.CreatedOn.Value <> DateTime.MinValue Then
             tempObj = x_standinginstruction.CreatedOn
         Else
             tempObj = DBNull.Value
@@ -197,14 +197,14 @@ Public Class x_StandingInstructionDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempObj)
 
-        If x_standinginstruction.LastModifiedOn IsNot Nothing Then
+        If x_standinginstruction.LastModifiedOn IsNot Nothing AndAlso x_standinginstruction.LastModifiedOn.Value <> DateTime.MinValue Then
             tempObj = x_standinginstruction.LastModifiedOn
         Else
             tempObj = DBNull.Value
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, tempObj)
 
-        If x_standinginstruction.StopDate IsNot Nothing Then
+        If x_standinginstruction.StopDate IsNot Nothing AndAlso x_standinginstruction.StopDate.Value <> DateTime.MinValue Then
             tempObj = x_standinginstruction.StopDate
         Else
             tempObj = DBNull.Value

@@ -82,7 +82,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(cmd, db.BuildParameterName("SerialNumber"), DbType.Int32, colvalue)
 
-      If x_standinginstructionschedule.ScheduleExecutionDate IsNot Nothing Then
+      If x_standinginstructionschedule.ScheduleExecutionDate IsNot Nothing AndAlso x_standinginstructionschedule.ScheduleExecutionDate.Value <> DateTime.MinValue Then
         colvalue = x_standinginstructionschedule.ScheduleExecutionDate
       Else
         colvalue = DBNull.Value
@@ -117,7 +117,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, colvalue)
 
-      If x_standinginstructionschedule.CreatedOn IsNot Nothing Then
+      If x_standinginstructionschedule.CreatedOn IsNot Nothing AndAlso x_standinginstructionschedule.CreatedOn.Value <> DateTime.MinValue Then
         colvalue = x_standinginstructionschedule.CreatedOn
       Else
         colvalue = DBNull.Value
@@ -131,7 +131,7 @@ Namespace DataAccessLayer
       End If
       db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, colvalue)
 
-      If x_standinginstructionschedule.LastModifiedOn IsNot Nothing Then
+      If x_standinginstructionschedule.LastModifiedOn IsNot Nothing AndAlso x_standinginstructionschedule.LastModifiedOn.Value <> DateTime.MinValue Then
         colvalue = x_standinginstructionschedule.LastModifiedOn
       Else
         colvalue = DBNull.Value

@@ -152,7 +152,7 @@ Namespace DataAccessLayer
 	db.AddInParameter(dbCommand, db.BuildParameterName("AccountHeadID"), DbType.Int32, b_AccountHeadID)
 
 	Dim b_AsOnDate As Object
-	If (x_statementno9.AsOnDate IsNot Nothing) Then
+	If (x_statementno9.AsOnDate IsNot Nothing AndAlso x_statementno9.AsOnDate.Value <> DateTime.MinValue) Then
 		b_AsOnDate = x_statementno9.AsOnDate
 	Else
 		b_AsOnDate = DBNull.Value

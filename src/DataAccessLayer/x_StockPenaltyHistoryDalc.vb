@@ -118,7 +118,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("EnteredBy"), DbType.Int32, objectValue)
 
-            If x_stockpenaltyhistory.CalculatedOn IsNot Nothing Then
+            If x_stockpenaltyhistory.CalculatedOn IsNot Nothing AndAlso x_stockpenaltyhistory.CalculatedOn.Value <> DateTime.MinValue Then
                 objectValue = x_stockpenaltyhistory.CalculatedOn
             Else
                 objectValue = DBNull.Value
@@ -153,7 +153,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-            If x_stockpenaltyhistory.CreatedOn IsNot Nothing Then
+            If x_stockpenaltyhistory.CreatedOn IsNot Nothing AndAlso x_stockpenaltyhistory.CreatedOn.Value <> DateTime.MinValue Then
                 objectValue = x_stockpenaltyhistory.CreatedOn
             Else
                 objectValue = DBNull.Value
@@ -167,7 +167,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-            If x_stockpenaltyhistory.LastModifiedOn IsNot Nothing Then
+            If x_stockpenaltyhistory.LastModifiedOn IsNot Nothing AndAlso x_stockpenaltyhistory.LastModifiedOn.Value <> DateTime.MinValue Then
                 objectValue = x_stockpenaltyhistory.LastModifiedOn
             Else
                 objectValue = DBNull.Value

@@ -140,7 +140,7 @@ Public Class x_TransactionAnyWhereDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, paramValue)
 
 		'TransactionDate is a Nullable 
-		If x_transactionanywhere.TransactionDate.HasValue Then
+		If x_transactionanywhere.TransactionDate.HasValue AndAlso x_transactionanywhere.TransactionDate.Value <> DateTime.MinValue Then
 			paramValue = x_transactionanywhere.TransactionDate
 		Else
 			paramValue = DBNull.Value
@@ -180,7 +180,7 @@ Public Class x_TransactionAnyWhereDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("InstrumentTypeId"), DbType.Int32, paramValue)
 
 		'InstrumentDate is a Nullable 
-		If x_transactionanywhere.InstrumentDate.HasValue Then
+		If x_transactionanywhere.InstrumentDate.HasValue AndAlso x_transactionanywhere.InstrumentDate.Value <> DateTime.MinValue Then
 			paramValue = x_transactionanywhere.InstrumentDate
 		Else
 			paramValue = DBNull.Value
@@ -227,7 +227,7 @@ Public Class x_TransactionAnyWhereDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, paramValue)
 
 		'CreatedOn is a Nullable 
-		If x_transactionanywhere.CreatedOn.HasValue Then
+		If x_transactionanywhere.CreatedOn.HasValue AndAlso x_transactionanywhere.CreatedOn.Value <> DateTime.MinValue Then
 			paramValue = x_transactionanywhere.CreatedOn
 		Else
 			paramValue = DBNull.Value
@@ -243,7 +243,7 @@ Public Class x_TransactionAnyWhereDalc
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramValue)
 
 		'LastModifiedOn is a Nullable 
-		If x_transactionanywhere.LastModifiedOn.HasValue Then
+		If x_transactionanywhere.LastModifiedOn.HasValue AndAlso x_transactionanywhere.LastModifiedOn.Value <> DateTime.MinValue Then
 			paramValue = x_transactionanywhere.LastModifiedOn
 		Else
 			paramValue = DBNull.Value

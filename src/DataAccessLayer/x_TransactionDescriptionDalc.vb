@@ -97,7 +97,7 @@ Public Class x_TransactionDescriptionDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, parameterValue)
         
-        If x_transactiondescription.Createdon IsNot Nothing Then
+        If x_transactiondescription.Createdon IsNot Nothing AndAlso x_transactiondescription.Createdon.Value <> DateTime.MinValue Then
             parameterValue = x_transactiondescription.Createdon
         Else
             parameterValue = DBNull.Value
@@ -113,7 +113,7 @@ Public Class x_TransactionDescriptionDalc
         End If
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, parameterValue)
         
-        If x_transactiondescription.LastModifiedOn IsNot Nothing Then
+        If x_transactiondescription.LastModifiedOn IsNot Nothing AndAlso x_transactiondescription.LastModifiedOn.Value <> DateTime.MinValue Then
             parameterValue = x_transactiondescription.LastModifiedOn
         Else
             parameterValue = DBNull.Value

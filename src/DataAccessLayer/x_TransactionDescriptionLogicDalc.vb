@@ -141,7 +141,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, paramCreatedBy) 
 
 			Dim paramCreatedOn as object
-			If x_transactiondescriptionlogic.CreatedOn.HasValue Then
+			If x_transactiondescriptionlogic.CreatedOn.HasValue AndAlso x_transactiondescriptionlogic.CreatedOn.Value <> DateTime.MinValue Then
 			    paramCreatedOn = x_transactiondescriptionlogic.CreatedOn
 			Else
 			   paramCreatedOn = DBNull.Value
@@ -157,7 +157,7 @@ Namespace DataAccessLayer
 			db.AddInParameter(dbCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, paramLastModifiedBy) 
 
 			Dim paramLastModifiedOn as object
-			If x_transactiondescriptionlogic.LastModifiedOn.HasValue Then
+			If x_transactiondescriptionlogic.LastModifiedOn.HasValue AndAlso x_transactiondescriptionlogic.LastModifiedOn.Value <> DateTime.MinValue Then
 			    paramLastModifiedOn = x_transactiondescriptionlogic.LastModifiedOn
 			Else
 			   paramLastModifiedOn = DBNull.Value

@@ -117,7 +117,7 @@ Public Class x_UnappliedLedgerDalc
 			End If
 			dbenterpriselibrarydatabase.AddInParameter(dbenterpriselibrarycommand, dbenterpriselibrarydatabase.BuildParameterName("UnAppliedDescriptionId"), DbType.Int32, objectValue)
 
-			If (x_unappliedledger.TransactionDate Is Nothing) Then
+			If (x_unappliedledger.TransactionDate Is Nothing OrElse x_unappliedledger.TransactionDate.Value = DateTime.MinValue) Then
 				objectValue = DBNull.Value
 			Else
 				objectValue = x_unappliedledger.TransactionDate
@@ -159,7 +159,7 @@ Public Class x_UnappliedLedgerDalc
 			End If
 			dbenterpriselibrarydatabase.AddInParameter(dbenterpriselibrarycommand, dbenterpriselibrarydatabase.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
 
-			If (x_unappliedledger.CreatedOn Is Nothing) Then
+			If (x_unappliedledger.CreatedOn Is Nothing OrElse x_unappliedledger.CreatedOn.Value = DateTime.MinValue) Then
 				objectValue = DBNull.Value
 			Else
 				objectValue = x_unappliedledger.CreatedOn
@@ -173,7 +173,7 @@ Public Class x_UnappliedLedgerDalc
 			End If
 			dbenterpriselibrarydatabase.AddInParameter(dbenterpriselibrarycommand, dbenterpriselibrarydatabase.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
 
-			If (x_unappliedledger.LastModifiedOn Is Nothing) Then
+			If (x_unappliedledger.LastModifiedOn Is Nothing OrElse x_unappliedledger.LastModifiedOn.Value = DateTime.MinValue) Then
 				objectValue = DBNull.Value
 			Else
 				objectValue = x_unappliedledger.LastModifiedOn

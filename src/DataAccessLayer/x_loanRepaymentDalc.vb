@@ -82,7 +82,7 @@ Namespace DataAccessLayer
             sqlCommand.Append(" select scope_identity()")
 	  dbCommand = db.GetSqlStringCommand(sqlCommand.ToString())
             Dim val As Object = Nothing
-            If x_loanrepayment.TransactionDate IsNot Nothing Then
+            If x_loanrepayment.TransactionDate IsNot Nothing AndAlso x_loanrepayment.TransactionDate.Value <> DateTime.MinValue Then
                 val = x_loanrepayment.TransactionDate
             Else
                 val = DBNull.Value
@@ -145,7 +145,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, val)
 			
-            If x_loanrepayment.CreatedOn IsNot Nothing Then
+            If x_loanrepayment.CreatedOn IsNot Nothing AndAlso x_loanrepayment.CreatedOn.Value <> DateTime.MinValue Then
                 val = x_loanrepayment.CreatedOn
             Else
                 val = DBNull.Value
@@ -159,7 +159,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, val)
 			
-            If x_loanrepayment.LastModifiedOn IsNot Nothing Then
+            If x_loanrepayment.LastModifiedOn IsNot Nothing AndAlso x_loanrepayment.LastModifiedOn.Value <> DateTime.MinValue Then
                 val = x_loanrepayment.LastModifiedOn
             Else
                 val = DBNull.Value
@@ -187,7 +187,7 @@ Namespace DataAccessLayer
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CalculatedAccInt"), DbType.Decimal, val)
 			
-            If x_loanrepayment.AccIntUptoDate IsNot Nothing Then
+            If x_loanrepayment.AccIntUptoDate IsNot Nothing AndAlso x_loanrepayment.AccIntUptoDate.Value <> DateTime.MinValue Then
                 val = x_loanrepayment.AccIntUptoDate
             Else
                 val = DBNull.Value

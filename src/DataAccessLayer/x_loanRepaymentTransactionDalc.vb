@@ -86,11 +86,11 @@ Public Class x_loanRepaymentTransactionDalc
         db.AddInParameter(dbCommand, db.BuildParameterName("LedgerId"), DbType.Int32, innerloanRepaymentTransactionID)
         If x_loanrepaymenttransaction.CreatedBy.HasValue Then innerloanRepaymentTransactionID = x_loanrepaymenttransaction.CreatedBy Else innerloanRepaymentTransactionID = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, innerloanRepaymentTransactionID)
-        If x_loanrepaymenttransaction.CreatedOn.HasValue Then innerloanRepaymentTransactionID = x_loanrepaymenttransaction.CreatedOn Else innerloanRepaymentTransactionID = DBNull.Value
+        If x_loanrepaymenttransaction.CreatedOn.HasValue AndAlso x_loanrepaymenttransaction.CreatedOn.Value <> DateTime.MinValue Then innerloanRepaymentTransactionID = x_loanrepaymenttransaction.CreatedOn Else innerloanRepaymentTransactionID = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("CreatedOn"), DbType.DateTime, innerloanRepaymentTransactionID)
         If x_loanrepaymenttransaction.LastModifiedBy.HasValue Then innerloanRepaymentTransactionID = x_loanrepaymenttransaction.LastModifiedBy Else innerloanRepaymentTransactionID = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, innerloanRepaymentTransactionID)
-        If x_loanrepaymenttransaction.LastModifiedOn.HasValue Then innerloanRepaymentTransactionID = x_loanrepaymenttransaction.LastModifiedOn Else innerloanRepaymentTransactionID = DBNull.Value
+        If x_loanrepaymenttransaction.LastModifiedOn.HasValue AndAlso x_loanrepaymenttransaction.LastModifiedOn.Value <> DateTime.MinValue Then innerloanRepaymentTransactionID = x_loanrepaymenttransaction.LastModifiedOn Else innerloanRepaymentTransactionID = DBNull.Value
         db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, innerloanRepaymentTransactionID)
 
         Try

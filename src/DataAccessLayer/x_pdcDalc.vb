@@ -121,7 +121,7 @@ Namespace DataAccessLayer
                 dbValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("InstrumentNumber"), DbType.String, dbValue)
-            If (x_pdc.InstrumentDate.HasValue) Then
+            If (x_pdc.InstrumentDate.HasValue AndAlso x_pdc.InstrumentDate.Value <> DateTime.MinValue) Then
                 dbValue = x_pdc.InstrumentDate
             Else
                 dbValue = DBNull.Value
@@ -151,7 +151,7 @@ Namespace DataAccessLayer
                 dbValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, dbValue)
-            If (x_pdc.CreatedOn.HasValue) Then
+            If (x_pdc.CreatedOn.HasValue AndAlso x_pdc.CreatedOn.Value <> DateTime.MinValue) Then
                 dbValue = x_pdc.CreatedOn
             Else
                 dbValue = DBNull.Value
@@ -163,13 +163,13 @@ Namespace DataAccessLayer
                 dbValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, dbValue)
-            If (x_pdc.LastModifiedOn.HasValue) Then
+            If (x_pdc.LastModifiedOn.HasValue AndAlso x_pdc.LastModifiedOn.Value <> DateTime.MinValue) Then
                 dbValue = x_pdc.LastModifiedOn
             Else
                 dbValue = DBNull.Value
             End If
             db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedOn"), DbType.DateTime, dbValue)
-            If (x_pdc.ClearedOn.HasValue) Then
+            If (x_pdc.ClearedOn.HasValue AndAlso x_pdc.ClearedOn.Value <> DateTime.MinValue) Then
                 dbValue = x_pdc.ClearedOn
             Else
                 dbValue = DBNull.Value

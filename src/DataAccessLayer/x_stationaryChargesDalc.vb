@@ -112,21 +112,21 @@ Public Class x_stationaryChargesDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("AccountId"), DbType.Int32, tempVar2)
 		Dim tempVar3 As Object
-		If x_stationarycharges.CalculationDate IsNot Nothing Then
+		If x_stationarycharges.CalculationDate IsNot Nothing AndAlso x_stationarycharges.CalculationDate.Value <> DateTime.MinValue Then
 			tempVar3 = x_stationarycharges.CalculationDate
 		Else
 			tempVar3 = DBNull.Value
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CalculationDate"), DbType.DateTime, tempVar3)
 		Dim tempVar4 As Object
-		If x_stationarycharges.FromDate IsNot Nothing Then
+		If x_stationarycharges.FromDate IsNot Nothing AndAlso x_stationarycharges.FromDate.Value <> DateTime.MinValue Then
 			tempVar4 = x_stationarycharges.FromDate
 		Else
 			tempVar4 = DBNull.Value
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("FromDate"), DbType.DateTime, tempVar4)
 		Dim tempVar5 As Object
-		If x_stationarycharges.ToDate IsNot Nothing Then
+		If x_stationarycharges.ToDate IsNot Nothing AndAlso x_stationarycharges.ToDate.Value <> DateTime.MinValue Then
 			tempVar5 = x_stationarycharges.ToDate
 		Else
 			tempVar5 = DBNull.Value
@@ -168,7 +168,7 @@ Public Class x_stationaryChargesDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("CreatedBy"), DbType.Int32, tempVar10)
 		Dim tempVar11 As Object
-		If x_stationarycharges.CreatedOn IsNot Nothing Then
+		If x_stationarycharges.CreatedOn IsNot Nothing AndAlso x_stationarycharges.CreatedOn.Value <> DateTime.MinValue Then
 			tempVar11 = x_stationarycharges.CreatedOn
 		Else
 			tempVar11 = DBNull.Value
@@ -182,7 +182,7 @@ Public Class x_stationaryChargesDalc
 		End If
 		db.AddInParameter(dbCommand, db.BuildParameterName("LastModifiedBy"), DbType.Int32, tempVar12)
 		Dim tempVar13 As Object
-		If x_stationarycharges.LastModifiedOn IsNot Nothing Then
+		If x_stationarycharges.LastModifiedOn IsNot Nothing AndAlso x_stationarycharges.LastModifiedOn.Value <> DateTime.MinValue Then
 			tempVar13 = x_stationarycharges.LastModifiedOn
 		Else
 			tempVar13 = DBNull.Value

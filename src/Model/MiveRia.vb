@@ -288,7 +288,7 @@ Namespace DataAccessLayer
 				objectValue = DBNull.Value
 			End If
 			db.AddInParameter(sqlCmd, db.BuildParameterName("CreatedBy"), DbType.Int32, objectValue)
-			If g_weeklyholiday.CreatedOn.HasValue Then
+			If g_weeklyholiday.CreatedOn.HasValue AndAlso g_weeklyholiday.CreatedOn.Value <> DateTime.MinValue Then
 				objectValue = g_weeklyholiday.CreatedOn
 			Else
 				objectValue = DBNull.Value
@@ -300,7 +300,7 @@ Namespace DataAccessLayer
 				objectValue = DBNull.Value
 			End If
 			db.AddInParameter(sqlCmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, objectValue)
-			If g_weeklyholiday.LastModifiedOn.HasValue Then
+			If g_weeklyholiday.LastModifiedOn.HasValue AndAlso g_weeklyholiday.LastModifiedOn.Value <> DateTime.MinValue Then
 				objectValue = g_weeklyholiday.LastModifiedOn
 			Else
 				objectValue = DBNull.Value

@@ -80,8 +80,8 @@ Public Class a_UserInModuleDalc
 
         sqlCommand = db.GetSqlStringCommand(str.ToString())
 
-        ' Insert sends Nothing as NULL but has no MinValue rule, so MinValue values are stored as
-        ' they are.
+        ' Insert sends Nothing as NULL. Of the MinValue markers, only DateTime.MinValue, which a
+        ' datetime column cannot hold, is sent as NULL; the others are stored as they are.
         If (a_userinmodule.UserId IsNot Nothing) Then
             value = a_userinmodule.UserId
         Else
@@ -203,8 +203,8 @@ Public Class a_UserInModuleDalc
         Dim str As New StringBuilder
         If (a_userinmodule.UserId IsNot Nothing) Then
             ' A comma is added only when the builder already holds an assignment. This is why
-            ' "update ... set " is prefixed only after the list is built. At least one property
-            ' must be non-Nothing, or the SET list is empty.
+            ' "update ... set " is prefixed only after the list is built. If every property is
+            ' Nothing, the SET list is empty, no statement is sent and 0 is returned.
             If Not String.IsNullOrEmpty(str.ToString()) Then
                 str.Append(", ")
             End If

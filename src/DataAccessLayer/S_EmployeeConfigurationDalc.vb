@@ -88,8 +88,8 @@ Public Class s_EmployeeConfigurationDalc
 
         Dim paramValue As Object
 
-        ' Insert has no MinValue sentinel. Only Nothing becomes NULL, so Int32.MinValue or
-        ' DateTime.MinValue is written as a real value here.
+        ' Nothing and DateTime.MinValue, which a datetime column cannot hold, become NULL.
+        ' Int32.MinValue is written as a real value here.
         If s_employeeconfiguration.EmployeeID IsNot Nothing Then
             paramValue = s_employeeconfiguration.EmployeeID
         Else
@@ -217,8 +217,8 @@ Public Class s_EmployeeConfigurationDalc
         Dim dbcmd As DbCommand
         Dim sqlCommand As StringBuilder = New StringBuilder
 
-        ' At least one field must be non-Nothing. Otherwise the statement is "update
-        ' s_EmployeeConfiguration set  where ...", which the database rejects.
+        ' If every field is Nothing there is nothing to set, so no statement is sent and 0 is
+        ' returned.
         If s_employeeconfiguration.EmployeeID IsNot Nothing Then
             If Not String.IsNullOrEmpty(sqlCommand.ToString()) Then
                 sqlCommand.Append(", ")

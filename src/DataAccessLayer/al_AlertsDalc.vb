@@ -51,7 +51,7 @@ Public Class al_AlertsDalc
 
     ''' <summary>
     ''' Full Insert overload that the others call. Nothing values are sent as NULL. Unlike Update,
-    ''' Int32.MinValue and DateTime.MinValue are written as given. AlertId receives the new
+    ''' Int32.MinValue is written as given; DateTime.MinValue is sent as NULL. AlertId receives the new
     ''' identity; the overloads without it discard the value, and al_alerts.AlertId is not set.
     ''' </summary>
     Public Shared Sub Insert(ByVal al_alerts As al_Alerts, ByVal transaction As DbTransaction, ByVal connectionStringName As String, ByRef AlertId As Int32)

@@ -101,8 +101,8 @@ Public Class b_AccountNumberMappingDalc
 
         cmd = db.GetSqlStringCommand(sqlCommand.ToString())
 
-        ' An unset property is written as NULL. Unlike Update, Insert gives Integer.MinValue and
-        ' DateTime.MinValue no special meaning and stores them as given.
+        ' An unset property is written as NULL. Unlike Update, Insert gives Integer.MinValue no
+        ' special meaning and stores it as given; DateTime.MinValue is sent as NULL.
         If b_accountnumbermapping.AccountHeadId.HasValue Then
             fieldValue = b_accountnumbermapping.AccountHeadId
         Else

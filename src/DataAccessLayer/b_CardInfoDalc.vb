@@ -311,8 +311,8 @@ Namespace DataAccessLayer
       Dim sqlCmd As New StringBuilder
 
       ' Only fields that hold a value go into the SET list, so an empty field leaves its column
-      ' unchanged rather than clearing it. At least one field other than CardNo must hold a value,
-      ' or the SET list is empty.
+      ' unchanged rather than clearing it. If no field other than CardNo holds a value, the SET
+      ' list is empty, no statement is sent and 0 is returned.
       If b_cardinfo.AccountId.HasValue Then
         ' A comma is added only before the second and later assignments.
         If Not String.IsNullOrEmpty(sqlCmd.ToString()) Then

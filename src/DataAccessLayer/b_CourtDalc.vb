@@ -208,8 +208,8 @@ Namespace DataAccessLayer
         ''' <summary>
         ''' Only properties that have a value appear in the SET list, so Nothing means "leave this
         ''' column unchanged". To write NULL, pass Int32.MinValue or DateTime.MinValue instead;
-        ''' CourtName has no such value. If every property is Nothing, the SET list is empty and the
-        ''' statement fails when executed.
+        ''' CourtName has no such value. If every property is Nothing, the SET list is empty, no
+        ''' statement is sent and 0 is returned.
         ''' </summary>
         Public Shared Function Update(ByVal b_court As b_Court, ByVal criteria As String, ByVal transaction As DbTransaction, ByVal connectionStringName As String) As Integer
 

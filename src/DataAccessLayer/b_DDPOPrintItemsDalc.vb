@@ -126,8 +126,8 @@ Public Class b_DDPOPrintItemsDalc
         strQuery.Append(" select scope_identity()")
         sqlCommandObj = database.GetSqlStringCommand(strQuery.ToString())
 
-        ' Only Nothing becomes NULL here. Unlike Update, Integer.MinValue and DateTime.MinValue
-        ' are sent as ordinary values.
+        ' Nothing and DateTime.MinValue become NULL here. Unlike Update, Integer.MinValue is
+        ' sent as an ordinary value.
         If (b_ddpoprintitems.ItemName IsNot Nothing) Then
             paramValue = b_ddpoprintitems.ItemName
         Else
@@ -267,8 +267,8 @@ Public Class b_DDPOPrintItemsDalc
     ''' <returns>The number of records updated.</returns>
     Public Overloads Shared Function Update(ByVal b_ddpoprintitems As b_DDPOPrintItems, ByVal criteria As String, ByVal transaction As DbTransaction, ByVal connectionStringName As String) As Integer
         ' The SET list holds only fields that have a value, so Nothing means "leave this column
-        ' unchanged". If every field is Nothing, the SET list is empty and the database rejects
-        ' the statement. ItemName has no way to be written as NULL here.
+        ' unchanged". If every field is Nothing, the SET list is empty, no statement is sent and
+        ' 0 is returned. ItemName has no way to be written as NULL here.
         Dim database As Database
         ' If connection string name is null or blank, default database instance will be created.
         If String.IsNullOrEmpty(connectionStringName) Then

@@ -124,8 +124,8 @@ Namespace DataAccessLayer
 			dbCommand = db.GetSqlStringCommand(sqlCommand)
 
 			' Insert writes every column, and Nothing or a nullable without a value becomes NULL.
-			' Integer.MinValue and DateTime.MinValue are sent as they stand here; only Update
-			' turns them into NULL.
+			' DateTime.MinValue is sent as NULL too. Integer.MinValue is sent as it stands here;
+			' only Update turns it into NULL.
 			Dim ExtCounterName_val As Object
 			If (b_extcounter.ExtCounterName IsNot Nothing) Then
 				ExtCounterName_val = b_extcounter.ExtCounterName

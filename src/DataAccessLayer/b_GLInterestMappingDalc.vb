@@ -69,8 +69,8 @@ Namespace DataAccessLayer
 
 		''' <summary>
 		''' Inserts one row and writes the new identity into GLInterestMappingId. A property that is
-		''' Nothing is stored as NULL. Unlike Update, Integer.MinValue and DateTime.MinValue are not
-		''' turned into NULL here; they are written as given.
+		''' Nothing is stored as NULL. So is DateTime.MinValue. Unlike Update, Integer.MinValue is not
+		''' turned into NULL here; it is written as given.
 		''' </summary>
 		Public Shared Sub Insert(ByVal b_glinterestmapping As b_GLInterestMapping, ByVal transaction As DbTransaction, ByVal connectionStringName As String, ByRef GLInterestMappingId As Integer)
 

@@ -171,8 +171,8 @@ Namespace DataAccessLayer
             Dim dbValue As Object
 
             ' Insert writes every column, and a property that is Nothing becomes NULL. Unlike
-            ' Update, Int32.MinValue, Decimal.MinValue and DateTime.MinValue are not NULL markers
-            ' here; they are sent as ordinary values.
+            ' Update, Int32.MinValue and Decimal.MinValue are not NULL markers here; they are sent
+            ' as ordinary values. DateTime.MinValue is sent as NULL.
             If (Not b_joint.AccountId Is Nothing) Then
                 dbValue = b_joint.AccountId
             Else
@@ -430,7 +430,7 @@ Namespace DataAccessLayer
                 End If
                 ' Only properties that are not Nothing become SET items, so a Nothing property
                 ' leaves its column as it is. If every property is Nothing, the SET list stays
-                ' empty and the database rejects the resulting statement.
+                ' empty, no statement is sent and 0 is returned.
                 sqlCommand.AppendFormat("AccountId = {0}", db.BuildParameterName("AccountId"))
             End If
 

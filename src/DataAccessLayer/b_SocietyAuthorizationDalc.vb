@@ -120,8 +120,8 @@ Public Class b_SocietyAuthorizationDalc
 		' trigger.
 		sqlQuery.Append(" select scope_identity()")
 		command = db.GetSqlStringCommand(sqlQuery.ToString())
-		' A property left as Nothing is written as NULL. Unlike Update, Integer.MinValue and
-		' DateTime.MinValue are sent as they are and are not turned into NULL.
+		' A property left as Nothing is written as NULL. Unlike Update, Integer.MinValue is
+		' sent as it is and not turned into NULL; DateTime.MinValue is.
 		If (b_societyauthorization.SocietyId IsNot Nothing) Then 
 			paramValue = b_societyauthorization.SocietyId
 		Else 

@@ -101,7 +101,7 @@ Namespace DataAccessLayer
             sqlCommand.Append(" select scope_identity()")
             dbCommand = db.GetSqlStringCommand(sqlCommand.ToString())
             ' Nothing is sent as NULL, while an empty string is stored as an empty string. Unlike
-            ' Update, Insert sends Integer.MinValue and DateTime.MinValue as ordinary values.
+            ' Update, Insert sends Integer.MinValue as an ordinary value; DateTime.MinValue goes as NULL.
             If (Not b_unapplieddescription.UnAppliedDescription Is Nothing) Then
                 parameterValue = b_unapplieddescription.UnAppliedDescription
             Else
@@ -203,7 +203,7 @@ Namespace DataAccessLayer
 
         ''' <summary>
         ''' Builds a set list from only the fields that hold a value and returns the number of rows
-        ''' changed. At least one field must hold a value, otherwise nothing follows "set".
+        ''' changed. If no field holds a value, no statement is sent and 0 is returned.
         ''' </summary>
         Public Shared Function Update(ByVal b_unapplieddescription As b_UnAppliedDescription, ByVal criteria As String, ByVal transaction As DbTransaction, ByVal connectionStringName As String) As Integer
 

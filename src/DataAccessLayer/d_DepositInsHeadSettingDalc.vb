@@ -92,7 +92,7 @@ Public Class d_DepositInsHeadSettingDalc
 
         Dim objParam As Object
 
-        ' Insert has no MinValue marker. Only a field left as Nothing is stored as NULL, and a
+        ' A field left as Nothing or holding DateTime.MinValue is stored as NULL. Any other
         ' MinValue is written as an ordinary value.
         If d_depositinsheadsetting.AccountHeadId.HasValue = True Then
             objParam = d_depositinsheadsetting.AccountHeadId

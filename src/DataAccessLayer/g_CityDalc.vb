@@ -142,8 +142,8 @@ Namespace DataAccessLayer
 
             Dim paramValue As Object
             ' Insert sends every column, so an unset property stores NULL instead of being
-            ' skipped. Integer.MinValue and DateTime.MinValue are sent as ordinary values here;
-            ' only Update maps them to NULL.
+            ' skipped. DateTime.MinValue is sent as NULL. Integer.MinValue is sent as an
+            ' ordinary value here; only Update maps it to NULL.
             If g_city.StateId IsNot Nothing Then
                 paramValue = g_city.StateId
             Else

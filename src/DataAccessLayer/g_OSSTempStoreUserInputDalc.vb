@@ -70,8 +70,8 @@ Public Class g_OSSTempStoreUserInputDalc
 
     ''' <summary>
     ''' UserInputId is left out of the column list; the database generates it and the value is
-    ''' returned through UserInputId. Properties that are Nothing are stored as NULL. Unlike Update,
-    ''' a MinValue here is stored as is.
+    ''' returned through UserInputId. Properties that are Nothing are stored as NULL. So is
+    ''' DateTime.MinValue. Unlike Update, any other MinValue here is stored as is.
     ''' </summary>
     Public Overloads Shared Sub Insert(ByVal g_osstempstoreuserinput As g_OSSTempStoreUserInput, ByVal transaction As DbTransaction, ByVal connectionStringName As String, ByRef UserInputId As Integer)
         Dim db As Database

@@ -126,8 +126,8 @@ Public Class g_OrgElementTypeDalc
 
 	'Name
 	paramValue = If(g_orgelementtype.Name IsNot Nothing, g_orgelementtype.Name, Convert.DBNull)
-	' Insert has no MinValue marker: a Nothing property is sent as DBNull, and Integer.MinValue or
-	' DateTime.MinValue is sent as an ordinary value.
+	' A Nothing property or DateTime.MinValue is sent as DBNull, and Integer.MinValue is sent as
+	' an ordinary value.
 	db.AddInParameter(cmd, db.BuildParameterName("Name"), DbType.String, paramValue)
 
 

@@ -138,8 +138,9 @@ Namespace DataAccessLayer
 			Dim valueToInsert As Object
 
 			' Every column parameter is always added, so the insert writes all six columns. A
-			' Nothing string or empty Nullable becomes SQL NULL. Integer.MinValue and
-			' DateTime.MinValue are sent as given here; only Update treats them as null markers.
+			' Nothing string or empty Nullable becomes SQL NULL. So does
+			' DateTime.MinValue. Integer.MinValue is sent as given here; only Update treats it as a
+			' null marker.
 			If Not g_servicestatus.Name Is Nothing Then
 				valueToInsert = g_servicestatus.Name
 			Else

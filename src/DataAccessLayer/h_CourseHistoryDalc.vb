@@ -110,7 +110,7 @@ Public Class h_CourseHistoryDalc
 
 			Dim tempValue As Object
 
-			' On insert every Nothing property becomes NULL. Int32.MinValue and Date.MinValue are
+			' On insert every Nothing property and Date.MinValue becomes NULL. Int32.MinValue is
 			' not turned into NULL here, unlike in Update, which skips Nothing properties and maps
 			' those MinValues to NULL.
 			If h_coursehistory.EmployeeId IsNot Nothing Then

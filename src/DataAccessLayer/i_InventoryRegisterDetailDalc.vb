@@ -86,7 +86,8 @@ Namespace DataAccessLayer
 
             dbCommand = db.GetSqlStringCommand(sql.ToString())
 		' Here a Nothing property is inserted as an explicit NULL, so a column default does not
-		' apply. Unlike Update, MinValue values are stored as they are.
+		' apply. DateTime.MinValue is also
+		' sent as NULL. Unlike Update, other MinValue values are stored as they are.
 		If i_inventoryregisterdetail.InventoryRegisterId IsNot Nothing Then
                 objValue = i_inventoryregisterdetail.InventoryRegisterId
             Else

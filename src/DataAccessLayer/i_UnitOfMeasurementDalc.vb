@@ -114,8 +114,8 @@ Namespace DataAccessLayer
 
 		dbCommand = db.GetSqlStringCommand(sqlQuery.ToString())
 		Dim o_Code As Object
-		' Any property that is Nothing is sent as DBNull and stored as NULL. Insert has no
-		' Int32.MinValue or DateTime.MinValue marker, unlike Update.
+		' Any property that is Nothing is sent as DBNull and stored as NULL. So is
+		' DateTime.MinValue. Insert has no Int32.MinValue marker, unlike Update.
 		If Not i_unitofmeasurement.Code Is Nothing Then
 			o_Code = i_unitofmeasurement.Code
 		Else

@@ -199,8 +199,7 @@ Namespace DataAccessLayer
         Dim sqlQuery As New StringBuilder()
 
         ' Only properties that are not Nothing become assignments, so Nothing means "leave the
-        ' column as it is". At least one property must be set, otherwise the statement has no
-        ' assignments after "set".
+        ' column as it is". If no property is set, no statement is sent and 0 is returned.
         If k_lockertype.LockerTypeName IsNot Nothing Then
             ' A comma goes in only after an earlier assignment, so the list has no leading comma.
             If Not String.IsNullOrEmpty(sqlQuery.ToString()) Then

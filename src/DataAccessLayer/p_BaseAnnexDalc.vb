@@ -217,7 +217,7 @@ Namespace DataAccessLayer
 
             ' Only properties that are not Nothing enter the SET list. A comma is added only once
             ' the builder already holds an assignment, so the list never starts with one. If every
-            ' property is Nothing, the SET list is empty and the statement fails at the server.
+            ' property is Nothing, the SET list is empty, no statement is sent and 0 is returned.
             If (Not p_baseannex.Name Is Nothing) Then
                 If (Not (String.IsNullOrEmpty(sqlQuery.ToString()))) Then
                     sqlQuery.Append(", ")

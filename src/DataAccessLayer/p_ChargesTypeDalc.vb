@@ -89,9 +89,9 @@ Namespace DataAccessLayer
 
 			dbCommand = db.GetSqlStringCommand(sb.ToString())
 
-			' A property that is Nothing is bound as DBNull and stored as NULL. Unlike in Update,
-			' Integer.MinValue and DateTime.MinValue are written as they are and not turned into
-			' NULL.
+			' A property that is Nothing is bound as DBNull and stored as NULL. So is
+			' DateTime.MinValue. Unlike in Update, Integer.MinValue is written as it is and not
+			' turned into NULL.
 			If (p_chargestype.Code IsNot Nothing) Then
 				objectValue = p_chargestype.Code
 			Else
@@ -219,7 +219,7 @@ Namespace DataAccessLayer
 			Dim dbCommand As DbCommand = Nothing
 			Dim sb As New StringBuilder ()
 			' Only properties that are not Nothing enter the SET list, so this is a partial
-			' update. Callers must set at least one field other than the key.
+			' update. With no field set other than the key, nothing is sent and 0 is returned.
 			If p_chargestype.Code IsNot Nothing Then
 				If Not String.IsNullOrEmpty(sb.ToString()) Then
 					sb.Append(", ")

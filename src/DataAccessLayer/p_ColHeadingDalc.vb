@@ -80,8 +80,8 @@ Namespace DataAccessLayer
             sqlCommand += " select scope_identity()"
             Dim dbCommand As DbCommand = db.GetSqlStringCommand(sqlCommand)
             Dim val As Object
-            ' Insert has no MinValue check, unlike Update. A property that is Nothing is sent as
-            ' DBNull, and Integer.MinValue or DateTime.MinValue is stored as that value.
+            ' A property that is Nothing or holds DateTime.MinValue is sent as DBNull. Unlike
+            ' Update, Integer.MinValue is stored as that value.
             If p_colheading.AnnexId IsNot Nothing Then
                 val = p_colheading.AnnexId
             Else

@@ -107,8 +107,8 @@ Public Class p_CreditCeilingDalc
 
         command = db.GetSqlStringCommand(sqlQuery.ToString())
 
-        ' Unlike Update, Insert maps only Nothing to NULL; a MinValue in any field is inserted as
-        ' that value.
+        ' Unlike Update, Insert maps only Nothing and DateTime.MinValue to NULL; any other
+        ' MinValue is inserted as that value.
         Dim valueTargetMarketId As Object
         If p_creditceiling.TargetMarketId IsNot Nothing Then        
             valueTargetMarketId = p_creditceiling.TargetMarketId
@@ -259,7 +259,7 @@ Public Class p_CreditCeilingDalc
         Dim sqlQuery As New StringBuilder
 
         ' Only properties that are not Nothing become set clauses. If every property is Nothing,
-        ' the set list is empty and the statement sent to the database has no assignments.
+        ' the set list is empty, no statement is sent and 0 is returned.
         If p_creditceiling.TargetMarketId IsNot Nothing Then
             If (Not (String.IsNullOrEmpty(sqlQuery.ToString()))) Then
                 sqlQuery.Append(", ")

@@ -206,8 +206,8 @@ Public Class p_MaxApprovalLimitDalc
 
     ''' <summary>
     ''' Partial update that only assigns the properties that have a value, so Nothing means "leave
-    ''' unchanged". At least one property must have a value, otherwise the SET list is empty and the
-    ''' statement cannot run. Returns the number of rows affected.
+    ''' unchanged". If no property has a value, the SET list is empty and no statement is sent.
+    ''' Returns the number of rows affected, 0 then.
     ''' </summary>
     Public Shared Function Update(ByVal p_maxapprovallimit As p_MaxApprovalLimit, ByVal criteria As String, ByVal transaction As DbTransaction, ByVal connectionStringName As String) As Integer
 

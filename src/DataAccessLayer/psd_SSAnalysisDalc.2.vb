@@ -511,15 +511,15 @@ Partial Public Class psd_SSAnalysisDalc
         ' unknown BankId is rejected only when the command executes. No row is written in that
         ' case and SSAnalysisId stays unchanged.
         db.AddInParameter(cmd, db.BuildParameterName("BankId"), DbType.Int32, temp)
-        If (psd_ssanalysis.AnalysisDate IsNot Nothing) Then
+        If (psd_ssanalysis.AnalysisDate IsNot Nothing AndAlso psd_ssanalysis.AnalysisDate.Value <> DateTime.MinValue) Then
             temp = psd_ssanalysis.AnalysisDate
         Else
             temp = DBNull.Value
         End If
 
-        ' DbType.DateTime maps to SQL Server datetime, which starts at 1 January 1753. An
-        ' AnalysisDate earlier than that, such as DateTime.MinValue, fails the whole insert at
-        ' execution time. The time of day is sent as it is, without truncation here.
+        ' DbType.DateTime maps to SQL Server datetime, which starts at 1 January 1753.
+        ' DateTime.MinValue is sent as NULL; any other AnalysisDate earlier than that fails the
+        ' whole insert at execution time. The time of day is sent as it is, without truncation here.
         db.AddInParameter(cmd, db.BuildParameterName("AnalysisDate"), DbType.DateTime, temp)
         ' From here to PerBRRating every value is sent as DbType.Decimal with no precision or
         ' scale set, so SqlClient takes them from each value. The column's own type then decides
@@ -3397,7 +3397,7 @@ Partial Public Class psd_SSAnalysisDalc
         ' CreatedBy is sent as Int32, the same type as BankId. As with BankId, any constraint on
         ' the column is checked only when the command executes.
         db.AddInParameter(cmd, db.BuildParameterName("CreatedBy"), DbType.Int32, temp)
-        If (psd_ssanalysis.CreatedOn IsNot Nothing) Then
+        If (psd_ssanalysis.CreatedOn IsNot Nothing AndAlso psd_ssanalysis.CreatedOn.Value <> DateTime.MinValue) Then
             temp = psd_ssanalysis.CreatedOn
         Else
             temp = DBNull.Value
@@ -3414,7 +3414,7 @@ Partial Public Class psd_SSAnalysisDalc
             temp = DBNull.Value
         End If
         db.AddInParameter(cmd, db.BuildParameterName("LastModifiedBy"), DbType.Int32, temp)
-        If (psd_ssanalysis.LastModifiedOn IsNot Nothing) Then
+        If (psd_ssanalysis.LastModifiedOn IsNot Nothing AndAlso psd_ssanalysis.LastModifiedOn.Value <> DateTime.MinValue) Then
             temp = psd_ssanalysis.LastModifiedOn
         Else
             temp = DBNull.Value

@@ -117,7 +117,7 @@ Namespace DataAccessLayer
 			dbCommand = db.GetSqlStringCommand(sqlCommand.ToString())
 
 					' Insert writes a Nothing property as NULL and always sends all six columns.
-					' Unlike Update, no MinValue marker is checked here.
+					' Unlike Update, only DateTime.MinValue is checked here, and sent as NULL.
 					If r_ratioformulaaccounthead.RatioFormulaId IsNot Nothing Then
 						value = r_ratioformulaaccounthead.RatioFormulaId
 					Else

@@ -208,8 +208,8 @@ Namespace DataAccessLayer
 			Dim sqlCmd As DbCommand
 			Dim sqlQuery As New StringBuilder
 
-			' Only properties that are not Nothing appear in the SET list. At least one property
-			' must be set, or the statement has no assignments.
+			' Only properties that are not Nothing appear in the SET list. If no property is
+			' set, no statement is sent and 0 is returned.
 			If s_salary.SalaryDate IsNot Nothing Then
 				If Not String.IsNullOrEmpty(sqlQuery.ToString) Then
 					sqlQuery.Append(", ")

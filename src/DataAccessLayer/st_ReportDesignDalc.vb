@@ -125,8 +125,8 @@ Namespace DataAccessLayer
             sqlQuery.Append(" select scope_identity()")
             Dim dbCommand As DbCommand = db.GetSqlStringCommand(sqlQuery.ToString())
             Dim paramValue As Object
-            ' Only Nothing becomes NULL here. Unlike Update, an Int32.MinValue or
-            ' DateTime.MinValue is sent as that literal value.
+            ' Nothing and DateTime.MinValue become NULL here. Unlike Update, an Int32.MinValue
+            ' is sent as that literal value.
             If st_reportdesign.ParentReportId Is Nothing Then
                 paramValue = DBNull.Value
             Else
@@ -271,9 +271,8 @@ Namespace DataAccessLayer
             ' Builds a partial update. A property that is Nothing is left out of the SET list, so
             ' its column keeps its stored value. To write NULL instead, set an Int32 or DateTime
             ' property to its MinValue. String properties have no such marker and cannot be
-            ' cleared this way. At least one property must be non-null. Otherwise the statement
-            ' has no assignments and the database rejects it. Returns the number of rows the
-            ' database reports as affected.
+            ' cleared this way. If every property is Nothing, no statement is sent and 0 is
+            ' returned. Otherwise returns the number of rows the database reports as affected.
             Dim db As Database
             If String.IsNullOrEmpty(connectionStringName) Then
                 db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)

@@ -53,9 +53,9 @@ Public Class t_AppraisalDataDalc
 
     End Sub
     ''' <summary>
-    ''' Every column is sent on insert, and a property left as Nothing becomes NULL. Unlike Update,
-    ''' this method writes Int32.MinValue and DateTime.MinValue as given and does not turn them into
-    ''' NULL. The new key is returned through AppraisalDataId.
+    ''' Every column is sent on insert, and a property left as Nothing becomes NULL. So does
+    ''' DateTime.MinValue. Unlike Update, this method writes Int32.MinValue as given and does not
+    ''' turn it into NULL. The new key is returned through AppraisalDataId.
     ''' </summary>
     Public Shared Sub Insert(ByVal t_appraisaldata As t_AppraisalData, ByVal transaction As DbTransaction, ByVal connectionStringName As String, ByRef AppraisalDataId As Integer)
         '-- Create an instance of the Database object by passing
@@ -221,8 +221,8 @@ Public Class t_AppraisalDataDalc
 
     End Function
     ''' <summary>
-    ''' Only properties that are not Nothing are written; the rest keep their stored values. At
-    ''' least one must be set, or the SET list is empty. With no criteria the row is matched by
+    ''' Only properties that are not Nothing are written; the rest keep their stored values. If
+    ''' none is set, no statement is sent and 0 is returned. With no criteria the row is matched by
     ''' t_appraisaldata.AppraisalDataId. With criteria, the text is appended verbatim as the WHERE
     ''' clause, the key is ignored and any number of rows may change. Returns the count of affected
     ''' rows, which is 0 when nothing matched.

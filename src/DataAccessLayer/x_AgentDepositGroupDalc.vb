@@ -136,9 +136,9 @@ Public Class x_AgentDepositGroupDalc
 
 			dbCommand = db.GetSqlStringCommand(sqlCommand)
 
-			' Insert writes every column, and a Nothing property becomes NULL. Unlike Update,
-			' Int32.MinValue and DateTime.MinValue are sent here as ordinary values and are not
-			' turned into NULL.
+			' Insert writes every column, and a Nothing property becomes NULL. So does
+			' DateTime.MinValue. Unlike Update, Int32.MinValue is sent here as an ordinary value
+			' and is not turned into NULL.
 			If x_agentdepositgroup.LedgerGroupId IsNot Nothing Then
 				paramValue = x_agentdepositgroup.LedgerGroupId
 			Else
@@ -451,8 +451,8 @@ Public Class x_AgentDepositGroupDalc
 			End If
 			
 			' The prefix goes in only now, after the assignments and the where clause, so the
-			' comma checks above never see the keyword text. At least one property must be
-			' non-Nothing, or no assignment follows "set".
+			' comma checks above never see the keyword text. With every property Nothing, the
+			' method has already returned 0 above.
 			sqlCommandBuilder.Insert(0, "update x_AgentDepositGroup set ")
 			
 			dbCommand = db.GetSqlStringCommand(sqlCommandBuilder.ToString())

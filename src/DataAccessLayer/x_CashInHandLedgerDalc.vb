@@ -344,8 +344,8 @@ Namespace DataAccessLayer
 
 
             ' Only fields that have a value become assignments, so a field left as Nothing keeps
-            ' its stored column value. At least one field must have a value, otherwise the
-            ' statement has no assignments between "set" and "where".
+            ' its stored column value. If no field has a value, no statement is sent and 0
+            ' is returned.
             If x_cashinhandledger.OrgElementId.HasValue Then
                 If Not String.IsNullOrEmpty(sql.ToString) Then
                     sql.Append(", ")

@@ -90,8 +90,8 @@ Public Class x_CutOffLnCcOdRecoveryDalc
 
         dbCommand = db.GetSqlStringCommand(sqlCommand.ToString())
 
-        ' Unlike Update, Insert always sends all seven columns. A field without a value goes in as
-        ' NULL, and a MinValue is sent as is rather than turned into NULL.
+        ' Unlike Update, Insert always sends all seven columns. A field without a value or holding
+        ' DateTime.MinValue goes in as NULL; any other MinValue is sent as is.
         If x_cutofflnccodrecovery.AccountId.HasValue Then
             o = x_cutofflnccodrecovery.AccountId
         Else
@@ -208,8 +208,7 @@ Public Class x_CutOffLnCcOdRecoveryDalc
         Dim sqlCommand As New StringBuilder()
 
         ' Only fields that have a value go into the set list; fields left as Nothing keep their
-        ' stored column values. At least one field must have a value, or the statement reaches the
-        ' database with no assignments and is rejected.
+        ' stored column values. If no field has a value, no statement is sent and 0 is returned.
         If x_cutofflnccodrecovery.AccountId.HasValue Then
             If Not String.IsNullOrEmpty(sqlCommand.ToString) Then
                 sqlCommand.Append(", ")

@@ -96,9 +96,9 @@ Namespace DataAccessLayer
             cmd = db.GetSqlStringCommand(sql.ToString())
 
             Dim dbValue As Object
-            ' Insert always writes all seven columns, and any property without a value is stored
-            ' as NULL. Int32.MinValue and DateTime.MinValue get no special treatment here and are
-            ' written as they are.
+            ' Insert always writes all seven columns, and any property without a value or holding
+            ' DateTime.MinValue is stored as NULL. Int32.MinValue gets no special treatment here
+            ' and is written as it is.
             If x_demanddraftdetail.DemandDraftId.HasValue Then
                 dbValue = x_demanddraftdetail.DemandDraftId
             Else
@@ -223,9 +223,8 @@ Namespace DataAccessLayer
 
             Dim cmd As DbCommand
             Dim sql As New StringBuilder()
-            ' Only properties that have a value join the SET list, so this is a partial update. At
-            ' least one column property must be set, or nothing follows "set" and the statement is
-            ' not valid SQL.
+            ' Only properties that have a value join the SET list, so this is a partial update. If
+            ' no column property is set, no statement is sent and 0 is returned.
             If x_demanddraftdetail.DemandDraftId.HasValue Then
                 If Not String.IsNullOrEmpty(sql.ToString()) Then
                     sql.Append(", ")

@@ -161,9 +161,9 @@ Namespace DataAccessLayer
             sqlCommand = databaseInstance.GetSqlStringCommand(sqlQuery.ToString())
 
             Dim paramValue As Object
-            ' A property without a value is sent as DBNull and stored as NULL. Unlike Update,
-            ' Insert gives no special meaning to Integer.MinValue or DateTime.MinValue and sends
-            ' them as ordinary values.
+            ' A property without a value is sent as DBNull and stored as NULL. So is
+            ' DateTime.MinValue. Unlike Update, Insert gives no special meaning to Integer.MinValue
+            ' and sends it as an ordinary value.
             If x_demanddraftpayorderrealisation.Mode.HasValue Then
                 paramValue = x_demanddraftpayorderrealisation.Mode
             Else

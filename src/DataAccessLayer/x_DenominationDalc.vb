@@ -95,8 +95,8 @@ Namespace DataAccessLayer
 
             dbCommand = db.GetSqlStringCommand(sqlQuery.ToString())
 
-            ' Insert turns only Nothing into NULL. A MinValue sentinel, which Update treats as
-            ' NULL, is written here as the value itself.
+            ' Insert turns Nothing and DateTime.MinValue into NULL. Any other MinValue sentinel,
+            ' which Update treats as NULL, is written here as the value itself.
             If x_denomination.Denomination IsNot Nothing Then
                 returnValue = x_denomination.Denomination
             Else

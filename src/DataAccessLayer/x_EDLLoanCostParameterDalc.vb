@@ -277,8 +277,8 @@ Namespace DataAccessLayer
 			' Start building the updateCommand
 			Dim sqlCommand As String = String.Empty
 			' Only properties that are not Nothing appear in the SET list, so Nothing means "leave
-			' this column as it is". If every property is Nothing, nothing follows "set", and the
-			' database rejects the statement.
+			' this column as it is". If every property is Nothing, no statement is sent and 0 is
+			' returned.
 			Dim sqlCommandBuilder As New StringBuilder()
 
 			If Not (x_edlloancostparameter.Code Is Nothing) Then

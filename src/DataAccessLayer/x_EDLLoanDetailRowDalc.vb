@@ -125,8 +125,8 @@ Namespace DataAccessLayer
 
             dbCommand = db.GetSqlStringCommand(sqlQuery.ToString())
 
-            ' Insert writes every column, and a missing value becomes NULL. Unlike Update,
-            ' Int32.MinValue and DateTime.MinValue are stored as they are, not turned into NULL.
+            ' Insert writes every column, and a missing value becomes NULL. So does
+            ' DateTime.MinValue. Unlike Update, Int32.MinValue is stored as it is, not NULL.
             If x_edlloandetailrow.Code Is Nothing Then
                 paramValue = DBNull.Value
             Else
@@ -272,8 +272,8 @@ Namespace DataAccessLayer
 
         ''' <summary>
         ''' Only properties that have a value go into the set list, so a property left as Nothing
-        ''' keeps its stored column unchanged. If every property is Nothing, the set list is empty
-        ''' and the statement is invalid, so at least one property must be set. To store NULL, pass
+        ''' keeps its stored column unchanged. If every property is Nothing, the set list is empty,
+        ''' no statement is sent and 0 is returned. To store NULL, pass
         ''' Int32.MinValue for an integer field or DateTime.MinValue for a date field. Code and
         ''' Description have no such marker.
         ''' </summary>

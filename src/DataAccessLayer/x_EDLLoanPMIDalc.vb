@@ -209,8 +209,8 @@ Namespace DataAccessLayer
                     
         ''' <summary>
         ''' Only properties that have a value appear in the SET list; Nothing leaves that column as
-        ''' it is. At least one non-key property must have a value, or the SET list is empty.
-        ''' Returns the number of rows affected, which is 0 when nothing matched.
+        ''' it is. Returns the number of rows affected, which is 0 when nothing matched or
+        ''' no non-key property has a value (then no statement is sent).
         ''' </summary>
         Public Shared Function Update(ByVal x_edlloanpmi As x_EDLLoanPMI, ByVal criteria As String, ByVal transaction As DbTransaction, ByVal connectionStringName As String) As Integer
                     

@@ -127,8 +127,8 @@ Namespace DataAccessLayer
 			sqlInsert.Append(" select scope_identity()")
 			sqlCommand = db.GetSqlStringCommand(sqlInsert.ToString())
 
-				' In Insert, a property that is Nothing is stored as NULL. Unlike Update, a
-				' MinValue here is sent as an ordinary value.
+				' In Insert, a property that is Nothing is stored as NULL. So is
+				' DateTime.MinValue. Unlike Update, any other MinValue here is sent as an ordinary value.
 				If (x_fdtransfer.CertificateNumber.HasValue()) Then
 					value = x_fdtransfer.CertificateNumber
 				Else

@@ -151,9 +151,9 @@ Namespace DataAccessLayer
 
 			Dim objValue As Object
 
-			' Insert writes every column, and a field that is Nothing becomes NULL. Insert has no
-			' MinValue sentinel, so a field holding Int32.MinValue or DateTime.MinValue is sent as
-			' that value.
+			' Insert writes every column, and a field that is Nothing becomes NULL. So does
+			' DateTime.MinValue. Insert has no other MinValue sentinel, so a field holding
+			' Int32.MinValue is sent as that value.
 			If x_globalecsschedule.GlobalEcsMandateId IsNot Nothing Then
 				objValue = x_globalecsschedule.GlobalEcsMandateId
 			Else

@@ -106,8 +106,8 @@ Public Class x_GlobalEcsTransactionDalc
         command = database.GetSqlStringCommand(commandText.ToString())
 
         Dim parametervalue As Object
-        ' Insert maps only Nothing to NULL. The MinValue sentinels that Update treats as NULL are
-        ' stored here as ordinary values.
+        ' Insert maps Nothing and DateTime.MinValue to NULL. The other MinValue sentinels that
+        ' Update treats as NULL are stored here as ordinary values.
         If x_globalecstransaction.EcsLotNumber IsNot Nothing Then
             parametervalue = x_globalecstransaction.EcsLotNumber
         Else
@@ -287,8 +287,8 @@ Public Class x_GlobalEcsTransactionDalc
         Dim command As DbCommand
 
         Dim commandText As New StringBuilder
-        ' Only fields that are not Nothing get an assignment. At least one field must be set, or
-        ' the statement has no assignments between "set" and "where".
+        ' Only fields that are not Nothing get an assignment. If none is set, no
+        ' statement is sent and 0 is returned.
         If x_globalecstransaction.EcsLotNumber IsNot Nothing Then
             If Not String.IsNullOrEmpty(commandText.ToString()) Then
                 commandText.Append(", ")

@@ -82,8 +82,8 @@ Namespace DataAccessLayer
 				
 			Dim tempValue As Object
 		
-			' Unlike Update, Insert treats only a missing value as NULL. A MinValue is stored as
-			' it is.
+			' Unlike Update, Insert treats only a missing value and DateTime.MinValue as NULL. Any
+			' other MinValue is stored as it is.
 			If x_nhfcollectiondetail.NHFCollectionId.HasValue Then
 			  tempValue = x_nhfcollectiondetail.NHFCollectionId
 			Else
@@ -210,8 +210,8 @@ Namespace DataAccessLayer
 			Dim dbCommand As DbCommand = Nothing
 
 			' Only properties that have a value enter the set list, so a property left as Nothing
-			' keeps its column unchanged. At least one property must have a value for the set list
-			' to be formed.
+			' keeps its column unchanged. If no property has a value, no statement is sent and
+			' 0 is returned.
 			If x_nhfcollectiondetail.NHFCollectionId.HasValue Then
 				' The builder holds only assignments at this point, so being empty means no
 				' assignment has been written yet and no comma is needed. This is why the "update

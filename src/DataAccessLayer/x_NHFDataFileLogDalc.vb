@@ -122,8 +122,8 @@ Namespace DataAccessLayer
             sqlCommand = db.GetSqlStringCommand(builder.ToString())
 
             ' Every one of the seven parameters is always added because the insert text names all
-            ' seven. Nothing is sent as DBNull so the column is stored as NULL. Unlike Update,
-            ' MinValue values are stored as given.
+            ' seven. Nothing is sent as DBNull so the column is stored as NULL. So is
+            ' DateTime.MinValue. Unlike Update, other MinValue values are stored as given.
             If x_nhfdatafilelog.NHFNumber IsNot Nothing Then
                 parameterValue = x_nhfdatafilelog.NHFNumber
             Else
@@ -319,8 +319,8 @@ Namespace DataAccessLayer
 
 
             ' Only non-Nothing properties go into the set list, so here Nothing means "leave the
-            ' column unchanged", while Insert writes NULL for it. At least one property must be
-            ' non-Nothing, or the set list is empty and the statement is not valid SQL.
+            ' column unchanged", while Insert writes NULL for it. If every property is
+            ' Nothing, the set list is empty, no statement is sent and 0 is returned.
             If x_nhfdatafilelog.NHFNumber IsNot Nothing Then
                 If Not String.IsNullOrEmpty(builder.ToString()) Then
                     builder.Append(", ")

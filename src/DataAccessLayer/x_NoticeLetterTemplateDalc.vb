@@ -125,8 +125,8 @@ Namespace DataAccessLayer
             'then create connection by itself
             cmd = db.GetSqlStringCommand(sb.ToString())
             ' On insert, Nothing becomes DBNull.Value. A parameter whose value is Nothing counts
-            ' as not supplied, so DBNull is what actually writes NULL. There is no MinValue marker
-            ' on this path: Int32.MinValue and DateTime.MinValue are written as ordinary values.
+            ' as not supplied, so DBNull is what actually writes NULL. DateTime.MinValue is also
+            ' sent as DBNull; Int32.MinValue is written as an ordinary value.
             If x_noticelettertemplate.LetterTemplateName IsNot Nothing Then
                 paramValue = x_noticelettertemplate.LetterTemplateName
             Else
@@ -268,8 +268,8 @@ Namespace DataAccessLayer
 
             Dim cmd As DbCommand
             Dim sb As New StringBuilder()
-            ' Only properties that are not Nothing take part in the update. At least one must be
-            ' set, or the statement reaches the where clause with an empty set list.
+            ' Only properties that are not Nothing take part in the update. If none is set, no
+            ' statement is sent and 0 is returned.
             If x_noticelettertemplate.LetterTemplateName IsNot Nothing Then
                 ' A comma goes in only when a column has already been written. For example, if
                 ' only LetterFormat and LastModifiedOn are set, the list is "LetterFormat =

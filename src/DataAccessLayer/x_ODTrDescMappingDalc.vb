@@ -99,8 +99,8 @@ Public Class x_ODTrDescMappingDalc
 
         Dim paramValue As Object
 
-        ' A null property is sent as DBNull. Unlike Update, Int32.MinValue and DateTime.MinValue
-        ' are sent as they are.
+        ' A null property or DateTime.MinValue is sent as DBNull. Unlike Update, Int32.MinValue
+        ' is sent as it is.
         If x_odtrdescmapping.TransactionDescriptipnId.HasValue Then
             paramValue = x_odtrdescmapping.TransactionDescriptipnId
         Else

@@ -182,7 +182,7 @@ Public Class x_loanRepaymentTransactionDalc
         ' With criteria empty, only the row whose loanRepaymentTransactionID equals the record's
         ' key is updated. With criteria given, the text is placed after where as literal SQL, the
         ' key is ignored, and every matching row gets the same values. If no field has a value,
-        ' the set list is empty and the statement cannot run.
+        ' no statement is sent and 0 is returned.
         If String.IsNullOrEmpty(criteria) Then sqlCommand.AppendFormat("  where  loanRepaymentTransactionID = {0}", db.BuildParameterName("loanRepaymentTransactionID")) Else sqlCommand.AppendFormat(" where {0}", criteria)
         ' The prefix is inserted last so that the separator checks above see an empty builder for
         ' the first field.

@@ -560,7 +560,7 @@ Namespace DataAccessLayer
         sqlCommand.AppendFormat("delete from b_AgentClientNominee")
 
         If String.IsNullOrEmpty(criteria) Then
-            sqlCommand.AppendFormat(" where AgentClientNomineeId = " & " {0}", database.BuildParameterName("AgentClientNomineeId"))
+            sqlCommand.AppendFormat(" where AgentClientNomineeId =  {0}", database.BuildParameterName("AgentClientNomineeId"))
         Else
             sqlCommand.AppendFormat(" where {0}", criteria)
         End If

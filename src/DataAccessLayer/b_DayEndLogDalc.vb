@@ -63,7 +63,7 @@ Namespace DataAccessLayer
             End If
             Dim command As DbCommand
             Dim sqlCommand As New StringBuilder()
-            sqlCommand.Append("insert into " & "b_DayEndLog" & "(")
+            sqlCommand.Append("insert into b_DayEndLog(")
 
             sqlCommand.Append("[WorkingDateId], [ActivityName], [Value], [CreatedBy], [CreatedOn], [LastModifiedBy], [LastModifiedOn], [sessionnumber]")
             sqlCommand.Append(") values( ")
@@ -242,7 +242,7 @@ Namespace DataAccessLayer
                 updateCommand.AppendFormat(" where {0}", criteria)
             End If
 
-            updateCommand.Insert(0, "update " & "b_DayEndLog" & " set ")
+            updateCommand.Insert(0, "update b_DayEndLog set ")
             command = db.GetSqlStringCommand(updateCommand.ToString())
 
             If b_dayendlog.WorkingDateId.HasValue Then

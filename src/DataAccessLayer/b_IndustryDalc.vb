@@ -120,7 +120,7 @@ Public Class b_IndustryDalc
 
 		Dim strSql As New StringBuilder
 
-		strSql.Append("insert into " & "b_Industry(")
+		strSql.Append("insert into b_Industry(")
 		strSql.Append("[IndustryCode], [Name], [IndustrySize], [CreatedBy], [CreatedOn], [LastModifyBy]" & _
 ", [LastModifiedOn]")
 		strSql.Append(") values( ")
@@ -357,7 +357,7 @@ Public Class b_IndustryDalc
 			strSql.Append(String.Format(" where {0}", criteria))
 		End If
 
-		strSql.Insert(0, "update " & "b_Industry set ")
+		strSql.Insert(0, "update b_Industry set ")
 
 		sqlComm = db.GetSqlStringCommand(strSql.ToString)
 
@@ -510,7 +510,7 @@ Public Class b_IndustryDalc
 
 		Dim strSql As New StringBuilder
 
-		strSql.AppendFormat("delete from " & "b_Industry")
+		strSql.AppendFormat("delete from b_Industry")
 
 		If String.IsNullOrEmpty(criteria) Then
 			strSql.AppendFormat(" where IndustryId =  {0}", db.BuildParameterName("IndustryId"))

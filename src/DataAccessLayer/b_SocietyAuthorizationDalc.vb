@@ -98,7 +98,7 @@ Public Class b_SocietyAuthorizationDalc
 		Dim sqlQuery As New StringBuilder
 		' SocietyChildId is not in the column list because the database generates it. The select
 		' scope_identity() appended below returns it.
-		sqlQuery.Append("insert into " & "b_SocietyAuthorization" & "(")
+		sqlQuery.Append("insert into b_SocietyAuthorization(")
 		' The placeholders below follow this column list one for one, so a column added here needs
 		' its placeholder at the same position.
 		sqlQuery.Append("[SocietyId], [ChairmanName], [ChairmanAuthFrom], [ChairmanAuthTo], [SecretaryName], [SecretaryAuthFrom], [SecretaryAuthTo], [CreatedBy], [CreatedOn], [LastModifyBy], [LastModifiedOn]")
@@ -337,7 +337,7 @@ Public Class b_SocietyAuthorizationDalc
 		End If
 		' The prefix is inserted at the front only now. Appending it first would make every comma
 		' check above true and produce "set , SocietyId = ...".
-		sqlQuery.Insert(0, "update " & "b_SocietyAuthorization" & " set ")
+		sqlQuery.Insert(0, "update b_SocietyAuthorization set ")
 		command = db.GetSqlStringCommand(sqlQuery.ToString())
 		' Each parameter is added under the same condition as its assignment above, so every
 		' placeholder in the SET list has exactly one parameter.
@@ -499,7 +499,7 @@ Public Class b_SocietyAuthorizationDalc
 		End If
 		Dim command As DbCommand
 		Dim sqlQuery As New StringBuilder
-		sqlQuery.AppendFormat("delete from " & "b_SocietyAuthorization") 
+		sqlQuery.AppendFormat("delete from b_SocietyAuthorization") 
 		' With empty criteria the key is read from the object, so the object must not be Nothing
 		' then. The overloads that pass Nothing for the object therefore need non-empty criteria.
 		If String.IsNullOrEmpty(criteria) Then

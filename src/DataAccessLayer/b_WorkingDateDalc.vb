@@ -662,7 +662,7 @@ Namespace DataAccessLayer
 			sqlCommandBuilder.AppendFormat("delete from b_WorkingDate")
 
 			If String.IsNullOrEmpty(criteria) Then
-				sqlCommandBuilder.AppendFormat(" where WorkingDateId = " & " {0}", db.BuildParameterName("WorkingDateId"))
+				sqlCommandBuilder.AppendFormat(" where WorkingDateId =  {0}", db.BuildParameterName("WorkingDateId"))
 			Else
 				sqlCommandBuilder.AppendFormat(" where {0}", criteria)
 			End If

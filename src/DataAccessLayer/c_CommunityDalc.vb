@@ -117,7 +117,7 @@ Namespace DataAccessLayer
 
             Dim sqlText As StringBuilder = New StringBuilder()
 
-            sqlText.Append("insert into " & "c_Community" & "(")
+            sqlText.Append("insert into c_Community(")
 
             sqlText.Append("[CommunityName], [CreatedBy], [CreatedOn], [LastModifiedBy], [LastModifiedOn]")
             sqlText.Append(") values( ")
@@ -308,7 +308,7 @@ Namespace DataAccessLayer
             sqlText.AppendFormat(" where {0}", criteria)
             End If
 			
-			sqlText.Insert(0, "update " & "c_Community" & " set ")
+			sqlText.Insert(0, "update c_Community set ")
 
 			tmpDbCommand = db.GetSqlStringCommand(sqlText.ToString)
 
@@ -452,7 +452,7 @@ Namespace DataAccessLayer
 
             Dim sqlText As StringBuilder = New StringBuilder()
 
-			sqlText.AppendFormat("delete from " & "c_Community")
+			sqlText.AppendFormat("delete from c_Community")
 
 
 			If  String.IsNullOrEmpty(criteria) then
@@ -508,7 +508,7 @@ Namespace DataAccessLayer
 
 			Dim tmpDbCommand As System.Data.Common.DbDataReader
 
-			Dim selectClause As String = "select * from " & "c_Community"
+			Dim selectClause As String = "select * from c_Community"
 			
 			If  Not String.IsNullOrEmpty(criteria) then
 			selectClause += " where " & criteria

@@ -68,7 +68,7 @@ Public Class c_OtherReceivableDalc
 			
 			Dim sql As New StringBuilder()
 		
-			sql.Append("insert into " & "c_OtherReceivable(")
+			sql.Append("insert into c_OtherReceivable(")
 			
 			sql.Append("[Description], [MappedAccountHeadIdCr], [MappedAccountHeadIdDr], [CreatedBy], [CreatedOn], [LastModifiedBy], [LastModifiedOn], [ReceivableCategory]")
 			sql.Append(") values( ")
@@ -269,7 +269,7 @@ Public Class c_OtherReceivableDalc
       			sql.Append(String.Format(" where {0}", criteria))
 			End If
        
-			sql.Insert(0, "update " & "c_OtherReceivable" & " set ")
+			sql.Insert(0, "update c_OtherReceivable set ")
 			
 			sqlCommand = context.GetSqlStringCommand(sql.ToString())
 			
@@ -385,7 +385,7 @@ Public Class c_OtherReceivableDalc
 			
 			Dim sql As New StringBuilder()
 			
-			sql.AppendFormat("delete from " & "c_OtherReceivable")
+			sql.AppendFormat("delete from c_OtherReceivable")
 		
 			 If String.IsNullOrEmpty(criteria) Then
 				sql.AppendFormat(" where OtherReceivableId =  {0}", context.BuildParameterName("OtherReceivableId"))

@@ -412,7 +412,7 @@ Namespace DataAccessLayer
             Else
                 sqlQuery.AppendFormat(" where {0}", criteria)
             End If
-            sqlQuery.Insert(0, "update" & " g_GLEntryExtCounter set ")
+            sqlQuery.Insert(0, "update g_GLEntryExtCounter set ")
             dbCommand = db.GetSqlStringCommand(sqlQuery.ToString())
             If Not g_glentryextcounter.OrgElementId Is Nothing Then
                 If g_glentryextcounter.OrgElementId = Int32.MinValue Then
@@ -608,7 +608,7 @@ Namespace DataAccessLayer
                 db = DatabaseFactory.CreateDatabase(connectionStringName)
             End If
             Dim sqlQuery As New StringBuilder()
-            sqlQuery.AppendFormat("delete from " & "g_GLEntryExtCounter")
+            sqlQuery.AppendFormat("delete from g_GLEntryExtCounter")
             If String.IsNullOrEmpty(criteria) Then
                 sqlQuery.AppendFormat(" where GLEntryExtCounterId =  {0}", db.BuildParameterName("GLEntryExtCounterId"))
             Else
@@ -650,7 +650,7 @@ Namespace DataAccessLayer
         ''' <returns>List of g_GLEntryExtCounter objects.</returns>
         ''' <exception cref="Exception"></exception>
         Public Shared Function Retrieve(criteria As String, connectionStringName As String) As List(Of g_GLEntryExtCounter)
-            Dim sqlQuery As String = "select * " & "from g_GLEntryExtCounter"
+            Dim sqlQuery As String = "select * from g_GLEntryExtCounter"
             If Not String.IsNullOrEmpty(criteria) Then
                 sqlQuery += " where " & criteria
             End If

@@ -331,7 +331,7 @@ Public Class g_hoAddressDalc
         End If
 
         If String.IsNullOrEmpty(criteria) Then
-            sqlCommand.AppendFormat("  where " & " AddressId = {0}", db.BuildParameterName("AddressId"))
+            sqlCommand.AppendFormat("  where  AddressId = {0}", db.BuildParameterName("AddressId"))
         Else
             sqlCommand.AppendFormat(" where {0}", criteria)
         End If

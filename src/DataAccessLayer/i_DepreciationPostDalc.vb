@@ -124,7 +124,7 @@ Namespace DataAccessLayer
 				
 			End If
 			Dim sqlCommand As String = "insert into i_DepreciationPost(" + "[AccountHeadId], [InventoryCategoryId], [OrgElementId], [OrgElementDepartmentId], [FinancialYearId], [DepricitionMonth], [Amount], [PostingDate]" +
-			") values( " & "{0}" & ", " & "{1}" & ", " & "{2}" & ", " & "{3}" & ", " & "{4}" & ", " & "{5}" & ", " & "{6}" & ", " & "{7}" & ")" +
+			") values( {0}, {1}, {2}, {3}, {4}, {5}, {6}, {7})" +
 			" select scope_identity()"
 			
 			'if there are any parameters, then format them using the current database parameter format.

@@ -46,7 +46,7 @@ Namespace DataAccessLayer
             Dim dbCommand As DbCommand = Nothing
             Dim paramValue As Object
             Dim sqlCommandBuilder As New System.Text.StringBuilder
-            sqlCommandBuilder.Append("insert into " & "p_Schedule" & "(")
+            sqlCommandBuilder.Append("insert into p_Schedule(")
             'Add all columns
             sqlCommandBuilder.Append("[Code], [Name], [SeqNo], [Remarks], [Status], [CreatedBy], [CreatedOn], [LastModifiedBy], [LastModifiedOn]")
             'End of insert verb field list

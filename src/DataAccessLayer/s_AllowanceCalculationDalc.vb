@@ -116,7 +116,7 @@ Namespace DataAccessLayer
 
 			dim sqlQuery as StringBuilder = new StringBuilder()
 
-			sqlQuery.Append("insert into " & "s_AllowanceCalculation" & "(")
+			sqlQuery.Append("insert into s_AllowanceCalculation(")
 			sqlQuery.Append("[EntryDate], [AllowanceDeductionID], [T_AlownacelDeductionId], [WithEffectFrom], [Percentage], [CreatedBy], [CreatedOn], [LastModifyBy], [LastModifiedOn]")
 			sqlQuery.Append(") values( ")
 			sqlQuery.AppendFormat("{0}", db.BuildParameterName("EntryDate"))
@@ -410,7 +410,7 @@ Namespace DataAccessLayer
 				sqlQuery.AppendFormat(" where {0}", criteria)
 			end if
 
-			sqlQuery.Insert(0, "update " & "s_AllowanceCalculation" & " set ")
+			sqlQuery.Insert(0, "update s_AllowanceCalculation set ")
 
 			dbCommand = db.GetSqlStringCommand(sqlQuery.ToString())
 			
@@ -598,7 +598,7 @@ Namespace DataAccessLayer
 
 			dim sqlQuery as StringBuilder = new StringBuilder()
 
-			sqlQuery.AppendFormat("delete from " & "s_AllowanceCalculation")
+			sqlQuery.AppendFormat("delete from s_AllowanceCalculation")
 
 			if String.IsNullOrEmpty(criteria) then
 				sqlQuery.AppendFormat(" where AllowanceCalculationid =  {0}", db.BuildParameterName("AllowanceCalculationid"))
@@ -644,7 +644,7 @@ Namespace DataAccessLayer
         Public shared function Retrieve(byval criteria as string, byval connectionStringName as string) as List(Of s_AllowanceCalculation)
 			dim db as Database
 
-			dim sqlQuery as string = "select * from " & "s_AllowanceCalculation"
+			dim sqlQuery as string = "select * from s_AllowanceCalculation"
 
 			if not string.IsNullOrEmpty(criteria) then
 				sqlQuery &= " where " & criteria

@@ -392,7 +392,7 @@ Namespace DataAccessLayer
             End If
 
             If String.IsNullOrEmpty(criteria) Then
-                sqlCommand.AppendFormat("  where " & " BackDatedEntryTransferId = {0}", database.BuildParameterName("BackDatedEntryTransferId"))
+                sqlCommand.AppendFormat("  where  BackDatedEntryTransferId = {0}", database.BuildParameterName("BackDatedEntryTransferId"))
             Else
                 sqlCommand.AppendFormat(" where {0}", criteria)
             End If
@@ -614,10 +614,10 @@ Namespace DataAccessLayer
             Dim command As DbCommand
 
             Dim sqlCommand As New StringBuilder()
-            sqlCommand.AppendFormat("delete from" & " x_BackDatedEntryTransfer")
+            sqlCommand.AppendFormat("delete from x_BackDatedEntryTransfer")
 
             If String.IsNullOrEmpty(criteria) Then
-                sqlCommand.AppendFormat(" where" & " BackDatedEntryTransferId = " & " {0}", database.BuildParameterName("BackDatedEntryTransferId"))
+                sqlCommand.AppendFormat(" where BackDatedEntryTransferId =  {0}", database.BuildParameterName("BackDatedEntryTransferId"))
             Else
                 sqlCommand.AppendFormat(" where {0}", criteria)
             End If

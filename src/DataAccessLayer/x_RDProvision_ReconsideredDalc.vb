@@ -102,7 +102,7 @@ Namespace DataAccessLayer
 	
 			Dim dbCommandWrapper As DbCommand
 			Dim sqlCommand As New StringBuilder
-			sqlCommand.Append("insert into " & "x_RDProvision_Reconsidered" & "(")
+			sqlCommand.Append("insert into x_RDProvision_Reconsidered(")
 			sqlCommand.Append("[AccountHeadId], [AccountId], [Interest], [ToDate], [PostInterest], [Posted], [PostingType], [CreatedBy], [CreatedOn], [LastModifiedBy], [LastModifiedOn]")
 			sqlCommand.Append(") values( ")
 			sqlCommand.AppendFormat("{0}", db.BuildParameterName("AccountHeadId"))
@@ -524,7 +524,7 @@ Namespace DataAccessLayer
 	
 			Dim dbCommandWrapper As DbCommand
 			Dim sqlCommand As New StringBuilder
-			sqlCommand.AppendFormat("delete from " & "x_RDProvision_Reconsidered")
+			sqlCommand.AppendFormat("delete from x_RDProvision_Reconsidered")
 			If String.IsNullOrEmpty(criteria) Then
 				sqlCommand.AppendFormat(" where RdProvisionId =  {0}", db.BuildParameterName("RdProvisionId"))
 			Else

@@ -59,7 +59,7 @@ Public Class x_ReconciliationTransactionDetailDalc
 
 		Dim dbCommand As DbCommand
 		Dim sqlQuery As New StringBuilder
-		sqlQuery.Append(("insert into " & "x_ReconciliationTransactionDetail("))
+		sqlQuery.Append(("insert into x_ReconciliationTransactionDetail("))
 		sqlQuery.Append("[AccountHeadId], [AccountId], [TransactionDate], [TransactionType], [TransactionAmount], [ChequeNumber], [ChequeDate], [Remarks], [EnteredBy], [CreatedBy], [CreatedOn], [LastModifiedBy], [LastModifiedOn]")
 		sqlQuery.Append(") values( ")
 		sqlQuery.AppendFormat("{0}", Db.BuildParameterName("AccountHeadId"))
@@ -325,7 +325,7 @@ Public Class x_ReconciliationTransactionDetailDalc
 			sqlQuery.AppendFormat(" where {0}", criteria)
 		End If
 
-		sqlQuery.Insert(0, "update " & "x_ReconciliationTransactionDetail" & " set ")
+		sqlQuery.Insert(0, "update x_ReconciliationTransactionDetail set ")
 		dbCommand = Db.GetSqlStringCommand(sqlQuery.ToString())
 
 		If x_reconciliationtransactiondetail.AccountHeadId.HasValue Then
@@ -479,7 +479,7 @@ Public Class x_ReconciliationTransactionDetailDalc
 
 		Dim dbCommand As DbCommand
 		Dim sqlQuery As New StringBuilder
-		sqlQuery.AppendFormat("delete from " & "x_ReconciliationTransactionDetail")
+		sqlQuery.AppendFormat("delete from x_ReconciliationTransactionDetail")
 		If String.IsNullOrEmpty(criteria) Then
 			sqlQuery.AppendFormat(" where ReconciliationTransactionDetailId =  {0}", Db.BuildParameterName("ReconciliationTransactionDetailId"))
 		Else

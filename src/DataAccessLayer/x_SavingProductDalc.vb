@@ -93,7 +93,7 @@ Namespace DataAccessLayer
             Dim paramValue As Object
             Dim sb_SqlQuery As New StringBuilder
             sb_SqlQuery.Append("insert into x_SavingProduct(")
-            sb_SqlQuery.Append("[AccountHeadId], " & "[AccountId], " & "[FromDate], " & "[ToDate], " & "[Product], " & "[ZoneFlag], " & "[PostedFlag], " & "[DoPostInterest], " & "[InterestAmount], " & "[InterestRate], " & "[LastInterestCreditDate], " & "[CreatedBy], " & "[CreatedOn], " & "[LastModifiedBy], " & "[LastModifiedOn], " & "[EnteredBy], " & "[remarks]")
+            sb_SqlQuery.Append("[AccountHeadId], [AccountId], [FromDate], [ToDate], [Product], [ZoneFlag], [PostedFlag], [DoPostInterest], [InterestAmount], [InterestRate], [LastInterestCreditDate], [CreatedBy], [CreatedOn], [LastModifiedBy], [LastModifiedOn], [EnteredBy], [remarks]")
             sb_SqlQuery.Append(") values( ")
             sb_SqlQuery.AppendFormat("{0}", db.BuildParameterName("AccountHeadId"))
             sb_SqlQuery.AppendFormat(", {0}", db.BuildParameterName("AccountId"))
@@ -665,7 +665,7 @@ Namespace DataAccessLayer
         ''' <param name="connectionStringName">Connectionstring name to be used for database operation.</param>
         Public Shared Function Retrieve(ByVal criteria As String, ByVal connectionStringName As String) As List(Of Pelravia.Bank.Model.x_SavingProduct)
             Dim sb_SQLQuery As New StringBuilder
-            sb_SQLQuery.Append("select * from " & "x_SavingProduct")
+            sb_SQLQuery.Append("select * from x_SavingProduct")
             If Not String.IsNullOrEmpty(criteria) Then
                 sb_SQLQuery.Append(" where " & criteria)
             End If

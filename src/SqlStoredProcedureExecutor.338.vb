@@ -91,7 +91,6 @@ Partial Public Class SqlStoredProcedureExecutor
 		' Runs pr_x_saveIbtTranCrBranchV1 and returns every result set it produces in one DataSet.
 		' The new account and IBT transaction ids, the return value, and warning and error text
 		' come back through the ByRef arguments.
-		Dim NULL_INTEGER As Nullable(Of Int32)
         Dim lDatabase As Microsoft.Practices.EnterpriseLibrary.Data.Database
         ' A null or empty name both fall back to the configured default connection string name.
         ' Only a non-empty name selects a different database.

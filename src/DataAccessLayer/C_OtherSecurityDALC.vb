@@ -364,7 +364,6 @@ Public Class c_OtherSecurityDalc
     ''' <param name="transaction">An instance of <see cref="DbTransaction"/></param>
     ''' <returns>A Int32 indidicating the number of rows affected by the query.</returns>
     Public Shared Function Update(c_othersecurity As c_OtherSecurity, criteria As String, transaction As DbTransaction, connectionStringName As String) As Int32
-        Dim genericParam As Object
         Dim genericDatabase As Database = Nothing
 
         If String.IsNullOrEmpty(connectionStringName) Then

@@ -675,7 +675,6 @@ Namespace DataAccessLayer
     Public Overloads Shared Function Retrieve(criteria As String, connectionStringName As String) As List(Of b_CardInfo)
 
       Dim db As Database
-      Dim dbCmd As DbCommand
       Dim str_Sql As String = "select * from b_CardInfo"
 
       ' The criteria are appended as the raw text of the WHERE clause. With empty or Nothing

@@ -314,9 +314,9 @@ Namespace DataAccessLayer
 			End If
 			Try
 				If transaction Is Nothing Then
-				Return DirectCast(db.ExecuteNonQuery(cmd), Int32)
+				Return db.ExecuteNonQuery(cmd)
 				Else
-				Return DirectCast(db.ExecuteNonQuery(cmd, transaction), Int32)
+				Return db.ExecuteNonQuery(cmd, transaction)
 				End If
 			Catch ex As Exception
 				Throw ex
@@ -382,9 +382,9 @@ Namespace DataAccessLayer
 			End If
 			Try
 				If transaction Is Nothing Then
-				Return DirectCast(db.ExecuteNonQuery(cmd), Int32)
+				Return db.ExecuteNonQuery(cmd)
 				Else
-				Return DirectCast(db.ExecuteNonQuery(cmd, transaction), Int32)
+				Return db.ExecuteNonQuery(cmd, transaction)
 				End If
 			Catch ex As Exception
 				Throw ex

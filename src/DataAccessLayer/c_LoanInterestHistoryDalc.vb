@@ -518,9 +518,7 @@ Namespace DataAccessLayer
                 cmdText.AppendFormat(" where {0}", criteria)
             End If
 
-            Dim sql As String = "update c_LoanInterestHistory set "
-
-            cmdText.Insert(0, sql)
+            cmdText.Insert(0, "update c_LoanInterestHistory set ")
 
             '*** Create A SQL String
 

@@ -335,12 +335,8 @@ Namespace DataAccessLayer
                 Return 0
             End If
 
-            Dim StringCommand As String = ""
-
             If [String].IsNullOrEmpty(criteria) Then
-                StringCommand = "  where  CompensationTypeId = {0}"
-
-                sql.AppendFormat(CStr(StringCommand), db.BuildParameterName("CompensationTypeId"))
+                sql.AppendFormat("  where  CompensationTypeId = {0}", db.BuildParameterName("CompensationTypeId"))
             Else
                 sql.AppendFormat(" where {0}", criteria)
             End If

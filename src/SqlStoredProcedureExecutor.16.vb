@@ -306,10 +306,11 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' This method executes the database operation	[dbo].[Pr_x_GetNHFColDataFileMaxV] against the connection referenced by the connectionStringName
     ''' </remarks>
     Public Shared Function [Pr_x_GetNHFColDataFileMaxV](ByRef return_value As System.Nullable(Of Int32), _
+            p_accountperiodid As System.Nullable(Of Int32), _
             ByRef p_out_maxid As System.Nullable(Of Int32), _
             debug As System.Nullable(Of Boolean)) As DataSet
         ' Forwards with no transaction and the default connection.
-        Return [Pr_x_GetNHFColDataFileMaxV](Nothing, return_value, p_out_maxid, debug, Nothing)
+        Return [Pr_x_GetNHFColDataFileMaxV](Nothing, return_value, p_accountperiodid, p_out_maxid, debug, Nothing)
     End Function
 
     ''' <summary>
@@ -332,10 +333,11 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' This method executes the database operation	[dbo].[Pr_x_GetNHFColDataFileMaxV] against the connection referenced by the connectionStringName
     ''' </remarks>
     Public Shared Function [Pr_x_GetNHFColDataFileMaxV](ByRef return_value As System.Nullable(Of Int32), _
+            p_accountperiodid As System.Nullable(Of Int32), _
             ByRef p_out_maxid As System.Nullable(Of Int32), _
             debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
         ' Forwards with no transaction, using the named connection.
-        Return [Pr_x_GetNHFColDataFileMaxV](Nothing, return_value, p_out_maxid, debug, connectionStringName)
+        Return [Pr_x_GetNHFColDataFileMaxV](Nothing, return_value, p_accountperiodid, p_out_maxid, debug, connectionStringName)
     End Function
 
     ''' <summary>
@@ -358,10 +360,11 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' This method executes the database operation	[dbo].[Pr_x_GetNHFColDataFileMaxV] against the connection referenced by the connectionStringName
     ''' </remarks>
     Public Shared Function [Pr_x_GetNHFColDataFileMaxV](transaction As DbTransaction, ByRef return_value As System.Nullable(Of Int32), _
+            p_accountperiodid As System.Nullable(Of Int32), _
             ByRef p_out_maxid As System.Nullable(Of Int32), _
             debug As System.Nullable(Of Boolean)) As DataSet
         ' Forwards with the caller's transaction. The connection is left open for them.
-        Return [Pr_x_GetNHFColDataFileMaxV](transaction, return_value, p_out_maxid, debug, Nothing)
+        Return [Pr_x_GetNHFColDataFileMaxV](transaction, return_value, p_accountperiodid, p_out_maxid, debug, Nothing)
     End Function
 
     ''' <summary>
@@ -384,10 +387,10 @@ Partial Public Class SqlStoredProcedureExecutor
     ''' This method executes the database operation	[dbo].[Pr_x_GetNHFColDataFileMaxV] against the connection referenced by the connectionStringName
     ''' </remarks>
     Public Shared Function [Pr_x_GetNHFColDataFileMaxV](transaction As DbTransaction, ByRef return_value As System.Nullable(Of Int32), _
+            p_accountperiodid As System.Nullable(Of Int32), _
             ByRef p_out_maxid As System.Nullable(Of Int32), _
             debug As System.Nullable(Of Boolean), ByVal connectionStringName As String) As DataSet
-        ' Takes no period argument; the only inputs are the output slot and the debug flag. The id
-        ' comes back through p_out_maxid and any rows through the DataSet.
+        ' The id comes back through p_out_maxid and any rows for the period through the DataSet.
         Dim db As Database = Nothing
         If String.IsNullOrEmpty(connectionStringName) Then
             db = DatabaseFactory.CreateDatabase(ConfigManager.ConnectionStringName)
@@ -396,6 +399,11 @@ Partial Public Class SqlStoredProcedureExecutor
         End If
         Dim cmd As DbCommand = db.GetStoredProcCommand("Pr_x_GetNHFColDataFileMaxV")
         db.AddParameter(cmd, "@RETURN_VALUE", DbType.Int32, ParameterDirection.ReturnValue, "", DataRowVersion.Current, return_value)
+        If p_accountperiodid.HasValue Then
+            db.AddParameter(cmd, "@p_AccountPeriodId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, p_accountperiodid)
+        Else
+            db.AddParameter(cmd, "@p_AccountPeriodId", DbType.Int32, ParameterDirection.Input, "", DataRowVersion.Current, DBNull.Value)
+        End If
         ' InputOutput, so the caller's current value is passed in as it stands. There is no
         ' HasValue branch here as there is for the input ids.
         db.AddParameter(cmd, "@p_Out_MaxId", DbType.Int32, ParameterDirection.InputOutput, "", DataRowVersion.Current, p_out_maxid)

@@ -44,6 +44,22 @@ Public Class StoredProcedureTests
     End Sub
 
     <Fact>
+    Public Sub TheDataFileMaxIdProcedureGetsThePeriodItSelectsOn()
+        SqlServer.DefineProcedure("Pr_x_GetNHFColDataFileMaxV",
+            Function(procedureCall, sql)
+                Dim rows As New DataTable()
+                rows.Columns.Add("NHFColDataFileMaxVId", GetType(Integer))
+                If Equals(procedureCall.Parameters("@p_AccountPeriodId").Value, 5008) Then rows.Rows.Add(80)
+                Dim result As New DataSet()
+                result.Tables.Add(rows)
+                Return result
+            End Function)
+        Dim found As DataSet = SqlStoredProcedureExecutor.Pr_x_GetNHFColDataFileMaxV(Nothing, 5008, Nothing, Nothing)
+        SqlServer.DropProcedure("Pr_x_GetNHFColDataFileMaxV")
+        Assert.Equal(80, found.Tables(0).Rows(0)("NHFColDataFileMaxVId"))
+    End Sub
+
+    <Fact>
     Public Sub AnUndefinedProcedureComesBackAsTheException()
         Dim ex As SqliteException = Assert.Throws(Of SqliteException)(Function() SqlStoredProcedureExecutor.Pr_rp_GetSQParentReportItemsName(Nothing, 1, Nothing, Nothing, Nothing))
         Assert.Contains("Pr_rp_GetSQParentReportItemsName", ex.Message)

@@ -434,7 +434,7 @@ Public Class g_EventLogDalc
     ''' <summary>
     ''' Delete records from g_EventLog according to given Criteria
     ''' </summary>
-    ''' <param name="criteria">Specifies the sql criteria for the delete command . e.g. "EventLogId =@EventLogId" </param> 
+    ''' <param name="criteria">Specifies the sql criteria for the delete command . e.g. "EventLogId = 1" </param> 
     Public Overloads Shared Function Delete(ByVal criteria As String) As Integer
         Return Delete(Nothing, criteria, Nothing, String.Empty)
     End Function
@@ -442,7 +442,7 @@ Public Class g_EventLogDalc
     ''' <summary>
     ''' Delete records from g_EventLog according to given Criteria
     ''' </summary>
-    ''' <param name="criteria">Specifies the sql criteria for the delete command . e.g. "EventLogId =@EventLogId" </param> 
+    ''' <param name="criteria">Specifies the sql criteria for the delete command . e.g. "EventLogId = 1" </param> 
     ''' <param name="connectionStringName">Specifies to use the given connection string name to connect to the database.</param> 
     Public Overloads Shared Function Delete(ByVal criteria As String, ByVal connectionStringName As String) As Integer
         Return Delete(Nothing, criteria, Nothing, connectionStringName)
@@ -451,7 +451,7 @@ Public Class g_EventLogDalc
     ''' <summary>
     ''' Delete records from g_EventLog according to given Criteria
     ''' </summary>
-    ''' <param name="criteria">Specifies the sql criteria for the delete command . e.g. "EventLogId =@EventLogId" </param> 
+    ''' <param name="criteria">Specifies the sql criteria for the delete command . e.g. "EventLogId = 1" </param> 
     ''' <param name="transaction">Specifies the transaction object.</param> 
     Public Overloads Shared Function Delete(ByVal criteria As String, ByVal transaction As DbTransaction) As Integer
         Return Delete(Nothing, criteria, transaction, String.Empty)
@@ -516,7 +516,7 @@ Public Class g_EventLogDalc
     ''' <summary> 
     ''' Retrieve a record from g_EventLog according to given Criteria 
     ''' </summary> 
-    ''' <param name="criteria">Specifies the sql criteria for retrieve command . e.g. "EventLogId =@EventLogId" </param> 
+    ''' <param name="criteria">Specifies the sql criteria for retrieve command . e.g. "EventLogId = 1" </param> 
     ''' <param name="connectionStringName">Specifies to use the given connection string name to connect to the database.</param> 
     Public Overloads Shared Function Retrieve(ByVal criteria As String, ByVal connectionStringName As String) As List(Of g_EventLog)
         Dim sqlCommand As String = "select * from g_EventLog"
@@ -554,7 +554,7 @@ Public Class g_EventLogDalc
     ''' <summary> 
     ''' Retrieve a record from g_EventLog according to given Criteria 
     ''' </summary> 
-    ''' <param name="criteria">Specifies the sql criteria for retrieve command . e.g. "EventLogId =@EventLogId" </param> 
+    ''' <param name="criteria">Specifies the sql criteria for retrieve command . e.g. "EventLogId = 1" </param> 
     Public Overloads Shared Function Retrieve(ByVal criteria As String) As List(Of g_EventLog)
         Return Retrieve(criteria, String.Empty)
     End Function
